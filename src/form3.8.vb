@@ -1,0 +1,434 @@
+Imports MySql.Data.MySqlClient
+Imports MySql.Data.Types
+Partial Public Class form3
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.KeyDown
+        CheckBox1.Checked = False
+        CheckBox2.Checked = False
+        CheckBox3.Checked = False
+
+        CheckBox4.Checked = False
+        waga_box.Text = "0"
+        If IsNumeric(TextBox25.Text) Then
+            waga_box.Text = System.Convert.ToString(System.Convert.ToInt32(waga_box.Text) + System.Convert.ToInt32(TextBox25.Text))
+        End If
+        If IsNumeric(TextBox35.Text) Then
+            waga_box.Text = System.Convert.ToString(System.Convert.ToInt32(waga_box.Text) + System.Convert.ToInt32(TextBox35.Text))
+        End If
+        If IsNumeric(TextBox45.Text) Then
+            waga_box.Text = System.Convert.ToString(System.Convert.ToInt32(waga_box.Text) + System.Convert.ToInt32(TextBox45.Text))
+        End If
+        If tryb = "edycja" Then
+
+            Dim _czas, _czas2, _zw, _wb, _nrd, _nrdl, _datk As String
+
+
+            Dim _data As DateTime
+            _data = DateTime.Now
+            _czas = _data.ToLongTimeString()
+
+
+            _zw = "0"
+            If Len(TextBox57.Text) > 0 Then _zw = TextBox57.Text Else TextBox57.Text = "0"
+            _wb = TextBox54.Text
+            If Len(_wb) = 0 Then _wb = "0"
+
+            _datk = TextBox55.Text
+            If Len(_datk) = 0 Then _datk = "0"
+
+            _nrd = "" : _czas2 = "" : _nrdl = ""
+
+            glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data<'" + glowna.txt_to_date(TextBox3.Text) + "' order by data desc limit 1 ;"
+            glowna.myCommand.CommandText = glowna.sql
+            glowna.myReader = glowna.myCommand.ExecuteReader()
+            Do While glowna.myReader.Read
+                _nrd = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+
+                Try
+                    Dim _dat As MySql.Data.Types.MySqlDateTime
+                    _dat = glowna.myReader.GetMySqlDateTime("data")
+                    _czas2 = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                Catch ex As Exception
+
+                End Try
+                Try
+                    Dim _dat As MySql.Data.Types.MySqlDateTime
+                    _dat = glowna.myReader.GetMySqlDateTime("data2")
+                    _nrdl = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                Catch ex As Exception
+
+                End Try
+            Loop
+            glowna.myReader.Close()
+
+
+            If (Len(_czas2) > 0) Then  'sa wczesniejsze wpisy
+                If (Len(_nrdl) = 0) Then        'jezeli jest wczesniejszy bez daty konca
+                    glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
+                    glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas2) + "' limit 1; "
+                    glowna.myCommand.CommandText = glowna.sql
+                    glowna.myCommand.ExecuteScalar()
+                Else
+                    'sprobuje jeszcze raz
+                    _nrd = ""
+                    glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas2) + "' and (data2='' or data2='0000-00-00' or data2 is null) limit 1;"
+                    glowna.myCommand.CommandText = glowna.sql
+                    glowna.myReader = glowna.myCommand.ExecuteReader()
+                    Do While glowna.myReader.Read
+                        _nrd = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                    Loop
+                    glowna.myReader.Close()
+
+                    If (Len(_nrd) > 0) Then
+                        glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
+                         glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas2) + "' limit 1; "
+                        glowna.myCommand.CommandText = glowna.sql
+                        glowna.myCommand.ExecuteScalar()
+                    End If
+                End If
+            End If
+
+            glowna.sql = "update zt " & _
+            "set data='" + glowna.txt_to_date(TextBox3.Text) & "', data2='" + glowna.txt_to_date(TextBox4.Text) & _
+            "', kierowca='" + glowna.format_utf(ComboBox3.Text) & _
+            "', nr_rej1='" + glowna.format_utf(TextBox6.Text) & _
+            "', nr_rej2='" + glowna.format_utf(TextBox7.Text) & _
+            "', nip_kraj='" + glowna.format_utf(TextBox16.Text) & _
+            "', regon='" + glowna.format_utf(TextBox17.Text) & _
+            "', odb='" + glowna.format_utf(TextBox11.Text) & _
+            "', nodb='" + glowna.format_utf(ComboBox2.Text) & _
+            "', nodb1='" + glowna.format_utf(TextBox12.Text) & _
+            "', uodb='" + glowna.format_utf(TextBox13.Text) & _
+            "', kodb='" + glowna.format_utf(TextBox14.Text) & _
+            "', modb='" + glowna.format_utf(TextBox15.Text) & _
+            "', spz='" + ComboBox1.SelectedItem & _
+             "', tez=" + _zw & _
+             ", zap='2" & _
+            "', data_zal='" + glowna.txt_to_date(TextBox3.Text) & _
+            "', nip_kraj_zal1='" + glowna.format_utf(TextBox21.Text) & _
+            "', kraj_zal1='" + glowna.format_utf(TextBox22.Text) & _
+             "', kod_zal1='" + glowna.format_utf(TextBox23.Text) & _
+             "', miejscowosc_zal1='" + glowna.format_utf(TextBox24.Text) & _
+             "', waga_zal1='" + glowna.format_utf(TextBox25.Text) & _
+             "', nip_kraj_zal2='" + glowna.format_utf(TextBox26.Text) & _
+            "', kraj_zal2='" + glowna.format_utf(TextBox27.Text) & _
+            "', kod_zal2='" + glowna.format_utf(TextBox28.Text) & _
+             "', miejscowosc_zal2='" + glowna.format_utf(TextBox29.Text) & _
+             "', nip_kraj2_zal1='" + glowna.format_utf(TextBox31.Text) & _
+            "', kraj2_zal1='" + glowna.format_utf(TextBox32.Text) & _
+            "', kod2_zal1='" + glowna.format_utf(TextBox33.Text) & _
+             "', miejscowosc2_zal1='" + glowna.format_utf(TextBox34.Text) & _
+             "', waga2_zal1='" + glowna.format_utf(TextBox35.Text) & _
+             "', nip_kraj2_zal2='" + glowna.format_utf(TextBox36.Text) & _
+            "', kraj2_zal2='" + glowna.format_utf(TextBox37.Text) & _
+            "', kod2_zal2='" + glowna.format_utf(TextBox38.Text) & _
+             "', miejscowosc2_zal2='" + glowna.format_utf(TextBox39.Text) & _
+             "', nip_kraj3_zal1='" + glowna.format_utf(TextBox41.Text) & _
+            "', kraj3_zal1='" + glowna.format_utf(TextBox42.Text) & _
+            "', kod3_zal1='" + glowna.format_utf(TextBox43.Text) & _
+             "', miejscowosc3_zal1='" + glowna.format_utf(TextBox44.Text) & _
+             "', waga3_zal1='" + glowna.format_utf(TextBox45.Text) & _
+             "', nip_kraj3_zal2='" + glowna.format_utf(TextBox46.Text) & _
+            "', kraj3_zal2='" + glowna.format_utf(TextBox47.Text) & _
+            "', kod3_zal2='" + glowna.format_utf(TextBox48.Text) & _
+             "', miejscowosc3_zal2='" + glowna.format_utf(TextBox49.Text) & _
+             "', uwagi1='" + glowna.format_utf(TextBox51.Text) & _
+             "', uwagi2='" + glowna.format_utf(TextBox52.Text) & _
+             "', fracht=" + glowna.format_liczby(TextBox53.Text) & _
+             ", fracht_km=" + glowna.format_liczby(_wb) & _
+             ", podjazd=" + glowna.format_liczby(_datk) & _
+             ", waluta='" + TextBox56.Text & _
+             "', fv_nrd='" + glowna.format_utf(TextBox58.Text) & _
+              "', x='" + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value & _
+              "', operator='" + glowna.userid & _
+           "', r_data='" + Format((Now), "yyyy-MM-dd") & _
+           "', r_czas='" + _czas & _
+            "' where rd='zt' and nrd='" + TextBox2.Text + "' and data='" + _
+            glowna.txt_to_date(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value) + "' limit 1; "
+
+            glowna.myCommand.CommandText = glowna.sql
+            glowna.myCommand.ExecuteScalar()
+
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value = TextBox3.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value = TextBox11.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value = TextBox21.Text & " " & TextBox24.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(3).Value = TextBox26.Text & " " & TextBox29.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value = TextBox53.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells("Numer").Value = TextBox2.Text
+            If glowna.userid = 1 Then
+                Label14.Visible = True
+                Label15.Visible = True
+                Label14.Text = Format((Now), "dd.MM.yyyy")
+                Label15.Text = _czas
+                Label16.Text = glowna.userid
+            End If
+
+
+        End If
+
+        If tryb = "dopisanie" Then
+            Dim _zw, _wb, _nrd, _nrdl, _datk, _czas, _nrd1, _rok1 As String
+            Dim _rok, _rok2 As Integer
+
+            _zw = "0"
+            If Len(TextBox57.Text) > 0 Then _zw = TextBox57.Text Else TextBox57.Text = "0"
+            _wb = TextBox54.Text
+            If Len(_wb) = 0 Then _wb = "0"
+            _datk = TextBox55.Text
+            If Len(_datk) = 0 Then _datk = "0"
+
+            glowna.sql = "SELECT max(cast(nrd as unsigned)+1) FROM zt WHERE  date_format(data,'%Y')='" & Mid(TextBox3.Text, 7, 4) & "' "
+            glowna.myCommand.CommandText = glowna.sql
+            _nrd1 = Convert.ToString(glowna.myCommand.ExecuteScalar)
+
+            If Len(_nrd1) = 0 Then _nrd1 = "1"
+
+            glowna.sql = "select max(date_format(data,'%Y')) from zt;"
+            glowna.myCommand.CommandText = glowna.sql
+            _rok1 = Convert.ToString(glowna.myCommand.ExecuteScalar)
+            _rok = Convert.ToInt16(Format((Now), "yyyy"))
+            If Len(_rok1) > 0 Then _rok = Convert.ToInt16(_rok1)
+
+            _rok2 = CInt(Mid(TextBox3.Text, 7, 4))
+            If _rok2 > _rok Then _nrd1 = ""
+
+
+            If Len(_nrd1) = 0 Then _nrd1 = "1"
+
+            TextBox2.Text = _nrd1
+
+            _nrd = "" : _czas = "" : _nrdl = ""
+
+            glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data<'" + glowna.txt_to_date(TextBox3.Text) + "' order by data desc limit 1 ;"
+            glowna.myCommand.CommandText = glowna.sql
+            glowna.myReader = glowna.myCommand.ExecuteReader()
+            Do While glowna.myReader.Read
+                _nrd = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                Try
+                    Dim _dat As MySql.Data.Types.MySqlDateTime
+                    _dat = glowna.myReader.GetMySqlDateTime("data")
+                    _czas = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                Catch ex As Exception
+                End Try
+                Try
+                    Dim _dat As MySql.Data.Types.MySqlDateTime
+                    _dat = glowna.myReader.GetMySqlDateTime("data2")
+                    _nrdl = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                Catch ex As Exception
+                End Try
+
+            Loop
+            glowna.myReader.Close()
+
+
+            If (Len(_czas) > 0) Then  'sa wczesniejsze wpisy
+                If (Len(_nrdl) = 0) Then        'jezeli jest wczesniejszy bez daty konca
+                    glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
+                    glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas) + "' limit 1; "
+                    glowna.myCommand.CommandText = glowna.sql
+                    glowna.myCommand.ExecuteScalar()
+                Else
+                    'sprobuje jeszcze raz
+                    _nrd = ""
+                    glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas) + "' and (data2='' or data2='0000-00-00' or data2 is null) limit 1;"
+                    glowna.myCommand.CommandText = glowna.sql
+                    glowna.myReader = glowna.myCommand.ExecuteReader()
+                    Do While glowna.myReader.Read
+                        _nrd = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                    Loop
+                    glowna.myReader.Close()
+
+                    If (Len(_nrd) > 0) Then
+                        glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
+                         glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas) + "' limit 1; "
+                        glowna.myCommand.CommandText = glowna.sql
+                        glowna.myCommand.ExecuteScalar()
+                    End If
+                End If
+            End If
+            glowna.sql = "insert into zt " & _
+            "(rd,nrd,data,data2,kierowca,nr_rej1,nr_rej2,nip_kraj,regon,odb,nodb,nodb1,uodb,kodb,modb,data_zal,kod_zal1,miejscowosc_zal1,waga_zal1,nip_kraj_zal1,kraj_zal1,kod2_zal1,miejscowosc2_zal1,waga2_zal1,nip_kraj2_zal1,kraj2_zal1,kod3_zal1,miejscowosc3_zal1,waga3_zal1,nip_kraj3_zal1,kraj3_zal1,data_roz,kod_zal2,miejscowosc_zal2,nip_kraj_zal2,kraj_zal2,kod2_zal2,miejscowosc2_zal2,nip_kraj2_zal2,kraj2_zal2,kod3_zal2,miejscowosc3_zal2,nip_kraj3_zal2,kraj3_zal2,uwagi1,uwagi2,fracht,fracht_km,podjazd,waluta,fv_nrd,spz,tez,operator,x,r_data,r_czas) values " & _
+            "('ZT','" + glowna.format_utf(TextBox2.Text) & "','" + _
+            glowna.txt_to_date(TextBox3.Text) & "','" + glowna.txt_to_date(TextBox4.Text) & "','" + _
+             glowna.format_utf(ComboBox3.Text) & "','" + _
+            glowna.format_utf(TextBox6.Text) & "','" + glowna.format_utf(TextBox7.Text) & "','" + _
+            glowna.format_utf(TextBox16.Text) & "','" + glowna.format_utf(TextBox17.Text) & "','" + _
+            glowna.format_utf(TextBox11.Text) & "','" + glowna.format_utf(ComboBox2.Text) & "','" + _
+            glowna.format_utf(TextBox12.Text) & "','" + _
+             glowna.format_utf(TextBox13.Text) & "','" + glowna.format_utf(TextBox14.Text) & "','" + _
+              glowna.format_utf(TextBox15.Text) & "','" + _
+            glowna.txt_to_date(TextBox3.Text) & "','" + glowna.format_utf(TextBox23.Text) & "','" + glowna.format_utf(TextBox24.Text) & "','" + glowna.format_utf(TextBox25.Text) & "','" + _
+            glowna.format_utf(TextBox21.Text) & "','" + glowna.format_utf(TextBox22.Text) & "','" + _
+             glowna.format_utf(TextBox33.Text) & "','" + glowna.format_utf(TextBox34.Text) & "','" + glowna.format_utf(TextBox35.Text) & "','" + _
+            glowna.format_utf(TextBox31.Text) & "','" + glowna.format_utf(TextBox32.Text) & "','" + _
+             glowna.format_utf(TextBox43.Text) & "','" + glowna.format_utf(TextBox44.Text) & "','" + glowna.format_utf(TextBox45.Text) & "','" + _
+            glowna.format_utf(TextBox41.Text) & "','" + glowna.format_utf(TextBox42.Text) & "','" + _
+            glowna.txt_to_date(TextBox3.Text) & "','" + glowna.format_utf(TextBox28.Text) & "','" + _
+            glowna.format_utf(TextBox29.Text) & "','" + _
+             glowna.format_utf(TextBox26.Text) & "','" + glowna.format_utf(TextBox27.Text) & "','" + _
+              glowna.format_utf(TextBox38.Text) & "','" + _
+            glowna.format_utf(TextBox39.Text) & "','" + glowna.format_utf(TextBox36.Text) & "','" + _
+            glowna.format_utf(TextBox37.Text) & "','" + glowna.format_utf(TextBox48.Text) & "','" + _
+            glowna.format_utf(TextBox49.Text) & "','" + glowna.format_utf(TextBox46.Text) & "','" + _
+            glowna.format_utf(TextBox47.Text) & "','" + glowna.format_utf(TextBox51.Text) & "','" + _
+            glowna.format_utf(TextBox52.Text) & "','" + _
+            glowna.format_liczby(TextBox53.Text) & "','" + glowna.format_liczby(_wb) & "','" + glowna.format_liczby(_datk) & "','" + _
+            glowna.format_utf(TextBox56.Text) & "','" + glowna.format_utf(TextBox58.Text) & "','" + _
+             ComboBox1.SelectedItem & "','" + _zw & "','" + glowna.userid & "','','','');"
+
+
+            glowna.myCommand.CommandText = glowna.sql
+            glowna.myCommand.ExecuteScalar()
+
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value = TextBox3.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value = TextBox11.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value = TextBox21.Text & " " & TextBox24.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(3).Value = TextBox26.Text & " " & TextBox29.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value = TextBox53.Text
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells("Numer").Value = TextBox2.Text
+            ToolStripLabel10.Text = Convert.ToString(Convert.ToInt32(ToolStripLabel10.Text) + 1)
+            Label16.Text = glowna.userid
+
+        End If
+        If (tryb = "szukanie") Then
+            Dim _data, _data2, _gora1, _gora3, _gora4, _podjazd, _prz, _prz2, _dol, _dol1, _dol2, _dol4, _szukaj, _szukaj2, _roz1, _roz2, _roz3, _zal1, _zal2, _bk As String
+            Dim _nip2_zal1, _kraj2_zal1, _kod2_zal1, _miejsc2_zal1, _waga2_zal1 As String
+            Dim _nip3_zal1, _kraj3_zal1, _kod3_zal1, _miejsc3_zal1, _waga3_zal1 As String
+            Dim _nip_zal2, _kraj_zal2, _kod_zal2, _miejsc_zal2 As String
+            Dim _nip2_zal2, _kraj2_zal2, _kod2_zal2, _miejsc2_zal2 As String
+            Dim _nip3_zal2, _kraj3_zal2, _kod3_zal2, _miejsc3_zal2 As String
+            Dim _uwagi1, _uwagi2, _waluta, _spz, _tez, _fv_nrd, _status As String
+            Dim _zl As Integer
+
+            _data = " " : If Len(TextBox3.Text) > 0 Then _data = " and data= '" + glowna.txt_to_date(TextBox3.Text) + "' "
+            _data2 = " " : If Len(TextBox4.Text) > 0 Then _data2 = " and data2= '" + glowna.txt_to_date(TextBox4.Text) + "' "
+            _gora1 = " " : If Len(ComboBox3.Text) > 0 Then _gora1 = " and kierowca like '" + glowna.format_utf(ComboBox3.Text) + "%' "
+
+
+            _prz = " " : If Len(TextBox6.Text) > 0 Then _prz = " and nr_rej1 like '" & TextBox6.Text & "%' "
+            _prz2 = " " : If Len(TextBox7.Text) > 0 Then _prz2 = " and nr_rej2 like '" & TextBox7.Text & "%' "
+
+            _dol = " " : If Len(TextBox11.Text) > 0 Then _dol = " and odb like '" + glowna.format_utf(TextBox11.Text) + "%' "
+            _szukaj = " " : If Len(ComboBox2.Text) > 0 Then _szukaj = " and nodb like '" + glowna.format_utf(ComboBox2.Text) + "%' "
+            _szukaj2 = " " : If Len(TextBox12.Text) > 0 Then _szukaj2 = " and nodb1 like '" + glowna.format_utf(TextBox12.Text) + "%' "
+            _dol2 = " " : If Len(TextBox13.Text) > 0 Then _dol2 = " and uodb like '" + glowna.format_utf(TextBox13.Text) + "%' "
+            _dol1 = " " : If Len(TextBox14.Text) > 0 Then _dol1 = " and kodb like '" + glowna.format_utf(TextBox14.Text) + "%' "
+            _dol4 = " " : If Len(TextBox15.Text) > 0 Then _dol4 = " and modb like '" + glowna.format_utf(TextBox15.Text) + "%' "
+            _gora3 = " " : If Len(TextBox16.Text) > 0 Then _gora3 = " and nip_kraj like '" & TextBox16.Text & "%' "
+            _gora4 = " " : If Len(TextBox17.Text) > 0 Then _gora4 = " and regon like '" & TextBox17.Text & "%' "
+
+            _roz1 = " " : If Len(TextBox21.Text) > 0 Then _roz1 = " and nip_kraj_zal1 like '" & TextBox21.Text & "%' "
+            _roz2 = " " : If Len(TextBox22.Text) > 0 Then _roz2 = " and kraj_zal1 like '" & TextBox22.Text & "%' "
+            _roz3 = " " : If Len(TextBox23.Text) > 0 Then _roz3 = " and kod_zal1 like '" & TextBox23.Text & "%' "
+            _zal1 = " " : If Len(TextBox24.Text) > 0 Then _zal1 = " and miejscowosc_zal1 like '" + glowna.format_utf(TextBox24.Text) + "%' "
+            _zal2 = " " : If Len(TextBox25.Text) > 0 Then _zal2 = " and waga_zal1 like '" & TextBox25.Text & "%' "
+            _nip2_zal1 = " " : If Len(TextBox31.Text) > 0 Then _nip2_zal1 = " and nip_kraj2_zal1 like '" & TextBox31.Text & "%' "
+            _kraj2_zal1 = " " : If Len(TextBox32.Text) > 0 Then _kraj2_zal1 = " and kraj2_zal1 like '" & TextBox32.Text & "%' "
+            _kod2_zal1 = " " : If Len(TextBox33.Text) > 0 Then _kod2_zal1 = " and kod2_zal1 like '" & TextBox33.Text & "%' "
+            _miejsc2_zal1 = " " : If Len(TextBox34.Text) > 0 Then _miejsc2_zal1 = " and miejscowosc2_zal1 like '" + glowna.format_utf(TextBox34.Text) + "%' "
+            _waga2_zal1 = " " : If Len(TextBox35.Text) > 0 Then _waga2_zal1 = " and waga2_zal1 like '" & TextBox35.Text & "%' "
+            _nip3_zal1 = " " : If Len(TextBox41.Text) > 0 Then _nip3_zal1 = " and nip_kraj3_zal1 like '" & TextBox41.Text & "%' "
+            _kraj3_zal1 = " " : If Len(TextBox42.Text) > 0 Then _kraj3_zal1 = " and kraj3_zal1 like '" & TextBox42.Text & "%' "
+            _kod3_zal1 = " " : If Len(TextBox43.Text) > 0 Then _kod3_zal1 = " and kod3_zal1 like '" & TextBox43.Text & "%' "
+            _miejsc3_zal1 = " " : If Len(TextBox44.Text) > 0 Then _miejsc3_zal1 = " and miejscowosc3_zal1 like '" + glowna.format_utf(TextBox44.Text) + "%' "
+            _waga3_zal1 = " " : If Len(TextBox45.Text) > 0 Then _waga3_zal1 = " and waga3_zal1 like '" & TextBox45.Text & "%' "
+
+            _nip_zal2 = " " : If Len(TextBox26.Text) > 0 Then _nip_zal2 = " and nip_kraj_zal2 like '" & TextBox26.Text & "%' "
+            _kraj_zal2 = " " : If Len(TextBox27.Text) > 0 Then _kraj_zal2 = " and kraj_zal2 like '" & TextBox27.Text & "%' "
+            _kod_zal2 = " " : If Len(TextBox28.Text) > 0 Then _kod_zal2 = " and kod_zal2 like '" & TextBox28.Text & "%' "
+            _miejsc_zal2 = " " : If Len(TextBox29.Text) > 0 Then _miejsc_zal2 = " and miejscowosc_zal2 like '" + glowna.format_utf(TextBox29.Text) + "%' "
+            _nip2_zal2 = " " : If Len(TextBox36.Text) > 0 Then _nip2_zal2 = " and nip_kraj2_zal2 like '" & TextBox36.Text & "%' "
+            _kraj2_zal2 = " " : If Len(TextBox37.Text) > 0 Then _kraj2_zal2 = " and kraj2_zal2 like '" & TextBox37.Text & "%' "
+            _kod2_zal2 = " " : If Len(TextBox38.Text) > 0 Then _kod2_zal2 = " and kod2_zal2 like '" & TextBox38.Text & "%' "
+            _miejsc2_zal2 = " " : If Len(TextBox39.Text) > 0 Then _miejsc2_zal2 = " and miejscowosc2_zal2 like '" + glowna.format_utf(TextBox39.Text) + "%' "
+            _nip3_zal2 = " " : If Len(TextBox46.Text) > 0 Then _nip3_zal2 = " and nip_kraj3_zal2 like '" & TextBox46.Text & "%' "
+            _kraj3_zal2 = " " : If Len(TextBox47.Text) > 0 Then _kraj3_zal2 = " and kraj3_zal2 like '" & TextBox47.Text & "%' "
+            _kod3_zal2 = " " : If Len(TextBox48.Text) > 0 Then _kod3_zal2 = " and kod3_zal2 like '" & TextBox48.Text & "%' "
+            _miejsc3_zal2 = " " : If Len(TextBox49.Text) > 0 Then _miejsc3_zal2 = " and miejscowosc3_zal2 like '" + glowna.format_utf(TextBox49.Text) + "%' "
+
+            _uwagi1 = " " : If Len(TextBox51.Text) > 0 Then _uwagi1 = " and uwagi1 like '" + glowna.format_utf(TextBox51.Text) + "%' "
+            _uwagi2 = " " : If Len(TextBox52.Text) > 0 Then _uwagi2 = " and uwagi2 like '" + glowna.format_utf(TextBox52.Text) + "%' "
+
+            _podjazd = " " : If Len(TextBox53.Text) > 0 Then _podjazd = " and fracht like '" & TextBox53.Text & "%' "
+            _bk = " " : If Len(TextBox54.Text) > 0 Then _bk = " and fracht_km like '" & TextBox54.Text & "%' "
+
+            _waluta = " " : If Len(TextBox56.Text) > 0 Then _waluta = " and waluta like '" & TextBox56.Text & "%' "
+            _spz = " " : If Len(ComboBox1.Text) > 0 Then _spz = " and spz like '" & ComboBox1.Text & "%' "
+            _tez = " " : If Len(TextBox57.Text) > 0 Then _tez = " and tez like '" & TextBox57.Text & "%' "
+
+            _fv_nrd = " " : If Len(TextBox58.Text) > 0 Then _fv_nrd = " and fv_nrd like '" & TextBox58.Text & "%' "
+            _status = " " : If Len(status_box.Text) > 0 Then _status = " and X like '" & status_box.Text & "%' "
+
+            glowna.sql = "select count(*) from zt where rd='ZT' " & _
+            _data & _data2 & _gora1 & _prz & _prz2 & _
+            _dol & _szukaj & _szukaj2 & _dol2 & _dol1 & _dol4 & _gora3 & _gora4 & _
+            _roz1 & _roz2 & _roz3 & _zal1 & _zal2 & _
+            _nip2_zal1 & _kraj2_zal1 & _kod2_zal1 & _miejsc2_zal1 & _waga2_zal1 & _
+            _nip3_zal1 & _kraj3_zal1 & _kod3_zal1 & _miejsc3_zal1 & _waga3_zal1 & _
+            _nip_zal2 & _kraj_zal2 & _kod_zal2 & _miejsc_zal2 & _
+            _nip2_zal2 & _kraj2_zal2 & _kod2_zal2 & _miejsc2_zal2 & _
+            _nip3_zal2 & _kraj3_zal2 & _kod3_zal2 & _miejsc3_zal2 & _
+            _uwagi1 & _uwagi2 & _podjazd & _bk & _waluta & _spz & _tez & _fv_nrd & _status & " ;"
+
+            glowna.myCommand.CommandText = glowna.sql
+            _zl = glowna.myCommand.ExecuteScalar
+            Dim _k As Integer
+
+            If _zl > 0 Then
+
+                DataGridView1.Rows.Clear()
+                DataGridView1.RowCount = _zl
+                _k = 0
+                glowna.sql = "select * from zt where rd='ZT' " & _
+            _data & _data2 & _gora1 & _prz & _prz2 & _
+            _dol & _szukaj & _szukaj2 & _dol2 & _dol1 & _dol4 & _gora3 & _gora4 & _
+            _roz1 & _roz2 & _roz3 & _zal1 & _zal2 & _
+            _nip2_zal1 & _kraj2_zal1 & _kod2_zal1 & _miejsc2_zal1 & _waga2_zal1 & _
+            _nip3_zal1 & _kraj3_zal1 & _kod3_zal1 & _miejsc3_zal1 & _waga3_zal1 & _
+            _nip_zal2 & _kraj_zal2 & _kod_zal2 & _miejsc_zal2 & _
+            _nip2_zal2 & _kraj2_zal2 & _kod2_zal2 & _miejsc2_zal2 & _
+            _nip3_zal2 & _kraj3_zal2 & _kod3_zal2 & _miejsc3_zal2 & _
+            _uwagi1 & _uwagi2 & _podjazd & _bk & _waluta & _spz & _tez & _fv_nrd & _status & " order by data desc,cast(nrd as unsigned) desc ;"
+                glowna.myCommand.CommandText = glowna.sql
+                glowna.myReader = glowna.myCommand.ExecuteReader()
+                Do While glowna.myReader.Read
+
+                    Dim _dat As MySql.Data.Types.MySqlDateTime
+                    _dat = glowna.myReader.GetMySqlDateTime("data")
+                    If _dat.IsValidDateTime = True Then
+                        DataGridView1.Rows(_k).Cells(0).Value = Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
+                    End If
+
+                    DataGridView1.Rows(_k).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
+                    DataGridView1.Rows(_k).Cells(2).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
+                    DataGridView1.Rows(_k).Cells(3).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+
+                    _prz = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")))
+                    If IsNumeric(_prz) Then
+                        DataGridView1.Rows(_k).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(_prz), "0.00"))
+                    Else
+                        DataGridView1.Rows(_k).Cells(4).Value = _prz
+                    End If
+                    DataGridView1.Rows(_k).Cells(5).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
+                    DataGridView1.Rows(_k).Cells("Numer").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                    _k = _k + 1
+                Loop
+                glowna.myReader.Close()
+            Else
+                _okno_.Label1.Text = "Brak danych"
+                _okno_.ShowDialog()
+            End If
+
+            DataGridView1_SelectionChanged(sender, e)
+
+        End If
+        ToolStripLabel10.Text = DataGridView1.RowCount
+        tryb = ""
+
+        wylacz()
+
+    End Sub
+
+
+End Class
