@@ -15,10 +15,10 @@ Partial Public Class glowna
 
     Private Sub glowna_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         Dim ss As String
-        If File.Exists("config.ini") Then
+        If File.Exists(Application.StartupPath & "\config.ini") Then
             'plik istnieje
         Else
-            Dim MyFileStream As New FileStream("config.ini", FileMode.Create, FileAccess.Write)
+            Dim MyFileStream As New FileStream(Application.StartupPath & "\config.ini", FileMode.Create, FileAccess.Write)
             Dim MyStreamWriter As New StreamWriter(MyFileStream, System.Text.Encoding.Default)
 
             MyStreamWriter.Write("[Config]" + Chr(13) + Chr(10))
