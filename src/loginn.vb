@@ -151,8 +151,9 @@ Public Class loginn
     Private Sub loginn_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If glowna.zalogowany = True Then Exit Sub
         glowna.conn.Close()
-
-        Application.Exit()
+        ' End, not Application.Exit: under Mono, Exit raises FormClosing here again without end, and
+        ' the main form's loop, not yet started while glowna_Shown runs, would never see it.
+        End
     End Sub
 
 End Class

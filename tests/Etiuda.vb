@@ -8,7 +8,10 @@ Imports WindowsApplication1
 Public Module Etiuda
     Public ReadOnly Port As String = If(Environment.GetEnvironmentVariable("ETIUDA_TEST_PORT"), "3308")
     Public ReadOnly Baza As String = If(Environment.GetEnvironmentVariable("ETIUDA_TEST_DB"), "firma_test")
+    ''' <summary>Beside the program: under the test host, Application.StartupPath is the host's folder.</summary>
     Public ReadOnly Katalog As String = Application.StartupPath
+    ''' <summary>The folder of the built program and its data files.</summary>
+    Public ReadOnly Wyjscie As String = AppDomain.CurrentDomain.BaseDirectory
 
     Friend ReadOnly Property Forms As Global.WindowsApplication1.My.MyProject.MyForms
         Get
@@ -51,12 +54,29 @@ Public Module Etiuda
     ''' Starts the main window on the UI thread (call it inside Ui.Run): the trial message is
     ''' closed and operator 1 logs in with Enter. With nowa, the database starts empty.
     ''' </summary>
-    Public Sub Start(Optional ByVal nowa As Boolean = True)
+    Public Sub Start(Optional ByVal nowa As Boolean = True, Optional ByVal logowanie As Action(Of loginn) = Nothing, Optional ByVal konfig As Boolean = True)
         If nowa Then NowaBaza()
-        Konfiguracja()
+        If konfig Then Konfiguracja()
         Forms.glowna = Nothing
         Ui.Zamknij()
-        Ui.Dialog(Of loginn)(Sub(f) Ui.Key(f.ComboBox1, Keys.Enter))
+        Ui.Dialog(If(logowanie, Sub(f As loginn) Ui.Key(f.ComboBox1, Keys.Enter)))
         Glowna.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The program as its own process (mono WindowsApplication1.exe beside the tests), for what
+    ''' reads the command line or ends the process.
+    ''' </summary>
+    Public Function Proces(ByVal argumenty As String) As Process
+        IO.File.Copy(IO.Path.Combine(Katalog, "config.ini"), IO.Path.Combine(Wyjscie, "config.ini"), True)
+        Return Process.Start(New ProcessStartInfo("mono", "WindowsApplication1.exe " & argumenty) With {.WorkingDirectory = Wyjscie, .UseShellExecute = False})
+    End Function
+
+    ''' <summary>Waits for a window titled tytul, gives it the focus and presses klawisz (xdotool).</summary>
+    Public Sub Klawisz(ByVal tytul As String, ByVal klawisz As String)
+        Dim x = Process.Start(New ProcessStartInfo("bash", "-c ""timeout 60 xdotool search --sync --onlyvisible --name '^" & tytul & "' windowfocus %1 && sleep 0.5 && xdotool key " & klawisz & """") With {.UseShellExecute = False})
+        x.WaitForExit()
+        Assert.Equal(0, x.ExitCode)
+        Threading.Thread.Sleep(1000)
     End Sub
 End Module
