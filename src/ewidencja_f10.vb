@@ -998,6 +998,9 @@ Public Class ewidencja_f10
         End If
 
         ' Moves the caret to the start so the listing is shown from the top.
+        ' Mono's RichTextBox breaks lines only at vbLf; with vbCr the listing is one wrapped line
+        ' on screen and in Lines.
+        RichTextBox1.Text = RichTextBox1.Text.Replace(vbCr, vbLf)
         RichTextBox1.SelectionStart = 0
         RichTextBox1.SelectionLength = 0
 

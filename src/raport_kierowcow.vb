@@ -598,6 +598,9 @@ Public Class raport_kierowcow
         End While
         WindowsApplication1.glowna.myReader.Close()
 
+        ' Mono's RichTextBox breaks lines only at vbLf; with vbCr the listing is one wrapped line
+        ' on screen and in Lines.
+        RichTextBox1.Text = RichTextBox1.Text.Replace(vbCr, vbLf)
         RichTextBox1.SelectionStart = 0
         RichTextBox1.SelectionLength = 0
     End Sub

@@ -111,6 +111,9 @@ Public Class rzodbiorcami_drukowanie
         RichTextBox1.AppendText("______________________________________________________________________________________________________________________________" & Chr(13))
 
         ' The caret is moved to the start so the view opens at the top of the list.
+        ' Mono's RichTextBox breaks lines only at vbLf; with vbCr the listing is one wrapped line
+        ' on screen and in Lines.
+        RichTextBox1.Text = RichTextBox1.Text.Replace(vbCr, vbLf)
         RichTextBox1.SelectionStart = 0
         RichTextBox1.SelectionLength = 0
     End Sub
