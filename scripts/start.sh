@@ -8,5 +8,7 @@ start_db "${ETIUDA_DB_DIR:-$HOME/.local/share/etiuda/mariadb}" 3307 firma0
 start_printer
 start_display
 dotnet build src/WindowsApplication1.vbproj -o build -v q -nologo -clp:NoSummary
+# Kopia bazy runs mysqldump.exe beside the program, as the Windows install ships it.
+ln -sf "$(command -v mysqldump)" build/mysqldump.exe
 cd build
 MONO_IOMAP=all LANG=pl_PL.UTF-8 exec mono WindowsApplication1.exe "$@"

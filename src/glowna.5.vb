@@ -66,7 +66,7 @@ Partial Public Class glowna
             ' Convert.ToString(Nothing) gives "", so unused slots are skipped here.
             If Len(Convert.ToString(nazwa_tabe(y))) = 0 Then
             Else
-                Dim plik_sql As String = Application.StartupPath & "\backup\" & nazwa_tabe(y) & ".sql"
+                Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwa_tabe(y) & ".sql"
                 Dim psi As New System.Diagnostics.ProcessStartInfo(Application.StartupPath & "\mysqldump.exe")
                 psi.Arguments = "-u root " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwa_tabe(y)))
                 psi.UseShellExecute = False
@@ -94,7 +94,7 @@ Partial Public Class glowna
         If IO.File.Exists(Application.StartupPath & "\7za.exe") = True Then
             ' With Wait=True this blocks until 7-Zip finishes, so the archive exists before the
             ' dumps are deleted and copied.
-            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\backup\" & pl_nazwa & ".zip"" " & nadpis & " """, vbHide, True)
+            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip"" " & nadpis & " """, vbHide, True)
 
             Try
                 ' Removes the dumps so only the archive remains before it is offered to the user.
@@ -124,7 +124,7 @@ Partial Public Class glowna
         End If
         ' The local archive is removed whether the user saved or cancelled, so only the user's
         ' copy remains.
-        If File.Exists(Application.StartupPath & "\backup\" & pl_nazwa & ".zip") = True Then File.Delete(Application.StartupPath & "\backup\" & pl_nazwa & ".zip")
+        If File.Exists(Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip") = True Then File.Delete(Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip")
 
     End Function
 

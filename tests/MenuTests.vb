@@ -1,0 +1,78 @@
+Imports WindowsApplication1
+
+Public Class MenuTests
+    <Fact>
+    Public Sub Zmiana_operatora_loguje_drugiego_operatora()
+        Ui.Run(Sub()
+                   Etiuda.Start()
+                   Sql("insert into prawa values (2,'KOWALSKA',md5(''),'','','','','','')")
+                   Ui.Dialog(Of loginn)(Sub(f)
+                                            f.ComboBox1.SelectedIndex = 1
+                                            Ui.Key(f.ComboBox1, Keys.Enter)
+                                        End Sub)
+                   Ui.Handler(Glowna, "ZmianaOperatoraToolStripMenuItem_Click")
+                   Assert.Equal("KOWALSKA", Glowna.ToolStripLabel2.Text)
+                   Assert.Equal("2", Glowna.userid)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Dane_firmy_zapisane_wracaja_a_Esc_nie_zapisuje()
+        Ui.Run(Sub()
+                   Etiuda.Start()
+                   Ui.Dialog(Of edycja_firmy)(Sub(f)
+                                                  f.TextBox1.Text = "TRANS-POL"
+                                                  f.TextBox7.Text = "00-001"
+                                                  f.TextBox23.Text = "PL61 1090"
+                                                  Ui.Key(f.TextBox5, Keys.PageDown)
+                                              End Sub)
+                   Ui.Handler(Glowna, "danefirmyToolStripMenuItem_Click")
+                   Ui.Dialog(Of edycja_firmy)(Sub(f)
+                                                  Assert.Equal("TRANS-POL", f.TextBox1.Text)
+                                                  Assert.Equal("PL61 1090", f.TextBox23.Text)
+                                                  f.TextBox1.Text = "INNA"
+                                                  Ui.Key(f.TextBox1, Keys.Escape)
+                                              End Sub)
+                   Ui.Handler(Glowna, "danefirmyToolStripMenuItem_Click")
+               End Sub)
+        Assert.Equal("TRANS-POL|00-001|PL61 1090|1", Sql("select concat(nodb,'|',kodb,'|',nrbo4,'|',count(*)) from firma"))
+    End Sub
+
+    <Fact>
+    Public Sub Kopia_bazy_zrzuca_kazda_tabele_do_BACKUP()
+        Dim dump = IO.Path.Combine(Katalog, "mysqldump.exe")
+        IO.File.Delete(dump)
+        Process.Start("ln", "-s /usr/bin/mysqldump """ & dump & """").WaitForExit()
+        Ui.Run(Sub()
+                   Etiuda.Start()
+                   Sql("insert into zt (nrd,nodb) values ('5','KOPIA TESTOWA')")
+                   Ui.Zamknij()
+                   Ui.Handler(Glowna, "KopiaBazyToolStripMenuItem_Click")
+                   Assert.Equal("_okno_: Gotowe", Ui.Okna.Last)
+               End Sub)
+        Dim pliki = IO.Directory.GetFiles(IO.Path.Combine(Katalog, "BACKUP")).Select(Function(x) IO.Path.GetFileName(x)).OrderBy(Function(x) x)
+        Assert.Equal({"firma.sql", "flota.sql", "kierowcy.sql", "pojazd1.sql", "pojazd2.sql", "prawa.sql", "zl.sql", "zo.sql", "zt.sql"}, pliki)
+        Assert.Contains("KOPIA TESTOWA", IO.File.ReadAllText(IO.Path.Combine(Katalog, "BACKUP", "zt.sql")))
+    End Sub
+
+    <Fact>
+    Public Sub Parametry_operatora_z_paska_stanu_zapisane_wracaja()
+        Ui.Run(Sub()
+                   Etiuda.Start()
+                   Ui.Dialog(Of login_param)(Sub(f)
+                                                 Assert.Equal("1  ADMINISTRATOR", f.Text)
+                                                 f.TextBox1.Text = "biuro@trans.example"
+                                                 f.TextBox2.Text = "555100200"
+                                                 f.TextBox3.Text = "555100201"
+                                                 Ui.Key(f.TextBox1, Keys.PageDown)
+                                             End Sub)
+                   Ui.Handler(Glowna, "ToolStripLabel2_Click")
+                   Ui.Dialog(Of login_param)(Sub(f)
+                                                 Assert.Equal("555100201", f.TextBox3.Text)
+                                                 Ui.Key(f.TextBox1, Keys.Escape)
+                                             End Sub)
+                   Ui.Handler(Glowna, "ToolStripLabel2_Click")
+               End Sub)
+        Assert.Equal("biuro@trans.example|555100200|555100201", Sql("select concat(email,'|',telefon,'|',fax) from prawa where id=1"))
+    End Sub
+End Class
