@@ -58,6 +58,7 @@ Partial Public Class form3
         TextBox3.Text = Format(Now, "dd.MM.yyyy")
         TextBox53.Text = "0,00"
 
+        ComboBox1.Items.Clear()
         ComboBox1.Items.Add("P")
         ComboBox1.Items.Add("G")
         ComboBox1.Items.Add("B")

@@ -124,11 +124,11 @@ Partial Public Class form3
     Private Sub TextBox48_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox48.KeyDown
         If e.KeyData = (Keys.Enter) Or e.KeyData = (Keys.Tab) Or e.KeyData = (Keys.Down) Then
             If Len(TextBox48.Text) > 0 And Len(TextBox49.Text) = 0 Then
-                TextBox49.Text = glowna.kody_krajow(TextBox48.Text)
+                TextBox49.Text = glowna.kody_pocztowe(TextBox48.Text)
                 With TextBox49
                     ' The code is concatenated into the SQL text, so it and the TextBox46 value
                     ' are passed through MySqlHelper.EscapeString first; the unescaped TextBox48
-                    ' text is used only for the kody_krajow call above.
+                    ' text is used only for the kody_pocztowe call above.
                     Dim kraj As String = MySqlHelper.EscapeString(TextBox48.Text)
 
                     ' A fallback chain: each query below runs only while TextBox49 is still empty,

@@ -55,9 +55,15 @@ Public Module Etiuda
     ''' closed and operator 1 logs in with Enter. With nowa, the database starts empty.
     ''' </summary>
     Public Sub Start(Optional ByVal nowa As Boolean = True, Optional ByVal logowanie As Action(Of loginn) = Nothing, Optional ByVal konfig As Boolean = True)
+        ' Every default form instance starts anew, as in a new process.
+        For Each forma In Forms.GetType().GetProperties()
+            forma.SetValue(Forms, Nothing)
+        Next
         If nowa Then NowaBaza()
         If konfig Then Konfiguracja()
-        Forms.glowna = Nothing
+        For Each plik In {"kody_krajow.txt", "kody_pocztowe.txt"}
+            IO.File.Copy(IO.Path.Combine(Wyjscie, plik), IO.Path.Combine(Katalog, plik), True)
+        Next
         Ui.Zamknij()
         Ui.Dialog(If(logowanie, Sub(f As loginn) Ui.Key(f.ComboBox1, Keys.Enter)))
         Glowna.Show()

@@ -46,6 +46,14 @@ Public Class RaportyTests
         Assert.Contains("TRANS SP. Z O.O.", pdf)
         Assert.Contains("ALFA", pdf)
     End Sub
+    ''' <summary>The next window is form3, opened from the main window: klawisz on its grid opens the report, then Esc closes it.</summary>
+    Private Shared Sub Z_ewidencji(ByVal klawisz As Keys)
+        Ui.Dialog(Of form3)(Sub(f3)
+                                Ui.Key(f3.DataGridView1, klawisz)
+                                Ui.Key(f3.DataGridView1, Keys.Escape)
+                            End Sub)
+    End Sub
+
     Private Shared Sub Zlecenia()
         Sql("insert into zt (nrd,data,data2,kierowca,nr_rej1,nr_rej2,nodb,nip_kraj_zal1,kraj_zal1,miejscowosc_zal1,nip_kraj_zal2,kraj_zal2,miejscowosc_zal2,fracht,x) values " &
             "('1',curdate(),curdate(),'KOWALSKI','WA111','WB222','ALFA','PL','POLSKA','KRAKOW','D','NIEMCY','BERLIN',1500,'X')," &
@@ -60,6 +68,7 @@ Public Class RaportyTests
                              Ui.Run(Sub()
                                         Etiuda.Start()
                                         Zlecenia()
+                                        Z_ewidencji(Keys.F10)
                                         Ui.Dialog(Of ewidencja_f10)(Sub(f)
                                                                        f.ComboBox3.Text = "KOWAL"
                                                                        f.TextBox7.Text = "D"
@@ -70,7 +79,7 @@ Public Class RaportyTests
                                                                        Ui.Key(f.RichTextBox1, Keys.F5)
                                                                        Ui.Key(f.RichTextBox1, Keys.Escape)
                                                                    End Sub)
-                                        Forms.ewidencja_f10.ShowDialog()
+                                        Ui.Handler(Glowna, "Button2_Click")
                                     End Sub)
                          End Sub)
         Assert.Contains("KOWALSKI   WA111 WB222", tekst)
@@ -90,13 +99,14 @@ Public Class RaportyTests
         Ui.Run(Sub()
                    Etiuda.Start()
                    Zlecenia()
+                   Z_ewidencji(Keys.F10)
                    Ui.Dialog(Of ewidencja_f10)(Sub(f)
                                                   f.TextBox2.Text = "XX999"
                                                   f.Button1.PerformClick()
                                                   tekst = f.RichTextBox1.Text
                                                   Ui.Key(f.RichTextBox1, Keys.Escape)
                                               End Sub)
-                   Forms.ewidencja_f10.ShowDialog()
+                   Ui.Handler(Glowna, "Button2_Click")
                End Sub)
         Assert.Contains("Ewidencja transportu", tekst)
         Assert.DoesNotContain("Lp ", tekst)
@@ -112,6 +122,7 @@ Public Class RaportyTests
                                             "('1','2025-03-10','2025-03-12','KOWALSKI','WA111','WB222','ALFA','KRAKOW',1500)," &
                                             "('2','2025-04-02','2025-04-03','KOWALSKI','WA111','','ALFA','GDANSK',800)," &
                                             "('3','2025-04-05','2025-04-06','NOWAK','WA333','','BETA','OPOLE',700)")
+                                        Z_ewidencji(Keys.F11)
                                         Ui.Dialog(Of raport_kierowcow)(Sub(f)
                                                                           f.ComboBox3.Text = "KOWALSKI"
                                                                           f.TextBox8.Text = "01.01.2025"
@@ -122,7 +133,7 @@ Public Class RaportyTests
                                                                           Ui.Key(f.RichTextBox1, Keys.F5)
                                                                           Ui.Key(f.RichTextBox1, Keys.Escape)
                                                                       End Sub)
-                                        Forms.raport_kierowcow.ShowDialog()
+                                        Ui.Handler(Glowna, "Button2_Click")
                                     End Sub)
                          End Sub)
         Dim marzec = tekst.IndexOf("MARZEC"), kwiecien = tekst.IndexOf("KWIECIEŃ")
