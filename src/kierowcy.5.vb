@@ -91,6 +91,7 @@ Partial Public Class kierowcy
             glowna.myCommand.Parameters.AddWithValue("@status", TextBox37.Text)
             glowna.myCommand.ExecuteScalar()
             glowna.myCommand.Parameters.Clear()
+            DataGridView2.Rows.Item(DataGridView2.CurrentRow.Index).Cells("lp2").Value = nr
         End If
         ' Writes the saved values back into the selected grid row, so cells 0 to 6 must stay in
         ' the same order as TextBox31 to TextBox37. This needs a current row in DataGridView2.
@@ -164,6 +165,7 @@ Partial Public Class kierowcy
             glowna.myCommand.Parameters.AddWithValue("@status", TextBox46.Text)
             glowna.myCommand.ExecuteScalar()
             glowna.myCommand.Parameters.Clear()
+            DataGridView3.Rows.Item(DataGridView3.CurrentRow.Index).Cells("lp3").Value = nr
 
         End If
         ' Cells 0 to 5 of the selected DataGridView3 row must follow the order TextBox41 to

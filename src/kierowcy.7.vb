@@ -359,6 +359,9 @@ Partial Public Class kierowcy
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
                 End If
+                ' Mono's RichTextBox breaks lines only at vbLf; with vbCr the list is one wrapped line
+                ' on screen and in Lines.
+                RichTextBox1.Text = RichTextBox1.Text.Replace(vbCr, vbLf)
             End If
         End If
     End Sub

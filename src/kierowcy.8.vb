@@ -7,6 +7,11 @@ Partial Public Class kierowcy
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Vertical position on the current printed page.
+    ''' </summary>
+    Private yPosition As Single = 0
+
+    ''' <summary>
     ''' Print-page handler. The class field lp carries the next line to print across pages, so it
     ''' must hold the first line's index before printing starts. yPosition restarts at the top on
     ''' every page.
@@ -118,6 +123,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from flota ;"
         glowna.myCommand.CommandText = glowna.sql
         Me.DataGridView4.RowCount = CInt(glowna.myCommand.ExecuteScalar())
+        f = Me.DataGridView4.RowCount
         Dim Row As Integer
 
         If Me.DataGridView4.RowCount > 0 Then
@@ -144,6 +150,7 @@ niezlicz_pustych_kupon:
         glowna.myCommand.CommandText = glowna.sql
         ' Setting RowCount to the same value keeps the existing rows and their old cell values.
         Me.DataGridView1.RowCount = CInt(glowna.myCommand.ExecuteScalar())
+        k = Me.DataGridView1.RowCount
         Dim Row As Integer
         Dim myDateTime As MySqlDateTime
         If Me.DataGridView1.RowCount > 0 Then
@@ -190,6 +197,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from pojazd1;"
         glowna.myCommand.CommandText = glowna.sql
         DataGridView2.RowCount = CInt(glowna.myCommand.ExecuteScalar())
+        m = DataGridView2.RowCount
         If DataGridView2.RowCount > 0 Then
             glowna.sql = "select * from pojazd1 order by nr_rej1;"
             glowna.myCommand.CommandText = glowna.sql
@@ -216,6 +224,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from pojazd2;"
         glowna.myCommand.CommandText = glowna.sql
         DataGridView3.RowCount = CInt(glowna.myCommand.ExecuteScalar())
+        n = DataGridView3.RowCount
         If DataGridView3.RowCount > 0 Then
             glowna.sql = "select * from pojazd2 order by nr_rej2;"
             glowna.myCommand.CommandText = glowna.sql

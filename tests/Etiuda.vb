@@ -55,8 +55,9 @@ Public Module Etiuda
     ''' closed and operator 1 logs in with Enter. With nowa, the database starts empty.
     ''' </summary>
     Public Sub Start(Optional ByVal nowa As Boolean = True, Optional ByVal logowanie As Action(Of loginn) = Nothing, Optional ByVal konfig As Boolean = True)
-        ' Every default form instance starts anew, as in a new process.
-        For Each forma In Forms.GetType().GetProperties()
+        ' Every default form instance starts anew, as in a new process; glowna goes last, as the
+        ' others may still query through its connection while they are disposed.
+        For Each forma In Forms.GetType().GetProperties().OrderBy(Function(p) p.Name = "glowna")
             forma.SetValue(Forms, Nothing)
         Next
         If nowa Then NowaBaza()
