@@ -98,7 +98,7 @@ Partial Public Class Form1_stara
             e.SuppressKeyPress = True
         End If
         If (e.KeyData = Keys.Up) Then
-            TextBox15.Focus()
+            TextBox16.Focus()
             e.SuppressKeyPress = True
         End If
         If (e.KeyData = Keys.Escape) Then

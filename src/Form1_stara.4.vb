@@ -171,7 +171,7 @@ Partial Class Form1_stara
              + "','" + glowna.format_utf(TextBox29.Text) + "','" + glowna.format_utf(TextBox30.Text) + "','" + glowna.format_utf(TextBox30A.Text) _
              + "','" + glowna.format_utf(TextBox30B.Text) + "','" + glowna.format_utf(TextBox31.Text) + "','" + glowna.format_utf(TextBox32.Text) _
               + "','" + glowna.format_utf(TextBox33.Text) + "','" + glowna.format_utf(TextBox34.Text) + "','" + glowna.format_liczby(TextBox35.Text) _
-             + "','" + glowna.format_utf(TextBox36.Text) + "','" + MySqlHelper.EscapeString(Convert.ToString(ComboBox1.SelectedItem)) + "','" + MySqlHelper.EscapeString(czek2) + "','','','','');"
+             + "','" + glowna.format_utf(TextBox36.Text) + "','" + MySqlHelper.EscapeString(Convert.ToString(ComboBox1.SelectedItem)) + "','" + MySqlHelper.EscapeString(czek2) + "','','','');"
             glowna.myCommand.CommandText = glowna.sql
 
             glowna.myCommand.ExecuteScalar()

@@ -353,7 +353,7 @@ Partial Public Class Form1_stara
     Private Sub TextBox11_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox11.KeyDown
         If e.KeyData = Keys.Enter Or e.KeyData = Keys.Tab Or e.KeyData = Keys.Down Then TextBox12.Focus() : e.SuppressKeyPress = True
         If e.KeyData = Keys.PageDown Then Button1_Click(sender, e) : e.SuppressKeyPress = True
-        If e.KeyData = Keys.Up Then TextBox13.Focus() : e.SuppressKeyPress = True
+        If e.KeyData = Keys.Up Then TextBox7.Focus() : e.SuppressKeyPress = True
         If e.KeyData = Keys.Escape Then
             If tryb = "dopisanie" Then
                 DataGridView1.Rows.Remove(DataGridView1.Rows(DataGridView1.CurrentRow.Index))
