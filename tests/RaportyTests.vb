@@ -4,7 +4,7 @@ Public Class RaportyTests
     Private Shared ReadOnly KatalogPdf As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
 
     ''' <summary>Text of the PDF that the print job adds to CUPS-PDF's folder.</summary>
-    Private Shared Function Wydruk(ByVal druk As Action) As String
+    Friend Shared Function Wydruk(ByVal druk As Action) As String
         IO.Directory.CreateDirectory(KatalogPdf)
         Dim start = DateTime.Now.AddSeconds(-1)
         druk()
