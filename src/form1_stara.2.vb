@@ -13,7 +13,7 @@ Partial Public Class Form1_stara
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
         Dim a As Short
 
-        If DataGridView1.RowCount > 0 Then
+        If DataGridView1.CurrentRow IsNot Nothing Then
             ' The document prefix is always "ZL". Only the number and the other fields come from
             ' the selected row.
             TextBox1.Text = "ZL"

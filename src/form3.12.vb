@@ -6,7 +6,7 @@ Partial Public Class form3
     ''' An empty grid clears the fields instead. Either way the fields end locked.
     ''' </summary>
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
-        If DataGridView1.RowCount > 0 Then
+        If DataGridView1.CurrentRow IsNot Nothing Then
             TextBox1.Text = "ZT"
             TextBox2.Text = Convert.ToString(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells("Numer").Value)
             TextBox3.Text = Convert.ToString(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value)

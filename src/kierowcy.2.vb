@@ -10,7 +10,7 @@ Partial Public Class kierowcy
     ''' </summary>
     Private Sub DataGridView2_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView2.SelectionChanged
         wylacz()
-        If DataGridView2.RowCount > 0 Then
+        If DataGridView2.CurrentRow IsNot Nothing Then
             ' The text boxes follow the grid's column order. Cells(0) is the plate that the Alt+F4
             ' handler uses as the key.
             TextBox31.Text = DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value
@@ -28,7 +28,7 @@ Partial Public Class kierowcy
 #Region "DataGridView3SelectionChanged"
     Private Sub DataGridView3_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView3.SelectionChanged
         wylacz()
-        If DataGridView3.RowCount > 0 Then
+        If DataGridView3.CurrentRow IsNot Nothing Then
             TextBox41.Text = DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value
             TextBox42.Text = DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(1).Value
             TextBox43.Text = DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(2).Value

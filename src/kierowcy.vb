@@ -160,12 +160,12 @@ Partial Public Class kierowcy
 
     Private Sub DataGridView4_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridView4.SelectionChanged
 
-        ' This runs before the RowCount check, so the previous crew's values are gone even when
+        ' This runs before the current-row check, so the previous crew's values are gone even when
         ' the grid is empty.
         wylacz()
         czysc()
 
-        If DataGridView4.RowCount > 0 Then
+        If DataGridView4.CurrentRow IsNot Nothing Then
 
             ' Cells 0, 1 and 2 hold the surname, the first registration number and the second
             ' registration number. The same cells are the lookup keys below.
@@ -251,7 +251,7 @@ Partial Public Class kierowcy
 
         czysc()
 
-        If DataGridView1.RowCount > 0 Then
+        If DataGridView1.CurrentRow IsNot Nothing Then
 
             ' This grid fills its boxes straight from its own cells without a database query.
             ' Cells read by name need grid columns of exactly those names.

@@ -75,4 +75,40 @@ Public Class MenuTests
                End Sub)
         Assert.Equal("biuro@trans.example|555100200|555100201", Sql("select concat(email,'|',telefon,'|',fax) from prawa where id=1"))
     End Sub
+    ''' <summary>Under Mono a screen shown again gets its grids' handles made anew while they still hold the rows.</summary>
+    <Fact>
+    Public Sub Ewidencja_zlecenia_i_flota_otwarte_ponownie_pokazuja_wiersze()
+        Ui.Run(Sub()
+                   Etiuda.Start()
+                   Sql("insert into zt (rd,nrd,data,data2,kierowca,fracht,x) values ('ZT','1','2026-01-05','2026-01-05','NOWAK',700,''),('ZT','2','2026-01-10','2026-01-10','KOWALSKI',900,'')")
+                   Sql("insert into zl (rd,nrd,data,kierowca,nodb,modb,data_zal,data_roz,fracht,x) values ('ZL','1','2026-01-05','NOWAK','ALFA','OPOLE','2026-01-05','2026-01-05',700,''),('ZL','2','2026-01-10','KOWALSKI','BETA','LODZ','2026-01-10','2026-01-10',900,'')")
+                   Sql("insert into flota values (1,'KOWALSKI','WA111','WB222'),(2,'NOWAK','WA333','WB444')")
+                   For i = 1 To 3
+                       Ui.Dialog(Of form3)(Sub(f)
+                                               Assert.Equal("KOWALSKI", f.ComboBox3.Text)
+                                               Ui.Key(f.DataGridView1, Keys.F5)
+                                               Ui.Key(f.ComboBox3, Keys.Escape)
+                                               Assert.Equal(2, f.DataGridView1.RowCount)
+                                               Ui.Key(f.DataGridView1, Keys.Escape)
+                                           End Sub)
+                       Ui.Handler(Glowna, "Button2_Click")
+                       Ui.Dialog(Of Form1_stara)(Sub(f)
+                                                     Assert.Equal("NOWAK", f.TextBox5.Text)
+                                                     Ui.Key(f.DataGridView1, Keys.F5)
+                                                     Ui.Key(f.TextBox5, Keys.Escape)
+                                                     Assert.Equal(2, f.DataGridView1.RowCount)
+                                                     Ui.Key(f.DataGridView1, Keys.Escape)
+                                                 End Sub)
+                       Ui.Handler(Glowna, "Button4_Click")
+                       Ui.Dialog(Of kierowcy)(Sub(f)
+                                                  Assert.Equal("WA111", f.TextBox62.Text)
+                                                  Ui.Key(f.DataGridView4, Keys.F5)
+                                                  Ui.Key(f.ComboBox61, Keys.Escape)
+                                                  Assert.Equal(2, f.DataGridView4.RowCount)
+                                                  Ui.Key(f.DataGridView4, Keys.Escape)
+                                              End Sub)
+                       Ui.Handler(Glowna, "Button5_Click")
+                   Next
+               End Sub)
+    End Sub
 End Class
