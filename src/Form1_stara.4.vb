@@ -189,6 +189,7 @@ Partial Class Form1_stara
         End If
         tryb = ""
         wylacz()
+        DataGridView1.Focus()
     End Sub
 
     Private Sub DataGridView1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick

@@ -427,6 +427,7 @@ Partial Public Class form3
         tryb = ""
 
         wylacz()
+        DataGridView1.Focus()
 
     End Sub
 

@@ -57,6 +57,7 @@ Public Class EwidencjaTests
                       f.TextBox53.Text = "2100,50"
                       Ui.Key(f.TextBox53, Keys.PageDown)
                       Assert.Equal(4, f.DataGridView1.RowCount)
+                      Assert.True(f.DataGridView1.Focused)
                   End Sub)
         Assert.Equal("ZT|" & Format(Now, "yyyy-MM-dd") & "|WISNIEWSKI|WE555|WF666|K1|ALFA|ALFA SP. Z O.O.|PL LODZ|NL VENLO|2100.50",
                      Sql("select concat_ws('|',rd,data,kierowca,nr_rej1,nr_rej2,odb,nodb,nodb1,concat(nip_kraj_zal1,' ',miejscowosc_zal1),concat(nip_kraj_zal2,' ',miejscowosc_zal2),fracht) from zt where nrd='5'"))
@@ -99,6 +100,7 @@ Public Class EwidencjaTests
                       f.ComboBox3.Text = "NOWAK"
                       Ui.Key(f.TextBox3, Keys.PageDown)
                       Assert.Equal({"3", "1"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Numer").Value))
+                      Assert.True(f.DataGridView1.Focused)
                       Ui.Key(f.DataGridView1, Keys.F7)
                       f.TextBox24.Text = "NIGDZIE"
                       Ui.Zamknij()
@@ -107,18 +109,23 @@ Public Class EwidencjaTests
         Assert.Equal("_okno_: Brak danych", Ui.Okna.Last)
     End Sub
 
+    ''' <summary>Space as a real key: Mono's grid opens no cell editor on the Data cell, which F8 then reads.</summary>
     <Fact>
-    Public Sub Spacja_zamyka_i_otwiera_zlecenie_po_pytaniu()
+    Public Sub Spacja_zamyka_i_otwiera_zlecenie_po_pytaniu_a_F8_je_kasuje()
         Ewidencja(Sub(f)
                       Ui.Dialog(Of _oknotn_)(Sub(o) Ui.Key(o, Keys.T))
-                      Ui.Key(f.DataGridView1, Keys.Space)
+                      Ui.KeyMessage(f.DataGridView1, Keys.Space)
+                      Assert.False(f.DataGridView1.IsCurrentCellInEditMode)
                       Assert.Equal("X", f.DataGridView1.Rows(0).Cells(5).Value)
                       Assert.Equal("X", Sql("select x from zt where nrd='4'"))
                       Ui.Dialog(Of _oknotn_)(Sub(o) Ui.Key(o, Keys.T))
-                      Ui.Key(f.DataGridView1, Keys.Space)
+                      Ui.KeyMessage(f.DataGridView1, Keys.Space)
+                      Assert.Equal("", Sql("select x from zt where nrd='4'"))
+                      Ui.Dialog(Of _oknotn_)(Sub(o) Ui.Key(o, Keys.T))
+                      Ui.Key(f.DataGridView1, Keys.F8)
                   End Sub)
-        Assert.Equal("", Sql("select x from zt where nrd='4'"))
-        Assert.Equal("_oknotn_: Czy chcesz anulować?", Ui.Okna.Last)
+        Assert.Contains("_oknotn_: Czy chcesz anulować?", Ui.Okna)
+        Assert.Equal("1,3", Sql("select group_concat(nrd order by nrd) from zt"))
     End Sub
 
     <Fact>

@@ -91,10 +91,12 @@ Public Class FlotaTests
                   Ui.Key(f.DataGridView4, Keys.F4)
                   f.TextBox63.Text = "WB666"
                   Ui.Key(f.TextBox63, Keys.PageDown)
+                  Assert.True(f.DataGridView4.Focused)
                   f.TabControl1.SelectedIndex = 1
                   Ui.Key(f.DataGridView1, Keys.F4)
                   f.TextBox6.Text = "700800900"
                   Ui.Key(f.TextBox6, Keys.PageDown)
+                  Assert.True(f.DataGridView1.Focused)
                   f.TabControl1.SelectedIndex = 2
                   Ui.Key(f.DataGridView2, Keys.F4)
                   f.TextBox32.Text = "VIN1X"

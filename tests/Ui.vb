@@ -85,6 +85,11 @@ Public Module Ui
         Return e
     End Function
 
+    ''' <summary>Hands a key to a control as a WM_KEYDOWN message, so that the control's own key handling runs after KeyDown.</summary>
+    Public Sub KeyMessage(ByVal c As Control, ByVal k As Keys)
+        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, &H100, New IntPtr(k), New IntPtr(1))})
+    End Sub
+
     ''' <summary>Calls an event handler of a form, as its control's event does.</summary>
     Public Sub Handler(ByVal f As Object, ByVal nazwa As String)
         f.GetType().GetMethod(nazwa, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})

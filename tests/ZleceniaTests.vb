@@ -64,6 +64,7 @@ Public Class ZleceniaTests
                      Ui.Key(f.TextBox37, Keys.PageDown)
                      Assert.Equal({"9", "10", "11"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
                      Assert.False(f.TextBox5.Enabled)
+                     Assert.True(f.DataGridView1.Focused)
                  End Sub)
         Assert.Equal("ZL|" & Format(Now, "yyyy-MM-dd") & "|WISNIEWSKI|GAMMA|LODZ|OPOLE|WIEDEN|WEGIEL|2100.50|EUR|P|0",
                      Sql("select concat_ws('|',rd,data,kierowca,nodb,modb,miejscowosc_zal1,miejscowosc_zal2,rodzaj1,fracht,waluta,spz,tez) from zl where nrd='11'"))
