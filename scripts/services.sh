@@ -10,9 +10,10 @@ start_db() {
       mkdir -p "$dir"
       mariadb-install-db --no-defaults --datadir="$dir" --user=root --auth-root-authentication-method=normal >/dev/null
     fi
+    rm -f "$dir/sock"  # a server killed without shutdown leaves its socket behind
     mariadbd --no-defaults --datadir="$dir" --socket="$dir/sock" --port="$port" --bind-address=127.0.0.1 \
       --user=root --sql-mode=NO_ENGINE_SUBSTITUTION --pid-file="$dir/pid" >"$dir/log" 2>&1 &
-    for _ in $(seq 60); do [ -S "$dir/sock" ] && break; sleep 0.5; done
+    for _ in $(seq 240); do [ -S "$dir/sock" ] && break; sleep 0.5; done
     mariadb --no-defaults -S "$dir/sock" -uroot -e "ALTER USER 'root'@'localhost' IDENTIFIED BY 'DB_PASSWORD'; ALTER USER 'root'@'127.0.0.1' IDENTIFIED BY 'DB_PASSWORD';" 2>/dev/null || true
   fi
   mariadb --protocol=tcp -h127.0.0.1 -P"$port" -uroot -pDB_PASSWORD -e "CREATE DATABASE IF NOT EXISTS \`$db\`;"
