@@ -187,11 +187,18 @@ Partial Public Class kierowcy
                 ' show as blank.
                 TextBox64.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("dowod")))
                 TextBox65.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("paszport")))
-                TextBox66.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("badania")))
+                ' A zero date (an empty date is saved as 0000-00-00) cannot be converted; its box stays blank.
+                Try
+                    TextBox66.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("badania")))
+                Catch ex As Exception
+                End Try
                 TextBox67.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("telefon")))
 
                 TextBox68.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uprawnienia")))
-                TextBox69.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uprawnienia_data")))
+                Try
+                    TextBox69.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uprawnienia_data")))
+                Catch ex As Exception
+                End Try
 
             Loop
             ' The reader is closed before the next ExecuteReader, because MySql.Data allows only

@@ -86,6 +86,22 @@ Public Class FlotaTests
     End Sub
 
     <Fact>
+    Public Sub Kierowca_zapisany_bez_dat_pokazuje_sie_w_zestawie()
+        Flota(Sub(f)
+                  f.TabControl1.SelectedIndex = 1
+                  f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                  Ui.Key(f.DataGridView1, Keys.F4)
+                  f.TextBox5A.Text = ""
+                  f.TextBox8A.Text = ""
+                  Ui.Key(f.TextBox5A, Keys.PageDown)
+                  f.TabControl1.SelectedIndex = 0
+                  f.DataGridView4.CurrentCell = f.DataGridView4.Rows(1).Cells(0)
+                  Assert.Equal("NOWAK|DEF456||", String.Join("|", f.ComboBox61.Text, f.TextBox64.Text, f.TextBox66.Text, f.TextBox69.Text))
+              End Sub)
+        Assert.Equal("0000-00-00 0000-00-00", Sql("select concat_ws(' ',badania,uprawnienia_data) from kierowcy where nazwisko='NOWAK'"))
+    End Sub
+
+    <Fact>
     Public Sub Edycja_na_kazdej_zakladce_zapisuje_zmiany()
         Flota(Sub(f)
                   Ui.Key(f.DataGridView4, Keys.F4)
