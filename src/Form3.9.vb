@@ -22,6 +22,7 @@ Partial Public Class form3
     End Sub
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         wlacz()
         TextBox3.Select()
         TextBox3.SelectionStart = 0
@@ -79,6 +80,7 @@ Partial Public Class form3
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         _oknotn_.tn = "N"
         _oknotn_.Label1.Text = "Czy chcesz wykasować zlecenie ZT-" & TextBox2.Text
         _oknotn_.ShowDialog()

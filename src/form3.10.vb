@@ -296,6 +296,10 @@ Partial Public Class form3
         e.HasMorePages = False
 
         e.Graphics.ResetTransform()
+        For Each czcionka As System.Drawing.Font In {czcionka8D, czcionka8, czcionka7_50, czcionka8_00, czcionka8_50, czcionka9_00, czcionka10_00, czcionka11_00, czcionka12_00,
+                czcionka8D_pogr, czcionka8_00_pogr, czcionka8_50_pogr, czcionka9_00_pogr, czcionka10_00_pogr, czcionka11_00_pogr, czcionka12_00_pogr, czcionka10_00_pogrpodkr}
+            czcionka.Dispose()
+        Next
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
@@ -361,7 +365,7 @@ Partial Public Class form3
                     ' On the last character, anything past two decimals is dropped: "12,345" has
                     ' the comma at 3 and length 6 > 5, giving "12,34".
                     If i = Len(.Text) And Len(.Text) > poz + 2 And poz > 0 Then
-                        .Text = Mid(.Text, 1, i - 1)
+                        .Text = Mid(.Text, 1, poz + 2)
                         .SelectionStart = .Text.Length
                     End If
                 Else

@@ -37,6 +37,7 @@ Partial Public Class form3
     End Sub
 
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' Cell 5 holds "X" for a closed order. The click toggles between "X" and empty, but only
         ' when the dialog leaves taknie as "T".
         If DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value = "X" Then
@@ -394,7 +395,7 @@ Partial Public Class form3
         ile = glowna.myCommand.ExecuteScalar()
         If ile > 0 Then
             ' The grid is sized from a separate COUNT(*) before the rows are read, and each row is
-            ' then filled by index i.
+            ' then filled by index i; rows saved by another user in between wait for the next refresh.
             DataGridView1.RowCount = ile
             ToolStripLabel10.Text = ile
             Dim i As Long
@@ -404,7 +405,7 @@ Partial Public Class form3
             glowna.sql = "select * from zt order by data desc,cast(nrd as unsigned) desc;"
             glowna.myCommand.CommandText = glowna.sql
             glowna.myReader = glowna.myCommand.ExecuteReader()
-            While glowna.myReader.Read()
+            While i < ile AndAlso glowna.myReader.Read()
                 Dim dt As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
                 ' Zero or invalid dates leave cell 0 empty, because GetDateTime cannot convert
                 ' them.

@@ -110,7 +110,7 @@ Partial Public Class form3
                 Dim r0, r1, r2, r3 As Integer
                 glowna.sql = "select nr_rej1 from flota where nazwisko ='" & glowna.format_utf(ComboBox3.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox6.Text = (glowna.myCommand.ExecuteScalar)
+                TextBox6.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                 If Len(TextBox6.Text) > 0 Then
                     glowna.sql = "select waznosc_oc from pojazd1 where nr_rej1 ='" & glowna.format_utf(TextBox6.Text) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
@@ -147,7 +147,7 @@ Partial Public Class form3
 
                 glowna.sql = "select nr_rej2 from flota where nazwisko ='" & glowna.format_utf(ComboBox3.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox7.Text = (glowna.myCommand.ExecuteScalar)
+                TextBox7.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                 If Len(TextBox7.Text) > 0 Then
                     glowna.sql = "select waznosc_oc2 from pojazd2 where nr_rej2 ='" & glowna.format_utf(TextBox7.Text) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
@@ -286,43 +286,43 @@ Partial Public Class form3
             If Len(ComboBox2.Text) > 0 Then
                 glowna.sql = "select odb from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox11.Text = glowna.myCommand.ExecuteScalar
+                TextBox11.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
 
                 glowna.sql = "select nodb1 from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox12.Text = glowna.myCommand.ExecuteScalar
+                TextBox12.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
                 glowna.sql = "select uodb from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox13.Text = glowna.myCommand.ExecuteScalar
+                TextBox13.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
                 glowna.sql = "select kodb from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox14.Text = glowna.myCommand.ExecuteScalar
+                TextBox14.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
                 glowna.sql = "select modb from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox15.Text = glowna.myCommand.ExecuteScalar
+                TextBox15.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
 
                 glowna.sql = "select nip_kraj from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox16.Text = glowna.myCommand.ExecuteScalar
+                TextBox16.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
                 glowna.sql = "select regon from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                TextBox17.Text = glowna.myCommand.ExecuteScalar
+                TextBox17.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
 
                 glowna.sql = "select spz from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                 glowna.myCommand.CommandText = glowna.sql
-                ComboBox1.Text = glowna.myCommand.ExecuteScalar
+                ComboBox1.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
                 If Not tryb = "szukanie" Then
                     glowna.sql = "select tez from zo where nodb ='" & glowna.format_utf(ComboBox2.Text) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
-                    TextBox57.Text = glowna.myCommand.ExecuteScalar
+                    TextBox57.Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                 End If
             Else
 

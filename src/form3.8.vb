@@ -3,7 +3,7 @@ Imports MySql.Data.Types
 Partial Public Class form3
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.KeyDown
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         CheckBox1.Checked = False
         CheckBox2.Checked = False
         CheckBox3.Checked = False
@@ -11,13 +11,13 @@ Partial Public Class form3
         CheckBox4.Checked = False
         waga_box.Text = "0"
         If IsNumeric(TextBox25.Text) Then
-            waga_box.Text = System.Convert.ToString(System.Convert.ToInt32(waga_box.Text) + System.Convert.ToInt32(TextBox25.Text))
+            waga_box.Text = System.Convert.ToString(System.Convert.ToDouble(waga_box.Text) + System.Convert.ToDouble(TextBox25.Text))
         End If
         If IsNumeric(TextBox35.Text) Then
-            waga_box.Text = System.Convert.ToString(System.Convert.ToInt32(waga_box.Text) + System.Convert.ToInt32(TextBox35.Text))
+            waga_box.Text = System.Convert.ToString(System.Convert.ToDouble(waga_box.Text) + System.Convert.ToDouble(TextBox35.Text))
         End If
         If IsNumeric(TextBox45.Text) Then
-            waga_box.Text = System.Convert.ToString(System.Convert.ToInt32(waga_box.Text) + System.Convert.ToInt32(TextBox45.Text))
+            waga_box.Text = System.Convert.ToString(System.Convert.ToDouble(waga_box.Text) + System.Convert.ToDouble(TextBox45.Text))
         End If
         If tryb = "edycja" Then
 
@@ -103,7 +103,7 @@ Partial Public Class form3
             "', kodb='" + glowna.format_utf(TextBox14.Text) & _
             "', modb='" + glowna.format_utf(TextBox15.Text) & _
             "', spz='" + ComboBox1.SelectedItem & _
-             "', tez=" + _zw & _
+             "', tez=@tez" & _
              ", zap='2" & _
             "', data_zal='" + glowna.txt_to_date(TextBox3.Text) & _
             "', nip_kraj_zal1='" + glowna.format_utf(TextBox21.Text) & _
@@ -135,20 +135,24 @@ Partial Public Class form3
              "', miejscowosc3_zal2='" + glowna.format_utf(TextBox49.Text) & _
              "', uwagi1='" + glowna.format_utf(TextBox51.Text) & _
              "', uwagi2='" + glowna.format_utf(TextBox52.Text) & _
-             "', fracht=" + glowna.format_liczby(TextBox53.Text) & _
-             ", fracht_km=" + glowna.format_liczby(_wb) & _
-             ", podjazd=" + glowna.format_liczby(_datk) & _
-             ", waluta='" + TextBox56.Text & _
-             "', fv_nrd='" + glowna.format_utf(TextBox58.Text) & _
+             "', fracht=@fracht" & _
+             ", fracht_km=@fracht_km" & _
+             ", podjazd=@podjazd" & _
+             ", waluta=@waluta" & _
+             ", fv_nrd='" + glowna.format_utf(TextBox58.Text) & _
               "', x='" + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value & _
               "', operator='" + glowna.userid & _
            "', r_data='" + Format((Now), "yyyy-MM-dd") & _
            "', r_czas='" + _czas & _
-            "' where rd='zt' and nrd='" + TextBox2.Text + "' and data='" + _
+            "' where rd='zt' and nrd=@nrd and data='" + _
             glowna.txt_to_date(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value) + "' limit 1; "
 
             glowna.myCommand.CommandText = glowna.sql
+            kwoty_parametry(_zw, _wb, _datk)
+            glowna.myCommand.Parameters.AddWithValue("@waluta", TextBox56.Text)
+            glowna.myCommand.Parameters.AddWithValue("@nrd", TextBox2.Text)
             glowna.myCommand.ExecuteScalar()
+            glowna.myCommand.Parameters.Clear()
 
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value = TextBox3.Text
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value = TextBox11.Text
@@ -272,14 +276,16 @@ Partial Public Class form3
             glowna.format_utf(TextBox37.Text) & "','" + glowna.format_utf(TextBox48.Text) & "','" + _
             glowna.format_utf(TextBox49.Text) & "','" + glowna.format_utf(TextBox46.Text) & "','" + _
             glowna.format_utf(TextBox47.Text) & "','" + glowna.format_utf(TextBox51.Text) & "','" + _
-            glowna.format_utf(TextBox52.Text) & "','" + _
-            glowna.format_liczby(TextBox53.Text) & "','" + glowna.format_liczby(_wb) & "','" + glowna.format_liczby(_datk) & "','" + _
+            glowna.format_utf(TextBox52.Text) & "'," + _
+            "@fracht,@fracht_km,@podjazd,'" + _
             glowna.format_utf(TextBox56.Text) & "','" + glowna.format_utf(TextBox58.Text) & "','" + _
-             ComboBox1.SelectedItem & "','" + _zw & "','" + glowna.userid & "','','','');"
+             ComboBox1.SelectedItem & "',@tez,'" + glowna.userid & "','','','');"
 
 
             glowna.myCommand.CommandText = glowna.sql
+            kwoty_parametry(_zw, _wb, _datk)
             glowna.myCommand.ExecuteScalar()
+            glowna.myCommand.Parameters.Clear()
 
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value = TextBox3.Text
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value = TextBox11.Text
@@ -306,8 +312,8 @@ Partial Public Class form3
             _gora1 = " " : If Len(ComboBox3.Text) > 0 Then _gora1 = " and kierowca like '" + glowna.format_utf(ComboBox3.Text) + "%' "
 
 
-            _prz = " " : If Len(TextBox6.Text) > 0 Then _prz = " and nr_rej1 like '" & TextBox6.Text & "%' "
-            _prz2 = " " : If Len(TextBox7.Text) > 0 Then _prz2 = " and nr_rej2 like '" & TextBox7.Text & "%' "
+            _prz = " " : If Len(TextBox6.Text) > 0 Then _prz = " and nr_rej1 like @nr_rej1 "
+            _prz2 = " " : If Len(TextBox7.Text) > 0 Then _prz2 = " and nr_rej2 like @nr_rej2 "
 
             _dol = " " : If Len(TextBox11.Text) > 0 Then _dol = " and odb like '" + glowna.format_utf(TextBox11.Text) + "%' "
             _szukaj = " " : If Len(ComboBox2.Text) > 0 Then _szukaj = " and nodb like '" + glowna.format_utf(ComboBox2.Text) + "%' "
@@ -315,50 +321,50 @@ Partial Public Class form3
             _dol2 = " " : If Len(TextBox13.Text) > 0 Then _dol2 = " and uodb like '" + glowna.format_utf(TextBox13.Text) + "%' "
             _dol1 = " " : If Len(TextBox14.Text) > 0 Then _dol1 = " and kodb like '" + glowna.format_utf(TextBox14.Text) + "%' "
             _dol4 = " " : If Len(TextBox15.Text) > 0 Then _dol4 = " and modb like '" + glowna.format_utf(TextBox15.Text) + "%' "
-            _gora3 = " " : If Len(TextBox16.Text) > 0 Then _gora3 = " and nip_kraj like '" & TextBox16.Text & "%' "
-            _gora4 = " " : If Len(TextBox17.Text) > 0 Then _gora4 = " and regon like '" & TextBox17.Text & "%' "
+            _gora3 = " " : If Len(TextBox16.Text) > 0 Then _gora3 = " and nip_kraj like @nip_kraj "
+            _gora4 = " " : If Len(TextBox17.Text) > 0 Then _gora4 = " and regon like @regon "
 
-            _roz1 = " " : If Len(TextBox21.Text) > 0 Then _roz1 = " and nip_kraj_zal1 like '" & TextBox21.Text & "%' "
-            _roz2 = " " : If Len(TextBox22.Text) > 0 Then _roz2 = " and kraj_zal1 like '" & TextBox22.Text & "%' "
-            _roz3 = " " : If Len(TextBox23.Text) > 0 Then _roz3 = " and kod_zal1 like '" & TextBox23.Text & "%' "
+            _roz1 = " " : If Len(TextBox21.Text) > 0 Then _roz1 = " and nip_kraj_zal1 like @nip_kraj_zal1 "
+            _roz2 = " " : If Len(TextBox22.Text) > 0 Then _roz2 = " and kraj_zal1 like @kraj_zal1 "
+            _roz3 = " " : If Len(TextBox23.Text) > 0 Then _roz3 = " and kod_zal1 like @kod_zal1 "
             _zal1 = " " : If Len(TextBox24.Text) > 0 Then _zal1 = " and miejscowosc_zal1 like '" + glowna.format_utf(TextBox24.Text) + "%' "
-            _zal2 = " " : If Len(TextBox25.Text) > 0 Then _zal2 = " and waga_zal1 like '" & TextBox25.Text & "%' "
-            _nip2_zal1 = " " : If Len(TextBox31.Text) > 0 Then _nip2_zal1 = " and nip_kraj2_zal1 like '" & TextBox31.Text & "%' "
-            _kraj2_zal1 = " " : If Len(TextBox32.Text) > 0 Then _kraj2_zal1 = " and kraj2_zal1 like '" & TextBox32.Text & "%' "
-            _kod2_zal1 = " " : If Len(TextBox33.Text) > 0 Then _kod2_zal1 = " and kod2_zal1 like '" & TextBox33.Text & "%' "
+            _zal2 = " " : If Len(TextBox25.Text) > 0 Then _zal2 = " and waga_zal1 like @waga_zal1 "
+            _nip2_zal1 = " " : If Len(TextBox31.Text) > 0 Then _nip2_zal1 = " and nip_kraj2_zal1 like @nip_kraj2_zal1 "
+            _kraj2_zal1 = " " : If Len(TextBox32.Text) > 0 Then _kraj2_zal1 = " and kraj2_zal1 like @kraj2_zal1 "
+            _kod2_zal1 = " " : If Len(TextBox33.Text) > 0 Then _kod2_zal1 = " and kod2_zal1 like @kod2_zal1 "
             _miejsc2_zal1 = " " : If Len(TextBox34.Text) > 0 Then _miejsc2_zal1 = " and miejscowosc2_zal1 like '" + glowna.format_utf(TextBox34.Text) + "%' "
-            _waga2_zal1 = " " : If Len(TextBox35.Text) > 0 Then _waga2_zal1 = " and waga2_zal1 like '" & TextBox35.Text & "%' "
-            _nip3_zal1 = " " : If Len(TextBox41.Text) > 0 Then _nip3_zal1 = " and nip_kraj3_zal1 like '" & TextBox41.Text & "%' "
-            _kraj3_zal1 = " " : If Len(TextBox42.Text) > 0 Then _kraj3_zal1 = " and kraj3_zal1 like '" & TextBox42.Text & "%' "
-            _kod3_zal1 = " " : If Len(TextBox43.Text) > 0 Then _kod3_zal1 = " and kod3_zal1 like '" & TextBox43.Text & "%' "
+            _waga2_zal1 = " " : If Len(TextBox35.Text) > 0 Then _waga2_zal1 = " and waga2_zal1 like @waga2_zal1 "
+            _nip3_zal1 = " " : If Len(TextBox41.Text) > 0 Then _nip3_zal1 = " and nip_kraj3_zal1 like @nip_kraj3_zal1 "
+            _kraj3_zal1 = " " : If Len(TextBox42.Text) > 0 Then _kraj3_zal1 = " and kraj3_zal1 like @kraj3_zal1 "
+            _kod3_zal1 = " " : If Len(TextBox43.Text) > 0 Then _kod3_zal1 = " and kod3_zal1 like @kod3_zal1 "
             _miejsc3_zal1 = " " : If Len(TextBox44.Text) > 0 Then _miejsc3_zal1 = " and miejscowosc3_zal1 like '" + glowna.format_utf(TextBox44.Text) + "%' "
-            _waga3_zal1 = " " : If Len(TextBox45.Text) > 0 Then _waga3_zal1 = " and waga3_zal1 like '" & TextBox45.Text & "%' "
+            _waga3_zal1 = " " : If Len(TextBox45.Text) > 0 Then _waga3_zal1 = " and waga3_zal1 like @waga3_zal1 "
 
-            _nip_zal2 = " " : If Len(TextBox26.Text) > 0 Then _nip_zal2 = " and nip_kraj_zal2 like '" & TextBox26.Text & "%' "
-            _kraj_zal2 = " " : If Len(TextBox27.Text) > 0 Then _kraj_zal2 = " and kraj_zal2 like '" & TextBox27.Text & "%' "
-            _kod_zal2 = " " : If Len(TextBox28.Text) > 0 Then _kod_zal2 = " and kod_zal2 like '" & TextBox28.Text & "%' "
+            _nip_zal2 = " " : If Len(TextBox26.Text) > 0 Then _nip_zal2 = " and nip_kraj_zal2 like @nip_kraj_zal2 "
+            _kraj_zal2 = " " : If Len(TextBox27.Text) > 0 Then _kraj_zal2 = " and kraj_zal2 like @kraj_zal2 "
+            _kod_zal2 = " " : If Len(TextBox28.Text) > 0 Then _kod_zal2 = " and kod_zal2 like @kod_zal2 "
             _miejsc_zal2 = " " : If Len(TextBox29.Text) > 0 Then _miejsc_zal2 = " and miejscowosc_zal2 like '" + glowna.format_utf(TextBox29.Text) + "%' "
-            _nip2_zal2 = " " : If Len(TextBox36.Text) > 0 Then _nip2_zal2 = " and nip_kraj2_zal2 like '" & TextBox36.Text & "%' "
-            _kraj2_zal2 = " " : If Len(TextBox37.Text) > 0 Then _kraj2_zal2 = " and kraj2_zal2 like '" & TextBox37.Text & "%' "
-            _kod2_zal2 = " " : If Len(TextBox38.Text) > 0 Then _kod2_zal2 = " and kod2_zal2 like '" & TextBox38.Text & "%' "
+            _nip2_zal2 = " " : If Len(TextBox36.Text) > 0 Then _nip2_zal2 = " and nip_kraj2_zal2 like @nip_kraj2_zal2 "
+            _kraj2_zal2 = " " : If Len(TextBox37.Text) > 0 Then _kraj2_zal2 = " and kraj2_zal2 like @kraj2_zal2 "
+            _kod2_zal2 = " " : If Len(TextBox38.Text) > 0 Then _kod2_zal2 = " and kod2_zal2 like @kod2_zal2 "
             _miejsc2_zal2 = " " : If Len(TextBox39.Text) > 0 Then _miejsc2_zal2 = " and miejscowosc2_zal2 like '" + glowna.format_utf(TextBox39.Text) + "%' "
-            _nip3_zal2 = " " : If Len(TextBox46.Text) > 0 Then _nip3_zal2 = " and nip_kraj3_zal2 like '" & TextBox46.Text & "%' "
-            _kraj3_zal2 = " " : If Len(TextBox47.Text) > 0 Then _kraj3_zal2 = " and kraj3_zal2 like '" & TextBox47.Text & "%' "
-            _kod3_zal2 = " " : If Len(TextBox48.Text) > 0 Then _kod3_zal2 = " and kod3_zal2 like '" & TextBox48.Text & "%' "
+            _nip3_zal2 = " " : If Len(TextBox46.Text) > 0 Then _nip3_zal2 = " and nip_kraj3_zal2 like @nip_kraj3_zal2 "
+            _kraj3_zal2 = " " : If Len(TextBox47.Text) > 0 Then _kraj3_zal2 = " and kraj3_zal2 like @kraj3_zal2 "
+            _kod3_zal2 = " " : If Len(TextBox48.Text) > 0 Then _kod3_zal2 = " and kod3_zal2 like @kod3_zal2 "
             _miejsc3_zal2 = " " : If Len(TextBox49.Text) > 0 Then _miejsc3_zal2 = " and miejscowosc3_zal2 like '" + glowna.format_utf(TextBox49.Text) + "%' "
 
             _uwagi1 = " " : If Len(TextBox51.Text) > 0 Then _uwagi1 = " and uwagi1 like '" + glowna.format_utf(TextBox51.Text) + "%' "
             _uwagi2 = " " : If Len(TextBox52.Text) > 0 Then _uwagi2 = " and uwagi2 like '" + glowna.format_utf(TextBox52.Text) + "%' "
 
-            _podjazd = " " : If Len(TextBox53.Text) > 0 Then _podjazd = " and fracht like '" & TextBox53.Text & "%' "
-            _bk = " " : If Len(TextBox54.Text) > 0 Then _bk = " and fracht_km like '" & TextBox54.Text & "%' "
+            _podjazd = " " : If Len(TextBox53.Text) > 0 Then _podjazd = " and fracht like @fracht "
+            _bk = " " : If Len(TextBox54.Text) > 0 Then _bk = " and fracht_km like @fracht_km "
 
-            _waluta = " " : If Len(TextBox56.Text) > 0 Then _waluta = " and waluta like '" & TextBox56.Text & "%' "
-            _spz = " " : If Len(ComboBox1.Text) > 0 Then _spz = " and spz like '" & ComboBox1.Text & "%' "
-            _tez = " " : If Len(TextBox57.Text) > 0 Then _tez = " and tez like '" & TextBox57.Text & "%' "
+            _waluta = " " : If Len(TextBox56.Text) > 0 Then _waluta = " and waluta like @waluta "
+            _spz = " " : If Len(ComboBox1.Text) > 0 Then _spz = " and spz like @spz "
+            _tez = " " : If Len(TextBox57.Text) > 0 Then _tez = " and tez like @tez "
 
-            _fv_nrd = " " : If Len(TextBox58.Text) > 0 Then _fv_nrd = " and fv_nrd like '" & TextBox58.Text & "%' "
-            _status = " " : If Len(status_box.Text) > 0 Then _status = " and X like '" & status_box.Text & "%' "
+            _fv_nrd = " " : If Len(TextBox58.Text) > 0 Then _fv_nrd = " and fv_nrd like @fv_nrd "
+            _status = " " : If Len(status_box.Text) > 0 Then _status = " and X like @x "
 
             glowna.sql = "select count(*) from zt where rd='ZT' " & _
             _data & _data2 & _gora1 & _prz & _prz2 & _
@@ -372,6 +378,7 @@ Partial Public Class form3
             _uwagi1 & _uwagi2 & _podjazd & _bk & _waluta & _spz & _tez & _fv_nrd & _status & " ;"
 
             glowna.myCommand.CommandText = glowna.sql
+            szukanie_parametry()
             _zl = glowna.myCommand.ExecuteScalar
             Dim _k As Integer
 
@@ -391,34 +398,39 @@ Partial Public Class form3
             _nip3_zal2 & _kraj3_zal2 & _kod3_zal2 & _miejsc3_zal2 & _
             _uwagi1 & _uwagi2 & _podjazd & _bk & _waluta & _spz & _tez & _fv_nrd & _status & " order by data desc,cast(nrd as unsigned) desc ;"
                 glowna.myCommand.CommandText = glowna.sql
+                szukanie_parametry()
                 glowna.myReader = glowna.myCommand.ExecuteReader()
-                Do While glowna.myReader.Read
+                Try
+                    Do While _k < _zl AndAlso glowna.myReader.Read
 
-                    Dim _dat As MySql.Data.Types.MySqlDateTime
-                    _dat = glowna.myReader.GetMySqlDateTime("data")
-                    If _dat.IsValidDateTime = True Then
-                        DataGridView1.Rows(_k).Cells(0).Value = Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
-                    End If
+                        Dim _dat As MySql.Data.Types.MySqlDateTime
+                        _dat = glowna.myReader.GetMySqlDateTime("data")
+                        If _dat.IsValidDateTime = True Then
+                            DataGridView1.Rows(_k).Cells(0).Value = Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
+                        End If
 
-                    DataGridView1.Rows(_k).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
-                    DataGridView1.Rows(_k).Cells(2).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
-                    DataGridView1.Rows(_k).Cells(3).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+                        DataGridView1.Rows(_k).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
+                        DataGridView1.Rows(_k).Cells(2).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
+                        DataGridView1.Rows(_k).Cells(3).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
 
-                    _prz = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")))
-                    If IsNumeric(_prz) Then
-                        DataGridView1.Rows(_k).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(_prz), "0.00"))
-                    Else
-                        DataGridView1.Rows(_k).Cells(4).Value = _prz
-                    End If
-                    DataGridView1.Rows(_k).Cells(5).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
-                    DataGridView1.Rows(_k).Cells("Numer").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
-                    _k = _k + 1
-                Loop
-                glowna.myReader.Close()
+                        _prz = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")))
+                        If IsNumeric(_prz) Then
+                            DataGridView1.Rows(_k).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(_prz), "0.00"))
+                        Else
+                            DataGridView1.Rows(_k).Cells(4).Value = _prz
+                        End If
+                        DataGridView1.Rows(_k).Cells(5).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
+                        DataGridView1.Rows(_k).Cells("Numer").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                        _k = _k + 1
+                    Loop
+                Finally
+                    glowna.myReader.Close()
+                End Try
             Else
                 _okno_.Label1.Text = "Brak danych"
                 _okno_.ShowDialog()
             End If
+            glowna.myCommand.Parameters.Clear()
 
             DataGridView1_SelectionChanged(sender, e)
 
@@ -431,5 +443,36 @@ Partial Public Class form3
 
     End Sub
 
+    ''' <summary>
+    ''' Parameters of the amounts that a saved order (edit or new) writes: the payment term, freight,
+    ''' km and extra charge, as typed, with a comma decimal turned into a dot.
+    ''' </summary>
+    Private Sub kwoty_parametry(ByVal _zw As String, ByVal _wb As String, ByVal _datk As String)
+        glowna.myCommand.Parameters.Clear()
+        glowna.myCommand.Parameters.AddWithValue("@tez", _zw)
+        glowna.myCommand.Parameters.AddWithValue("@fracht", glowna.format_liczby(TextBox53.Text))
+        glowna.myCommand.Parameters.AddWithValue("@fracht_km", glowna.format_liczby(_wb))
+        glowna.myCommand.Parameters.AddWithValue("@podjazd", glowna.format_liczby(_datk))
+    End Sub
+
+    ''' <summary>
+    ''' Parameters of the search (F7): each field's text followed by %, so that it matches the start
+    ''' of its column. All are added, whether or not their clause is in the SQL, and again before
+    ''' the row query, because filling the grid runs SelectionChanged, which clears them.
+    ''' </summary>
+    Private Sub szukanie_parametry()
+        Dim kolumny() As String = {"nr_rej1", "nr_rej2", "nip_kraj", "regon", "nip_kraj_zal1", "kraj_zal1", "kod_zal1", "waga_zal1",
+            "nip_kraj2_zal1", "kraj2_zal1", "kod2_zal1", "waga2_zal1", "nip_kraj3_zal1", "kraj3_zal1", "kod3_zal1", "waga3_zal1",
+            "nip_kraj_zal2", "kraj_zal2", "kod_zal2", "nip_kraj2_zal2", "kraj2_zal2", "kod2_zal2", "nip_kraj3_zal2", "kraj3_zal2", "kod3_zal2",
+            "fracht", "fracht_km", "waluta", "spz", "tez", "fv_nrd", "x"}
+        Dim pola() As Control = {TextBox6, TextBox7, TextBox16, TextBox17, TextBox21, TextBox22, TextBox23, TextBox25,
+            TextBox31, TextBox32, TextBox33, TextBox35, TextBox41, TextBox42, TextBox43, TextBox45,
+            TextBox26, TextBox27, TextBox28, TextBox36, TextBox37, TextBox38, TextBox46, TextBox47, TextBox48,
+            TextBox53, TextBox54, TextBox56, ComboBox1, TextBox57, TextBox58, status_box}
+        glowna.myCommand.Parameters.Clear()
+        For i As Integer = 0 To kolumny.Length - 1
+            glowna.myCommand.Parameters.AddWithValue("@" & kolumny(i), pola(i).Text & "%")
+        Next
+    End Sub
 
 End Class

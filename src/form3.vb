@@ -76,9 +76,9 @@ Partial Public Class form3
 
         ElseIf e.Column.Index = 4 Then
             Try
-                ' Empty cells count as 0. Ties give -1, never 0. If a value fails to convert,
+                ' Empty cells count as 0, and equal prices give 0. If a value fails to convert,
                 ' Handled stays False and the grid's default comparison is used.
-                e.SortResult = If(CDbl([notnull](e.CellValue1)) <= CDbl([notnull](e.CellValue2)), -1, 1)
+                e.SortResult = CDbl([notnull](e.CellValue1)).CompareTo(CDbl([notnull](e.CellValue2)))
                 e.Handled = True
             Catch
             End Try

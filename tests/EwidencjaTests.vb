@@ -78,6 +78,40 @@ Public Class EwidencjaTests
         Assert.Equal("HAMBURG|1750.00|KOWALSKI", Sql("select concat_ws('|',miejscowosc_zal2,fracht,kierowca) from zt where nrd='4'"))
     End Sub
 
+    ''' <summary>The hidden save button saves on a click and not on a key; an emptied freight is saved as 0 and a weight may have a decimal part.</summary>
+    <Fact>
+    Public Sub Edycja_zapisuje_po_kliknieciu_z_pustym_frachtem_i_waga_z_przecinkiem()
+        Ewidencja(Sub(f)
+                      Ui.Key(f.DataGridView1, Keys.F4)
+                      f.TextBox29.Text = "HAMBURG"
+                      f.TextBox53.Text = ""
+                      f.TextBox25.Text = "2,5"
+                      Ui.Key(f.Button1, Keys.A)
+                      Assert.Equal("BERLIN", Sql("select miejscowosc_zal2 from zt where nrd='4'"))
+                      GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Button1, {EventArgs.Empty})
+                      Assert.Equal("2,5", f.waga_box.Text)
+                      Assert.False(f.TextBox29.Enabled)
+                  End Sub)
+        Assert.Equal("HAMBURG|0.00|KOWALSKI", Sql("select concat_ws('|',miejscowosc_zal2,fracht,kierowca) from zt where nrd='4'"))
+    End Sub
+
+    ''' <summary>NULL columns of a driver's vehicles and of a contractor fill their fields as empty.</summary>
+    <Fact>
+    Public Sub Kierowca_i_zleceniodawca_z_pustymi_kolumnami()
+        Ewidencja(Sub(f)
+                      Sql("insert into flota (lp,nazwisko,nr_rej1,nr_rej2) values (1,'ZIELINSKI',NULL,NULL)")
+                      Sql("insert into zo (odb,nodb,nodb1,uodb,kodb,modb,nip_kraj,regon,spz,tez) values ('K2','BETA',NULL,'LIPOWA 2','00-001','WARSZAWA','PL',NULL,NULL,NULL)")
+                      Ui.Key(f.DataGridView1, Keys.F5)
+                      f.ComboBox3.Text = "ZIELINSKI"
+                      Ui.Key(f.ComboBox3, Keys.Enter)
+                      Assert.Equal("", f.TextBox6.Text & f.TextBox7.Text)
+                      f.ComboBox2.Text = "BETA"
+                      Ui.Key(f.ComboBox2, Keys.Enter)
+                      Assert.Equal({"K2", "", "LIPOWA 2", "WARSZAWA", ""}, {f.TextBox11.Text, f.TextBox12.Text, f.TextBox13.Text, f.TextBox15.Text, f.TextBox17.Text})
+                      Ui.Key(f.ComboBox2, Keys.Escape)
+                  End Sub)
+    End Sub
+
     <Fact>
     Public Sub Kasowanie_po_T_usuwa_a_po_N_zostawia()
         Ewidencja(Sub(f)
@@ -101,6 +135,11 @@ Public Class EwidencjaTests
                       Ui.Key(f.TextBox3, Keys.PageDown)
                       Assert.Equal({"3", "1"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Numer").Value))
                       Assert.True(f.DataGridView1.Focused)
+                      Sql("update zt set kraj_zal2=@p0 where nrd='4'", "COTE D'IVOIRE")
+                      Ui.Key(f.DataGridView1, Keys.F7)
+                      f.TextBox27.Text = "COTE D'IVOIRE"
+                      Ui.Key(f.TextBox27, Keys.PageDown)
+                      Assert.Equal({"4"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Numer").Value))
                       Ui.Key(f.DataGridView1, Keys.F7)
                       f.TextBox24.Text = "NIGDZIE"
                       Ui.Zamknij()
