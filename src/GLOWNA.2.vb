@@ -57,9 +57,9 @@ Partial Public Class glowna
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         'SELECT, zeby nie przerwało połączenia z powodu wait_timeout
-        If System.IO.File.Exists("transped.txt") = True Then
+        If System.IO.File.Exists("transped.txt") = True And conn.State <> ConnectionState.Closed Then
             ' The count is discarded. This needs myCommand.Connection, which is set only by a
-            ' successful polacz_z_baza.
+            ' successful polacz_z_baza, so it runs only on an open connection.
             sql = "select count(*) from zl;"
             myCommand.CommandText = sql
             myCommand.ExecuteNonQuery()

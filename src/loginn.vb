@@ -69,11 +69,11 @@ Public Class loginn
     End Function
 
     Function logowanie()
-        glowna.sql = "select nazwisko from prawa where id=" & Convert.ToString(ComboBox1.SelectedIndex + 1) & ";"
+        glowna.sql = "select nazwisko from prawa where id=" & Split(ComboBox1.Text, " ")(0) & ";"
         glowna.myCommand.CommandText = glowna.sql
 
         If glowna.myCommand.ExecuteScalar() <> "" Then
-            glowna.sql = "select haslo from prawa where id=" & Convert.ToString(Convert.ToInt16(ComboBox1.SelectedIndex) + 1) & ";"
+            glowna.sql = "select haslo from prawa where id=" & Split(ComboBox1.Text, " ")(0) & ";"
             glowna.myCommand.CommandText = glowna.sql
 
             If Convert.ToString(glowna.myCommand.ExecuteScalar()) <> "d41d8cd98f00b204e9800998ecf8427e" Then
@@ -91,7 +91,7 @@ Public Class loginn
 
         Dim licz As Integer = 0
         Dim haslo As String = MaskedTextBox1.Text.ToUpper()
-        kto = ComboBox1.SelectedIndex + 1 'kto się logowuje
+        kto = Split(ComboBox1.Text, " ")(0) 'kto się logowuje
         glowna.sql = "select nazwisko from prawa where id=" & Convert.ToString(kto) & ";"
         glowna.myCommand.CommandText = glowna.sql
 

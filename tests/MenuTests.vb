@@ -5,14 +5,18 @@ Public Class MenuTests
     Public Sub Zmiana_operatora_loguje_drugiego_operatora()
         Ui.Run(Sub()
                    Etiuda.Start()
-                   Sql("insert into prawa values (2,'KOWALSKA',md5(''),'','','','','','')")
+                   ' Operator 2 was deleted, so the third in the list is id 4.
+                   Sql("insert into prawa values (3,'KOWALSKA',md5(''),'','','','','',''),(4,'NOWAK',md5('TAJNE'),'','','','','','')")
                    Ui.Dialog(Of loginn)(Sub(f)
-                                            f.ComboBox1.SelectedIndex = 1
+                                            f.ComboBox1.SelectedIndex = 2
                                             Ui.Key(f.ComboBox1, Keys.Enter)
+                                            Assert.False(Glowna.zalogowany)
+                                            f.MaskedTextBox1.Text = "tajne"
+                                            Ui.Key(f.MaskedTextBox1, Keys.Enter)
                                         End Sub)
                    Ui.Handler(Glowna, "ZmianaOperatoraToolStripMenuItem_Click")
-                   Assert.Equal("KOWALSKA", Glowna.ToolStripLabel2.Text)
-                   Assert.Equal("2", Glowna.userid)
+                   Assert.Equal("NOWAK", Glowna.ToolStripLabel2.Text)
+                   Assert.Equal("4", Glowna.userid)
                End Sub)
     End Sub
 

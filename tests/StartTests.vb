@@ -73,6 +73,13 @@ Public Class StartTests
                    Ui.Zamknij()
                    Glowna.Button1.PerformClick()
                    Assert.Equal("_okno_: firma@firma.example", Ui.Okna.Last)
+                   ' With transped.txt the keep-alive timer queries only an open connection.
+                   IO.File.WriteAllText("transped.txt", "")
+                   Try
+                       Ui.Handler(Glowna, "Timer2_Tick")
+                   Finally
+                       IO.File.Delete("transped.txt")
+                   End Try
                End Sub)
     End Sub
 
