@@ -68,7 +68,7 @@ Partial Public Class glowna
             Else
                 Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwa_tabe(y) & ".sql"
                 Dim psi As New System.Diagnostics.ProcessStartInfo(Application.StartupPath & "\mysqldump.exe")
-                psi.Arguments = "-u root " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwa_tabe(y)))
+                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwa_tabe(y)))
                 psi.UseShellExecute = False
                 psi.RedirectStandardOutput = True
                 psi.CreateNoWindow = True
@@ -81,7 +81,9 @@ Partial Public Class glowna
                             proc.WaitForExit()
                         End Using
                     Catch ex As System.ComponentModel.Win32Exception
-
+                        _okno_.Label1.Text = "Nie można uruchomić mysqldump.exe - kopia nie powstała"
+                        _okno_.ShowDialog()
+                        Exit Function
                     End Try
                 End Using
             End If
@@ -138,7 +140,7 @@ Partial Public Class glowna
             End Try
         End If
         Try
-            ' This removes only local .txt files, not the server-side files written below.
+            ' This also removes the outfiles of an earlier run, which the server writes here below.
             For Each X As String In Directory.GetFiles(Application.StartupPath & "\BACKUP", "*.txt", SearchOption.AllDirectories)
                 File.Delete(X)
             Next
@@ -152,11 +154,12 @@ Partial Public Class glowna
         Catch ex2 As UnauthorizedAccessException
 
         End Try
-        Dim folder_img As String = "/home/firma/etiuda/backup/"
+        Dim folder_img As String = Application.StartupPath.Replace("\", "/") & "/BACKUP/"
         Dim pl_nazwa As String
         Dim nazwa_bk() As String = {Mid(Format(Now, "yyyy.MM.dd"), 3, 2), Mid(Format(Now, "yyyy.MM.dd"), 6, 2), Mid(Format(Now, "yyyy.MM.dd"), 9, 2), Mid(Date.Now.ToLongTimeString, 1, 2), Mid(Date.Now.ToLongTimeString, 4, 2), Mid(Date.Now.ToLongTimeString, 7, 2)}
         pl_nazwa = String.Concat(nazwa_bk)
-        ' INTO OUTFILE is written by the MySQL server on its own host. The statement fails if that
+        ' INTO OUTFILE is written by the MySQL server on its own host, here the BACKUP folder of a
+        ' server on this computer (config.ini's serwer=127.0.0.1). The statement fails if that
         ' file already exists there.
         sql = "select * from firma  into outfile '" & folder_img & "firma.txt';"
         myCommand.CommandText = sql

@@ -46,10 +46,21 @@ Public Class MenuTests
     Public Sub Kopia_bazy_zrzuca_kazda_tabele_do_BACKUP()
         Dim dump = IO.Path.Combine(Katalog, "mysqldump.exe")
         IO.File.Delete(dump)
-        Process.Start("ln", "-s /usr/bin/mysqldump """ & dump & """").WaitForExit()
         Ui.Run(Sub()
                    Etiuda.Start()
                    Sql("insert into zt (nrd,nodb) values ('5','KOPIA TESTOWA')")
+                   ' The older routine, twice: the server writes its outfiles into BACKUP, and the
+                   ' second run finds the first run's files already removed.
+                   For i = 1 To 2
+                       Ui.Zamknij()
+                       Glowna.kopia_zbiorow()
+                       Assert.Equal("_okno_: Gotowe", Ui.Okna.Last)
+                       Assert.Contains("KOPIA TESTOWA", IO.File.ReadAllText(IO.Path.Combine(Katalog, "BACKUP", "zt.txt")))
+                   Next
+                   Ui.Zamknij()
+                   Ui.Handler(Glowna, "KopiaBazyToolStripMenuItem_Click")
+                   Assert.StartsWith("_okno_: Nie można uruchomić mysqldump.exe", Ui.Okna.Last)
+                   Process.Start("ln", "-s /usr/bin/mysqldump """ & dump & """").WaitForExit()
                    Ui.Zamknij()
                    Ui.Handler(Glowna, "KopiaBazyToolStripMenuItem_Click")
                    Assert.Equal("_okno_: Gotowe", Ui.Okna.Last)
