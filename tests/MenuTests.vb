@@ -5,14 +5,18 @@ Public Class MenuTests
     Public Sub Zmiana_operatora_loguje_drugiego_operatora()
         Ui.Run(Sub()
                    Etiuda.Start()
-                   Sql("insert into prawa values (2,'KOWALSKA',md5(''),'','','','','','')")
+                   ' Operator 2 was deleted, so the third in the list is id 4.
+                   Sql("insert into prawa values (3,'KOWALSKA',md5(''),'','','','','',''),(4,'NOWAK',md5('TAJNE'),'','','','','','')")
                    Ui.Dialog(Of loginn)(Sub(f)
-                                            f.ComboBox1.SelectedIndex = 1
+                                            f.ComboBox1.SelectedIndex = 2
                                             Ui.Key(f.ComboBox1, Keys.Enter)
+                                            Assert.False(Glowna.zalogowany)
+                                            f.MaskedTextBox1.Text = "tajne"
+                                            Ui.Key(f.MaskedTextBox1, Keys.Enter)
                                         End Sub)
                    Ui.Handler(Glowna, "ZmianaOperatoraToolStripMenuItem_Click")
-                   Assert.Equal("KOWALSKA", Glowna.ToolStripLabel2.Text)
-                   Assert.Equal("2", Glowna.userid)
+                   Assert.Equal("NOWAK", Glowna.ToolStripLabel2.Text)
+                   Assert.Equal("4", Glowna.userid)
                End Sub)
     End Sub
 
@@ -42,10 +46,21 @@ Public Class MenuTests
     Public Sub Kopia_bazy_zrzuca_kazda_tabele_do_BACKUP()
         Dim dump = IO.Path.Combine(Katalog, "mysqldump.exe")
         IO.File.Delete(dump)
-        Process.Start("ln", "-s /usr/bin/mysqldump """ & dump & """").WaitForExit()
         Ui.Run(Sub()
                    Etiuda.Start()
                    Sql("insert into zt (nrd,nodb) values ('5','KOPIA TESTOWA')")
+                   ' The older routine, twice: the server writes its outfiles into BACKUP, and the
+                   ' second run finds the first run's files already removed.
+                   For i = 1 To 2
+                       Ui.Zamknij()
+                       Glowna.kopia_zbiorow()
+                       Assert.Equal("_okno_: Gotowe", Ui.Okna.Last)
+                       Assert.Contains("KOPIA TESTOWA", IO.File.ReadAllText(IO.Path.Combine(Katalog, "BACKUP", "zt.txt")))
+                   Next
+                   Ui.Zamknij()
+                   Ui.Handler(Glowna, "KopiaBazyToolStripMenuItem_Click")
+                   Assert.StartsWith("_okno_: Nie można uruchomić mysqldump.exe", Ui.Okna.Last)
+                   Process.Start("ln", "-s /usr/bin/mysqldump """ & dump & """").WaitForExit()
                    Ui.Zamknij()
                    Ui.Handler(Glowna, "KopiaBazyToolStripMenuItem_Click")
                    Assert.Equal("_okno_: Gotowe", Ui.Okna.Last)
