@@ -111,7 +111,7 @@ Partial Class Form1_stara
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.KeyDown
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim czas, czek1, czek2, licznik As String
 
@@ -216,7 +216,7 @@ Partial Class Form1_stara
         czysc()
         wlacz()
         TextBox1.Text = "ZL"
-        TextBox2.Text = Convert.ToString(Convert.ToDouble(glowna.param.Read("Strona1", "LicznikDowodowZL", "")) + 1)
+        TextBox2.Text = Convert.ToString(Val(glowna.param.Read("Strona1", "LicznikDowodowZL", "")) + 1)
         TextBox3.Text = Format(Now, "dd.MM.yyyy")
         TextBox21.Text = Format(Now, "dd.MM.yyyy")
         TextBox27.Text = Format(Now, "dd.MM.yyyy")
@@ -237,8 +237,8 @@ Partial Class Form1_stara
         _oknotn_.Label1.Text = "Czy chcesz wykasować zlecenie ZL-" + TextBox2.Text
         _oknotn_.ShowDialog()
         If _oknotn_.taknie = "T" Then
-            If Convert.ToInt16(glowna.param.Read("Strona1", "LicznikDowodowZL", "")) = Convert.ToInt16(TextBox2.Text) Then
-                glowna.param.Save("Strona1", "LicznikDowodowZL", Convert.ToString(Convert.ToInt16(TextBox2.Text) - 1))
+            If Val(glowna.param.Read("Strona1", "LicznikDowodowZL", "")) = Val(TextBox2.Text) Then
+                glowna.param.Save("Strona1", "LicznikDowodowZL", Convert.ToString(Val(TextBox2.Text) - 1))
             End If
             glowna.sql = "delete from zl where nrd='" + MySqlHelper.EscapeString(TextBox2.Text) + "'  limit 1;"
             glowna.myCommand.CommandText = glowna.sql

@@ -109,34 +109,37 @@ Partial Public Class Form1_stara
     glowna.sql = "select * from firma ;"
     glowna.myCommand.CommandText = glowna.sql
     glowna.myReader = glowna.myCommand.ExecuteReader
-    While glowna.myReader.Read
-      nazwa = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
-      skrocenie = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
-      tytul = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
-      data_ur = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
-      numer = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
-      miasto_firmy = (glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
-      kod_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb"))
-      pionowo = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
-      tel = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel"))
-      regon = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon"))
-      email = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("e_mail"))
-      www = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("www"))
-      bank_pl = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb"))
-      nr_konta_pl = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo"))
-      bank_pl1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb1"))
-      nr_konta_pl1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo1"))
-      bank_pl2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb2"))
-      nr_konta_pl2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo2"))
-      bank_pl3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb3"))
-      nr_konta_pl3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo3"))
-      bank_pl4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb4"))
-      nr_konta_pl4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo4"))
+    Try
+      While glowna.myReader.Read
+        nazwa = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
+        skrocenie = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
+        tytul = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
+        data_ur = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
+        numer = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
+        miasto_firmy = (glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
+        kod_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb"))
+        pionowo = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
+        tel = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel"))
+        regon = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon"))
+        email = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("e_mail"))
+        www = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("www"))
+        bank_pl = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb"))
+        nr_konta_pl = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo"))
+        bank_pl1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb1"))
+        nr_konta_pl1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo1"))
+        bank_pl2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb2"))
+        nr_konta_pl2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo2"))
+        bank_pl3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb3"))
+        nr_konta_pl3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo3"))
+        bank_pl4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb4"))
+        nr_konta_pl4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo4"))
 
-    End While
-    ' The reader must be closed before glowna.myCommand runs again, because the connection allows
-    ' only one open reader at a time.
-    glowna.myReader.Close()
+      End While
+    Finally
+      ' The reader must be closed before glowna.myCommand runs again, because the connection allows
+      ' only one open reader at a time; also when a read fails.
+      glowna.myReader.Close()
+    End Try
 
     e.Graphics.ResetTransform()
     ' Coordinates use the default page unit of hundredths of an inch. The seven header rows sit at

@@ -77,14 +77,13 @@ Partial Public Class Form1_stara
         DataGridView1.Rows.Clear()
         glowna.sql = "select count(*) from zl ;"
         glowna.myCommand.CommandText = glowna.sql
-        ' The count is held in Int16, so a table with more than 32767 rows fails here on
-        ' conversion. When the count is zero, the grid stays empty and no reader is opened.
-        Dim rowsl As Int16 = glowna.myCommand.ExecuteScalar()
+        ' When the count is zero, the grid stays empty and no reader is opened.
+        Dim rowsl As Integer = glowna.myCommand.ExecuteScalar()
         If rowsl > 0 Then
             ' The grid is sized once from the count and then filled by index. The select below
             ' must therefore return no more rows than were counted.
             Me.DataGridView1.RowCount = rowsl
-            Dim l As Int16
+            Dim l As Integer
             l = 0
             'pobieranie danych z tabeli 
             glowna.sql = "select * from zl order by cast(nrd as unsigned) ;"
@@ -93,25 +92,28 @@ Partial Public Class Form1_stara
             ' rather than after "1".
             glowna.myCommand.CommandText = glowna.sql
             glowna.myReader = glowna.myCommand.ExecuteReader()
-            While glowna.myReader.Read
-                DataGridView1.Rows(l).Cells(0).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd"))
-                DataGridView1.Rows(l).Cells(1).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
+            Try
+                While glowna.myReader.Read
+                    DataGridView1.Rows(l).Cells(0).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd"))
+                    DataGridView1.Rows(l).Cells(1).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
 
-                DataGridView1.Rows(l).Cells(2).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
-                DataGridView1.Rows(l).Cells(3).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht"))
-                ' Invalid MySQL dates, such as zero dates, leave the date cell blank instead of
-                ' being converted.
-                If glowna.myReader.GetMySqlDateTime("data").IsValidDateTime = True Then
-                    DataGridView1.Rows(l).Cells(4).Value = Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime(), "dd.MM.yyyy")
-                Else
-                End If
-                DataGridView1.Rows(l).Cells(5).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X"))
+                    DataGridView1.Rows(l).Cells(2).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
+                    DataGridView1.Rows(l).Cells(3).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht"))
+                    ' Invalid MySQL dates, such as zero dates, leave the date cell blank instead of
+                    ' being converted.
+                    If glowna.myReader.GetMySqlDateTime("data").IsValidDateTime = True Then
+                        DataGridView1.Rows(l).Cells(4).Value = Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime(), "dd.MM.yyyy")
+                    Else
+                    End If
+                    DataGridView1.Rows(l).Cells(5).Value = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X"))
 
-                l = l + 1
-            End While
-            ' The shared command allows one open reader at a time, so it is closed before any
-            ' later query on it.
-            glowna.myReader.Close()
+                    l = l + 1
+                End While
+            Finally
+                ' The shared command allows one open reader at a time, so it is closed before any
+                ' later query on it, also when a read fails.
+                glowna.myReader.Close()
+            End Try
         End If
 
 

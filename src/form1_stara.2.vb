@@ -42,50 +42,51 @@ Partial Public Class Form1_stara
             ' Only fields in the grid or in this loop are refreshed. If no row matches, the
             ' database-backed boxes keep the previous order's text. If several rows match, the
             ' last one read wins.
-            While glowna.myReader.Read()
-                TextBox5.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
-                TextBox6.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
-                TextBox7.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
-                TextBox12.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
-                TextBox13.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
-                TextBox14.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
-                ' When a matching row is found this overwrites the grid value put into TextBox15
-                ' above, so the grid's third column shows only when the query returns nothing.
-                TextBox15.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb")))
-                TextBox16.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
+            Try
+                While glowna.myReader.Read()
+                    TextBox5.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
+                    TextBox6.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
+                    TextBox7.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
+                    TextBox12.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
+                    TextBox13.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
+                    TextBox14.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
+                    ' When a matching row is found this overwrites the grid value put into TextBox15
+                    ' above, so the grid's third column shows only when the query returns nothing.
+                    TextBox15.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb")))
+                    TextBox16.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
 
-                ' A MySQL zero or invalid date cannot become a .NET DateTime, so GetDateTime runs
-                ' only when IsValidDateTime is true. Otherwise TextBox21 keeps whatever it held
-                ' before.
-                If glowna.myReader.GetMySqlDateTime("data_zal").IsValidDateTime = True Then TextBox21.Text = Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy")
-                TextBox21A.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwa_zal1")))
-                TextBox22.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("ulica_zal1")))
-                TextBox23.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
-                TextBox24.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
-                TextBox25.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
-                TextBox26.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
+                    ' A MySQL zero or invalid date cannot become a .NET DateTime, so GetDateTime runs
+                    ' only when IsValidDateTime is true. Otherwise TextBox21 is left empty.
+                    If glowna.myReader.GetMySqlDateTime("data_zal").IsValidDateTime = True Then TextBox21.Text = Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy") Else TextBox21.Text = ""
+                    TextBox21A.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwa_zal1")))
+                    TextBox22.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("ulica_zal1")))
+                    TextBox23.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
+                    TextBox24.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
+                    TextBox25.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
+                    TextBox26.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
 
-                ' Same guard as the loading date. An invalid unloading date leaves TextBox27
-                ' unchanged.
-                If glowna.myReader.GetMySqlDateTime("data_roz").IsValidDateTime = True Then TextBox27.Text = Format(glowna.myReader.GetMySqlDateTime("data_roz").GetDateTime, "dd.MM.yyyy")
-                TextBox27A.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwa_zal2")))
-                TextBox28.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("ulica_zal2")))
-                TextBox29.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
-                TextBox30.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
-                TextBox30A.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
-                TextBox30B.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                TextBox31.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("rodzaj1")))
-                TextBox32.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("rodzaj2")))
-                TextBox33.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uwagi1")))
-                TextBox34.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uwagi2")))
+                    ' Same guard as the loading date. An invalid unloading date leaves TextBox27
+                    ' empty.
+                    If glowna.myReader.GetMySqlDateTime("data_roz").IsValidDateTime = True Then TextBox27.Text = Format(glowna.myReader.GetMySqlDateTime("data_roz").GetDateTime, "dd.MM.yyyy") Else TextBox27.Text = ""
+                    TextBox27A.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwa_zal2")))
+                    TextBox28.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("ulica_zal2")))
+                    TextBox29.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
+                    TextBox30.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+                    TextBox30A.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
+                    TextBox30B.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
+                    TextBox31.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("rodzaj1")))
+                    TextBox32.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("rodzaj2")))
+                    TextBox33.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uwagi1")))
+                    TextBox34.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uwagi2")))
 
-                TextBox36.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
-                ComboBox1.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("spz")))
-                TextBox37.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tez")))
-                a = a + 1
-            End While
-
-            glowna.myReader.Close()
+                    TextBox36.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
+                    ComboBox1.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("spz")))
+                    TextBox37.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tez")))
+                    a = a + 1
+                End While
+            Finally
+                glowna.myReader.Close()
+            End Try
 
             If DataGridView1.RowCount > 7 Then
                 ' The first column is narrower once the grid holds more than seven rows.

@@ -204,4 +204,46 @@ Public Class ZleceniaTests
                      Assert.Same(f.TextBox16, f.ActiveControl)
                  End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Nowe_zlecenie_przy_pustym_liczniku_dostaje_numer_1()
+        Zlecenia(Sub(f)
+                     Glowna.param.Save("Strona1", "LicznikDowodowZL", "")
+                     Ui.Key(f.DataGridView1, Keys.F5)
+                     Assert.Equal("1", f.TextBox2.Text)
+                     f.TextBox11.Text = "DELTA"
+                     Ui.Key(f.TextBox11, Keys.PageDown)
+                 End Sub)
+        Assert.Equal("DELTA", Sql("select nodb from zl where nrd='1'"))
+        Assert.Equal("1", Licznik())
+    End Sub
+
+    <Fact>
+    Public Sub Zlecenie_bez_daty_ma_puste_pole_a_data_NULL_nie_blokuje_polaczenia()
+        Zlecenia(Sub(f)
+                     f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                     Ui.Key(f.DataGridView1, Keys.F4)
+                     f.TextBox27.Text = ""
+                     Ui.Key(f.TextBox27A, Keys.PageDown)
+                     f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(0)
+                     f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                     Assert.Equal("", f.TextBox27.Text)
+                     Sql("update zl set data_zal=NULL where nrd='9'")
+                     Assert.Throws(Of System.Data.SqlTypes.SqlNullValueException)(Sub() f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(0))
+                     f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                     Assert.Equal("KOWALSKI", f.TextBox5.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Druk_przy_pustym_polu_firmy_nie_blokuje_polaczenia()
+        Zlecenia(Sub(f)
+                     Sql("update firma set www=NULL")
+                     Ui.Zamknij()
+                     Ui.Zamknij()
+                     Ui.Key(f.DataGridView1, Keys.F9)
+                     f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                     Assert.Equal("KOWALSKI", f.TextBox5.Text)
+                 End Sub)
+    End Sub
 End Class
