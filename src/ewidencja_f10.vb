@@ -546,69 +546,71 @@ Public Class ewidencja_f10
         ' yPosition restarts on every page; lp and byly_zlecenia carry over between pages.
         yPosition = 0
         Dim k_wysokosc As Single = 8
-        Dim thefont As Font = New Font("ConsoleH", 7)
-        Dim thefont1 As Font = New Font("Courier New", 12)
-        Dim thefont2 As Font
-        thefont2 = thefont
-        Dim wysokosc As String = 16
-        Dim wysokoscwiersza As String = 19
-        Dim tekst As String
-        Dim ile As Integer = RichTextBox1.Lines.Count
-
-        For pozycja As Integer = lp To ile - 1
-            tekst = RichTextBox1.Lines(pozycja)
-            ' Blank lines in the last two positions skip both break checks, so trailing empty
-            ' lines alone never add an empty page. lp moves in step with pozycja, so here it
-            ' equals the current index.
-            If (lp = ile - 2 Or lp = ile - 1) And tekst = "" Then
-            Else
-                ' The first time the "Zlecenia transportu" header is met, the page ends, so the
-                ' order section starts on a fresh page. byly_zlecenia stops that same line from
-                ' breaking the page again when it is printed at the top of the next one. The match
-                ' compares exactly 19 characters, so the header built in Button1_Click must keep
-                ' this wording at the start of its line.
-                If Mid(tekst, 1, 19) = "Zlecenia transportu" And byly_zlecenia = False Then
-                    byly_zlecenia = True
-                    yPosition = 0
-                    e.HasMorePages = True
-                    Return
-                Else
-                    ' Each checked line resets HasMorePages to False, so the last value ends the
-                    ' job when the loop runs out. If lp already points past the last line, the
-                    ' loop does not run and the flag keeps its default.
-                    e.HasMorePages = False
-                End If
-                ' The page breaks once yPosition passes 1080. Plain lines add 16, so after 68
-                ' lines yPosition is 1088 and the 69th line opens the next page. Underscore rules
-                ' add only 8, so more lines fit.
-                If yPosition > 480 + 600 Then
-                    yPosition = 0
-                    e.HasMorePages = True
-                    Return
-                Else
-                    e.HasMorePages = False
-                End If
-            End If
-
-            ' The printed font is chosen from the line's leading text, not from the fonts set in
-            ' RichTextBox1. Only the two section headers print in 12 pt Courier New; everything
-            ' else prints in the 7 pt font.
-            If Mid(tekst, 1, 20) = "Ewidencja transportu" Or Mid(tekst, 1, 19) = "Zlecenia transportu" Then
-                thefont2 = thefont1
-            Else
+        Using thefont As Font = New Font("ConsoleH", 7)
+            Using thefont1 As Font = New Font("Courier New", 12)
+                Dim thefont2 As Font
                 thefont2 = thefont
-            End If
-            ' Lines starting with 13 underscores are pulled up 8 units, so a rule sits close to
-            ' the text above it. The dashed row separators start with "_ " and keep normal
-            ' spacing.
-            If Mid(tekst, 1, 13) = "_____________" Then yPosition -= 8
-            yPosition += wysokosc
-            Dim aa As String = tekst
-            ' k_wysokosc is passed as the x coordinate, giving a fixed left margin of 8.
-            e.Graphics.DrawString(aa, thefont2, System.Drawing.Brushes.Black, k_wysokosc, yPosition, New System.Drawing.StringFormat())
-            lp += 1
-        Next
-        e.Graphics.ResetTransform()
+                Dim wysokosc As String = 16
+                Dim wysokoscwiersza As String = 19
+                Dim tekst As String
+                Dim ile As Integer = RichTextBox1.Lines.Count
+
+                For pozycja As Integer = lp To ile - 1
+                    tekst = RichTextBox1.Lines(pozycja)
+                    ' Blank lines in the last two positions skip both break checks, so trailing empty
+                    ' lines alone never add an empty page. lp moves in step with pozycja, so here it
+                    ' equals the current index.
+                    If (lp = ile - 2 Or lp = ile - 1) And tekst = "" Then
+                    Else
+                        ' The first time the "Zlecenia transportu" header is met, the page ends, so the
+                        ' order section starts on a fresh page. byly_zlecenia stops that same line from
+                        ' breaking the page again when it is printed at the top of the next one. The match
+                        ' compares exactly 19 characters, so the header built in Button1_Click must keep
+                        ' this wording at the start of its line.
+                        If Mid(tekst, 1, 19) = "Zlecenia transportu" And byly_zlecenia = False Then
+                            byly_zlecenia = True
+                            yPosition = 0
+                            e.HasMorePages = True
+                            Return
+                        Else
+                            ' Each checked line resets HasMorePages to False, so the last value ends the
+                            ' job when the loop runs out. If lp already points past the last line, the
+                            ' loop does not run and the flag keeps its default.
+                            e.HasMorePages = False
+                        End If
+                        ' The page breaks once yPosition passes 1080. Plain lines add 16, so after 68
+                        ' lines yPosition is 1088 and the 69th line opens the next page. Underscore rules
+                        ' add only 8, so more lines fit.
+                        If yPosition > 480 + 600 Then
+                            yPosition = 0
+                            e.HasMorePages = True
+                            Return
+                        Else
+                            e.HasMorePages = False
+                        End If
+                    End If
+
+                    ' The printed font is chosen from the line's leading text, not from the fonts set in
+                    ' RichTextBox1. Only the two section headers print in 12 pt Courier New; everything
+                    ' else prints in the 7 pt font.
+                    If Mid(tekst, 1, 20) = "Ewidencja transportu" Or Mid(tekst, 1, 19) = "Zlecenia transportu" Then
+                        thefont2 = thefont1
+                    Else
+                        thefont2 = thefont
+                    End If
+                    ' Lines starting with 13 underscores are pulled up 8 units, so a rule sits close to
+                    ' the text above it. The dashed row separators start with "_ " and keep normal
+                    ' spacing.
+                    If Mid(tekst, 1, 13) = "_____________" Then yPosition -= 8
+                    yPosition += wysokosc
+                    Dim aa As String = tekst
+                    ' k_wysokosc is passed as the x coordinate, giving a fixed left margin of 8.
+                    e.Graphics.DrawString(aa, thefont2, System.Drawing.Brushes.Black, k_wysokosc, yPosition, New System.Drawing.StringFormat())
+                    lp += 1
+                Next
+                e.Graphics.ResetTransform()
+            End Using
+        End Using
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
@@ -803,87 +805,90 @@ Public Class ewidencja_f10
         dodaj_parametry(data, dataZ, data2_od, data2_do)
         glowna.myReader = glowna.myCommand.ExecuteReader
         il = 0
-        Do While glowna.myReader.Read
-            il = il + 1
-            nrd = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
-            nodb = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
-            kierowca = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
-            nr_rej1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
-            nr_rej2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
-            nip_kraj_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
-            kraj_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
-            kod_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
-            miejscowosc_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
-            ' Each address part is cut to 40 characters, so the padding Space(41 - Len) always
-            ' leaves at least one space. A 40-character stop gets 1 space; a 12-character one gets
-            ' 29.
-            wiersz11 = Mid(nip_kraj_zal1 & " " & kraj_zal1 & " " & kod_zal1 & " " & miejscowosc_zal1, 1, 40)
+        Try
+            Do While glowna.myReader.Read
+                il = il + 1
+                nrd = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                nodb = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
+                kierowca = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
+                nr_rej1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
+                nr_rej2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
+                nip_kraj_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
+                kraj_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
+                kod_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
+                miejscowosc_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
+                ' Each address part is cut to 40 characters, so the padding Space(41 - Len) always
+                ' leaves at least one space. A 40-character stop gets 1 space; a 12-character one gets
+                ' 29.
+                wiersz11 = Mid(nip_kraj_zal1 & " " & kraj_zal1 & " " & kod_zal1 & " " & miejscowosc_zal1, 1, 40)
 
-            nip_kraj2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
-            kraj2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal1")))
-            kod2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal1")))
-            miejscowosc2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
-            wiersz12 = Mid(nip_kraj2_zal1 & " " & kraj2_zal1 & " " & kod2_zal1 & " " & miejscowosc2_zal1, 1, 40)
+                nip_kraj2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
+                kraj2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal1")))
+                kod2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal1")))
+                miejscowosc2_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
+                wiersz12 = Mid(nip_kraj2_zal1 & " " & kraj2_zal1 & " " & kod2_zal1 & " " & miejscowosc2_zal1, 1, 40)
 
-            nip_kraj3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
-            kraj3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal1")))
-            kod3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal1")))
-            miejscowosc3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
-            wiersz13 = Mid(nip_kraj3_zal1 & " " & kraj3_zal1 & " " & kod3_zal1 & " " & miejscowosc3_zal1, 1, 40)
-            '-------kierowca---------------------------------------------------
-            kierowca = Mid(kierowca & "   " & nr_rej1 & " " & nr_rej2, 1, 40)
-            '---------------------------------------------------------
+                nip_kraj3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
+                kraj3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal1")))
+                kod3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal1")))
+                miejscowosc3_zal1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
+                wiersz13 = Mid(nip_kraj3_zal1 & " " & kraj3_zal1 & " " & kod3_zal1 & " " & miejscowosc3_zal1, 1, 40)
+                '-------kierowca---------------------------------------------------
+                kierowca = Mid(kierowca & "   " & nr_rej1 & " " & nr_rej2, 1, 40)
+                '---------------------------------------------------------
 
-            nip_kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
-            kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-            kod_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
-            miejscowosc_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
-            wiersz21 = Mid(nip_kraj_zal2 & " " & kraj_zal2 & " " & kod_zal2 & " " & miejscowosc_zal2, 1, 40)
+                nip_kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
+                kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
+                kod_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
+                miejscowosc_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+                wiersz21 = Mid(nip_kraj_zal2 & " " & kraj_zal2 & " " & kod_zal2 & " " & miejscowosc_zal2, 1, 40)
 
-            nip_kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
-            kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal2")))
-            kod2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal2")))
-            miejscowosc2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal2")))
-            wiersz22 = Mid(nip_kraj2_zal2 & " " & kraj2_zal2 & " " & kod2_zal2 & " " & miejscowosc2_zal2, 1, 40)
+                nip_kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
+                kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal2")))
+                kod2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal2")))
+                miejscowosc2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal2")))
+                wiersz22 = Mid(nip_kraj2_zal2 & " " & kraj2_zal2 & " " & kod2_zal2 & " " & miejscowosc2_zal2, 1, 40)
 
-            nip_kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal2")))
-            kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal2")))
-            kod3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal2")))
-            miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
-            wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
+                nip_kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal2")))
+                kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal2")))
+                kod3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal2")))
+                miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
+                wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
 
-            fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
-            waluta = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
-            data_zal = ""
-            ' Zero dates such as '0000-00-00' are not valid DateTime values. Checking
-            ' IsValidDateTime leaves the column blank instead of failing in GetDateTime.
-            If glowna.myReader.GetMySqlDateTime("data").IsValidDateTime = True Then
-                data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
-            End If
-            data_roz = ""
-            If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
-                data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
-            End If
-            status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
-            'wiersz NR 1
-            RichTextBox1.AppendText("Lp " & il.ToString & vbCr)
-            ' Columns are built by character count: date padded to 12, driver with plates to 41,
-            ' customer to 53, then status. A 10-character date gets 2 spaces; an empty one gets
-            ' 12. Alignment with the header holds only in a fixed-pitch font.
-            RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
-            RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
-            ' The parts are joined with spaces, so an unused stop yields "   " rather than an
-            ' empty string, and Trim is needed to detect it. The first loading and unloading lines
-            ' are always written, even when blank.
-            If Len(Trim(wiersz12)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz12 & Space(41 - Len(wiersz12)) & vbCr)
-            If Len(Trim(wiersz13)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz13 & Space(41 - Len(wiersz13)) & vbCr)
-            RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
-            If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
-            If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
-            RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
+                fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                waluta = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
+                data_zal = ""
+                ' Zero dates such as '0000-00-00' are not valid DateTime values. Checking
+                ' IsValidDateTime leaves the column blank instead of failing in GetDateTime.
+                If glowna.myReader.GetMySqlDateTime("data").IsValidDateTime = True Then
+                    data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
+                End If
+                data_roz = ""
+                If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
+                    data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
+                End If
+                status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
+                'wiersz NR 1
+                RichTextBox1.AppendText("Lp " & il.ToString & vbCr)
+                ' Columns are built by character count: date padded to 12, driver with plates to 41,
+                ' customer to 53, then status. A 10-character date gets 2 spaces; an empty one gets
+                ' 12. Alignment with the header holds only in a fixed-pitch font.
+                RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
+                RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
+                ' The parts are joined with spaces, so an unused stop yields "   " rather than an
+                ' empty string, and Trim is needed to detect it. The first loading and unloading lines
+                ' are always written, even when blank.
+                If Len(Trim(wiersz12)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz12 & Space(41 - Len(wiersz12)) & vbCr)
+                If Len(Trim(wiersz13)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz13 & Space(41 - Len(wiersz13)) & vbCr)
+                RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
+                If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
+                If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
+                RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
 
-        Loop
-        glowna.myReader.Close()
+            Loop
+        Finally
+            glowna.myReader.Close()
+        End Try
         ' Leaves the shared command without this report's parameters for whatever runs next.
         glowna.myCommand.Parameters.Clear()
 
@@ -909,91 +914,94 @@ Public Class ewidencja_f10
             dodaj_parametry(data, dataZ, data2_od, data2_do)
             glowna.myReader = glowna.myCommand.ExecuteReader
             il = 0
-            Do While glowna.myReader.Read
-                il = il + 1
-                nrd = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
-                nodb = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
-                kierowca = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
-                nr_rej1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
-                nr_rej2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
-                nip_kraj = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
-                kraj = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
-                kod = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
-                miejscowosc = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
-                wiersz = Mid(nip_kraj & " " & kraj & " " & kod & " " & miejscowosc, 1, 40)
+            Try
+                Do While glowna.myReader.Read
+                    il = il + 1
+                    nrd = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
+                    nodb = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
+                    kierowca = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
+                    nr_rej1 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
+                    nr_rej2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
+                    nip_kraj = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
+                    kraj = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
+                    kod = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
+                    miejscowosc = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
+                    wiersz = Mid(nip_kraj & " " & kraj & " " & kod & " " & miejscowosc, 1, 40)
 
-                nip_kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
-                kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal1")))
-                kod2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal1")))
-                miejscowosc2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
-                wiersz1 = Mid(nip_kraj2 & " " & kraj2 & " " & kod2 & " " & miejscowosc2, 1, 40)
+                    nip_kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
+                    kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal1")))
+                    kod2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal1")))
+                    miejscowosc2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
+                    wiersz1 = Mid(nip_kraj2 & " " & kraj2 & " " & kod2 & " " & miejscowosc2, 1, 40)
 
-                nip_kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
-                kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal1")))
-                kod3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal1")))
-                miejscowosc3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
-                wiersz11 = Mid(nip_kraj3 & " " & kraj3 & " " & kod3 & " " & miejscowosc3, 1, 40)
+                    nip_kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
+                    kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal1")))
+                    kod3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal1")))
+                    miejscowosc3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
+                    wiersz11 = Mid(nip_kraj3 & " " & kraj3 & " " & kod3 & " " & miejscowosc3, 1, 40)
 
 
-                '-------kierowca---------------------------------------------------
+                    '-------kierowca---------------------------------------------------
 
-                kierowca = Mid(kierowca & "   " & nr_rej1 & " " & nr_rej2, 1, 40)
-                '---------------------------------------------------------
+                    kierowca = Mid(kierowca & "   " & nr_rej1 & " " & nr_rej2, 1, 40)
+                    '---------------------------------------------------------
 
-                nip_kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
-                kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                kod_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
-                miejscowosc_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
-                wiersz21 = Mid(nip_kraj_zal2 & " " & kraj_zal2 & " " & kod_zal2 & " " & miejscowosc_zal2, 1, 40)
+                    nip_kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
+                    kraj_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
+                    kod_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
+                    miejscowosc_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+                    wiersz21 = Mid(nip_kraj_zal2 & " " & kraj_zal2 & " " & kod_zal2 & " " & miejscowosc_zal2, 1, 40)
 
-                nip_kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
-                kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal2")))
-                kod2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal2")))
-                miejscowosc2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal2")))
-                wiersz22 = Mid(nip_kraj2_zal2 & " " & kraj2_zal2 & " " & kod2_zal2 & " " & miejscowosc2_zal2, 1, 40)
+                    nip_kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
+                    kraj2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal2")))
+                    kod2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal2")))
+                    miejscowosc2_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal2")))
+                    wiersz22 = Mid(nip_kraj2_zal2 & " " & kraj2_zal2 & " " & kod2_zal2 & " " & miejscowosc2_zal2, 1, 40)
 
-                nip_kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal2")))
-                kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal2")))
-                kod3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal2")))
-                miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
-                wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
+                    nip_kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal2")))
+                    kraj3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal2")))
+                    kod3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal2")))
+                    miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
+                    wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
 
-                fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
-                ' If the read below fails, platnik_fracht stays empty and its column is padded
-                ' with 12 spaces.
-                platnik_fracht = ""
-                Try ' zabescieczenie gdy kolumny nie ma wgłownej tabeli zl
-                    platnik_fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("platnik_fracht")), "0.00"))
-                Catch ex As Exception
-                End Try
+                    fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                    ' If the read below fails, platnik_fracht stays empty and its column is padded
+                    ' with 12 spaces.
+                    platnik_fracht = ""
+                    Try ' zabescieczenie gdy kolumny nie ma wgłownej tabeli zl
+                        platnik_fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("platnik_fracht")), "0.00"))
+                    Catch ex As Exception
+                    End Try
 
-                waluta = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
-                data_zal = ""
-                ' In zl the printed date comes from data_zal, while the range filter applies to
-                ' data.
-                If glowna.myReader.GetMySqlDateTime("data_zal").IsValidDateTime = True Then
-                    data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy"))
-                End If
-                data_roz = ""
-                If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
-                    data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
-                End If
-                status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
+                    waluta = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
+                    data_zal = ""
+                    ' In zl the printed date comes from data_zal, while the range filter applies to
+                    ' data.
+                    If glowna.myReader.GetMySqlDateTime("data_zal").IsValidDateTime = True Then
+                        data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy"))
+                    End If
+                    data_roz = ""
+                    If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
+                        data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
+                    End If
+                    status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
 
-                RichTextBox1.AppendText("Lp " & il.ToString & vbCr)
-                RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
-                ' In this section the second line carries platnik_fracht in the date column and
-                ' fracht after the first loading address.
-                RichTextBox1.AppendText(CType(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz & Space(41 - Len(wiersz)) & fracht & Space(12 - Len(fracht)) & vbCr, String))
-                If Len(Trim(wiersz1)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz1 & Space(41 - Len(wiersz1)) & vbCr)
-                If Len(Trim(wiersz11)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
-                RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
-                If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
-                If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
-                RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
+                    RichTextBox1.AppendText("Lp " & il.ToString & vbCr)
+                    RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
+                    ' In this section the second line carries platnik_fracht in the date column and
+                    ' fracht after the first loading address.
+                    RichTextBox1.AppendText(CType(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz & Space(41 - Len(wiersz)) & fracht & Space(12 - Len(fracht)) & vbCr, String))
+                    If Len(Trim(wiersz1)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz1 & Space(41 - Len(wiersz1)) & vbCr)
+                    If Len(Trim(wiersz11)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
+                    RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
+                    If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
+                    If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
+                    RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
 
-            Loop
-            glowna.myReader.Close()
+                Loop
+            Finally
+                glowna.myReader.Close()
+            End Try
             glowna.myCommand.Parameters.Clear()
         End If
 

@@ -250,76 +250,76 @@ Public Class raport_kierowcow
     ''' per page. The form-level fields carry the position from one page to the next.
     ''' </summary>
     Private Sub druk_f5_v2(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim newFont As Font
-        Dim newFont2 As Font
         Dim czcionka As Font
         Dim xPosition As Single = 8
         yPosition = 0
-        newFont = New Font("ConsoleH", 7)
-        newFont2 = New Font("Courier New", 12)
-        czcionka = newFont
-        Dim lineHeight As String = 16
-        Dim lineHeight2 As String = 19
-        Dim liczba_l As Integer = RichTextBox1.Lines.Count() 'liczba linijek
+        Using newFont As Font = New Font("ConsoleH", 7)
+            Using newFont2 As Font = New Font("Courier New", 12)
+                czcionka = newFont
+                Dim lineHeight As String = 16
+                Dim lineHeight2 As String = 19
+                Dim liczba_l As Integer = RichTextBox1.Lines.Count() 'liczba linijek
 
-        Dim currentLine As String
+                Dim currentLine As String
 
-        For i = lp To liczba_l - 1
-            currentLine = RichTextBox1.Lines(i)
-            ' Empty lines among the last two skip both page-break checks, so trailing blank text
-            ' cannot open an extra empty page.
-            If (lp = liczba_l - 2 Or lp = liczba_l - 1) And currentLine = "" Then
-            Else
-                ' The first "Zlecenia transportu" line always starts a new page. The flag makes
-                ' this happen only once. Because lp is not advanced before Return, the same line
-                ' is met again on the next page, and without the flag it would break the page
-                ' again on every call.
-                If Mid(currentLine, 1, 19) = "Zlecenia transportu" And byly_zlecenia = False Then
-
-                    byly_zlecenia = True
-                    yPosition = 0
-                    e.HasMorePages = True
-                    Return
-                Else
-                    e.HasMorePages = False
-
-                    ' The page is full once yPosition passes 1080 in the page's default units. The
-                    ' line that would not fit is carried to the next page.
-                    If yPosition > 1080 Then
-
-                        yPosition = 0
-                        e.HasMorePages = True
-                        Return
+                For i = lp To liczba_l - 1
+                    currentLine = RichTextBox1.Lines(i)
+                    ' Empty lines among the last two skip both page-break checks, so trailing blank text
+                    ' cannot open an extra empty page.
+                    If (lp = liczba_l - 2 Or lp = liczba_l - 1) And currentLine = "" Then
                     Else
-                        e.HasMorePages = False
+                        ' The first "Zlecenia transportu" line always starts a new page. The flag makes
+                        ' this happen only once. Because lp is not advanced before Return, the same line
+                        ' is met again on the next page, and without the flag it would break the page
+                        ' again on every call.
+                        If Mid(currentLine, 1, 19) = "Zlecenia transportu" And byly_zlecenia = False Then
+
+                            byly_zlecenia = True
+                            yPosition = 0
+                            e.HasMorePages = True
+                            Return
+                        Else
+                            e.HasMorePages = False
+
+                            ' The page is full once yPosition passes 1080 in the page's default units. The
+                            ' line that would not fit is carried to the next page.
+                            If yPosition > 1080 Then
+
+                                yPosition = 0
+                                e.HasMorePages = True
+                                Return
+                            Else
+                                e.HasMorePages = False
+                            End If
+
+                        End If
+                    End If
+                    ' Report and section titles use Courier New 12. Every other line uses ConsoleH 7.
+                    If Mid(currentLine, 1, 20) = "Ewidencja transportu" _
+                        Or Mid(currentLine, 1, 19) = "Zlecenia transportu" Then
+                        czcionka = newFont2
+                    Else
+                        czcionka = newFont
                     End If
 
-                End If
-            End If
-            ' Report and section titles use Courier New 12. Every other line uses ConsoleH 7.
-            If Mid(currentLine, 1, 20) = "Ewidencja transportu" _
-                Or Mid(currentLine, 1, 19) = "Zlecenia transportu" Then
-                czcionka = newFont2
-            Else
-                czcionka = newFont
-            End If
+                    ' Underline rows are lifted 8 units, so they advance only 8 instead of 16. For
+                    ' example, with yPosition at 100, an underline is drawn at 108 rather than 116.
+                    If Mid(currentLine, 1, 13) = "_____________" Then
+                        yPosition = yPosition - 8
+                    End If
 
-            ' Underline rows are lifted 8 units, so they advance only 8 instead of 16. For
-            ' example, with yPosition at 100, an underline is drawn at 108 rather than 116.
-            If Mid(currentLine, 1, 13) = "_____________" Then
-                yPosition = yPosition - 8
-            End If
-
-            yPosition = yPosition + lineHeight
-            Dim s As String
-            s = currentLine
-            e.Graphics.DrawString(s, czcionka, Brushes.Black, xPosition, yPosition, New StringFormat())
-            ' lp is advanced only after a line is drawn. Any Return above therefore leaves the
-            ' current line to be printed first on the next page.
-            lp = lp + 1
-        Next
-        ' Returning with HasMorePages False ends the print job.
-        e.Graphics.ResetTransform()
+                    yPosition = yPosition + lineHeight
+                    Dim s As String
+                    s = currentLine
+                    e.Graphics.DrawString(s, czcionka, Brushes.Black, xPosition, yPosition, New StringFormat())
+                    ' lp is advanced only after a line is drawn. Any Return above therefore leaves the
+                    ' current line to be printed first on the next page.
+                    lp = lp + 1
+                Next
+                ' Returning with HasMorePages False ends the print job.
+                e.Graphics.ResetTransform()
+            End Using
+        End Using
     End Sub
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         Me.Close()
@@ -501,102 +501,107 @@ Public Class raport_kierowcow
         Dim data_x1 As MySqlDateTime
         Dim data_x2 As MySqlDateTime
 
-        While WindowsApplication1.glowna.myReader.Read
-            nrd = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nrd")))
+        Try
+            While WindowsApplication1.glowna.myReader.Read
+                nrd = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nrd")))
 
-            nazwa_odb = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nodb")))
-            kierowca = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kierowca")))
-            nr_rej1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nr_rej1")))
-            nr_rej2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nr_rej2")))
-            nip_kraj_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal1")))
-            kraj_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal1")))
-            kod_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal1")))
-            miejscowosc_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal1")))
+                nazwa_odb = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nodb")))
+                kierowca = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kierowca")))
+                nr_rej1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nr_rej1")))
+                nr_rej2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nr_rej2")))
+                nip_kraj_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal1")))
+                kraj_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal1")))
+                kod_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal1")))
+                miejscowosc_zal1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal1")))
 
-            zal1 = Mid(nip_kraj_zal1 + " " + kraj_zal1 + " " + kod_zal1 + " " + miejscowosc_zal1, 1, 40)
+                zal1 = Mid(nip_kraj_zal1 + " " + kraj_zal1 + " " + kod_zal1 + " " + miejscowosc_zal1, 1, 40)
 
-            nip_kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
-            kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal1")))
-            kod_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal1")))
-            miejscowosc_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
+                nip_kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
+                kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal1")))
+                kod_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal1")))
+                miejscowosc_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
 
-            zal2 = Mid(nip_kraj_roz1 + " " + kraj_roz1 + " " + kod_roz1 + " " + miejscowosc_roz1, 1, 40)
+                zal2 = Mid(nip_kraj_roz1 + " " + kraj_roz1 + " " + kod_roz1 + " " + miejscowosc_roz1, 1, 40)
 
-            nip_kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
-            kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj3_zal1")))
-            kod_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod3_zal1")))
-            miejscowosc_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
+                nip_kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
+                kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj3_zal1")))
+                kod_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod3_zal1")))
+                miejscowosc_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
 
-            zal3 = Mid(nip_kraj_zal3 + " " + kraj_zal3 + " " + kod_zal3 + " " + miejscowosc_zal3, 1, 40)
-
-
-            kierowca = Mid(kierowca & "   " & nr_rej1 + " " + nr_rej2, 1, 40)
+                zal3 = Mid(nip_kraj_zal3 + " " + kraj_zal3 + " " + kod_zal3 + " " + miejscowosc_zal3, 1, 40)
 
 
-            nip_kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal2")))
-            kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal2")))
-            kod_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal2")))
-            miejscowosc_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal2")))
-
-            roz1 = Mid(nip_kraj_zal2 + " " + kraj_zal2 + " " + kod_zal2 + " " + miejscowosc_zal2, 1, 40)
-
-            nip_kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
-            kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal2")))
-            kod_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal2")))
-            miejscowosc_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal2")))
-
-            roz2 = Mid(nip_kraj_roz2 + " " + kraj_roz2 + " " + kod_roz2 + " " + miejscowosc_roz2, 1, 40)
-
-            nip_kraj_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj3_zal2")))
-            kraj_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj3_zal2")))
-            kod_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod3_zal2")))
-            miejscowosc_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
+                kierowca = Mid(kierowca & "   " & nr_rej1 + " " + nr_rej2, 1, 40)
 
 
-            roz3 = Mid(nip_kraj_roz3 + " " + kraj_roz3 + " " + kod_roz3 + " " + miejscowosc_roz3, 1, 40)
+                nip_kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal2")))
+                kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal2")))
+                kod_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal2")))
+                miejscowosc_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal2")))
 
-            ' The freight is shown with exactly two decimals.
-            fracht = Convert.ToString(Format(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("fracht")), "0.00"))
-            waluta = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("waluta")))
+                roz1 = Mid(nip_kraj_zal2 + " " + kraj_zal2 + " " + kod_zal2 + " " + miejscowosc_zal2, 1, 40)
 
-            dataF = ""
+                nip_kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
+                kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal2")))
+                kod_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal2")))
+                miejscowosc_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal2")))
 
-            ' Invalid MySQL dates, such as zero dates, are left as an empty string instead of
-            ' being converted.
-            data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
-            If data_x1.IsValidDateTime Then
-                data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
-                dataF = Convert.ToString(Format(data_x2.GetDateTime, "dd.MM.yyyy"))
-            End If
-            dataF2 = ""
-            data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
-            If data_x2.IsValidDateTime Then
-                data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
-                dataF2 = Convert.ToString(Format(data_x1.GetDateTime, "dd.MM.yyyy"))
-            End If
+                roz2 = Mid(nip_kraj_roz2 + " " + kraj_roz2 + " " + kod_roz2 + " " + miejscowosc_roz2, 1, 40)
 
-            X = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("X")))
-
-            wst = Convert.ToInt16(Mid(dataF, 4, 2)) - 1
-            ' Characters 4 to 10 of "dd.MM.yyyy" give "MM.yyyy". A heading is written whenever
-            ' this changes, so the same month in a different year gets its own heading. Rows come
-            ' sorted by data, so each month appears once.
-            If miesiac1 <> Mid(dataF, 4, 7) Then
-                ' The month name is looked up by the two-digit month text and indented 45 columns.
-                RichTextBox1.AppendText(Chr(13) & Chr(13) & Space(45) + WindowsApplication1.glowna.miesiace(Mid(dataF, 4, 2)).ToUpper + Chr(13))
-                miesiac1 = Mid(dataF, 4, 7)
-            End If
-            ' The place is cut to 31 characters so that the padding after it is never negative.
-            miejscowosc_zal1 = Mid(miejscowosc_zal1, 1, 31)
-            ' The fixed-width row is 31 place + 12 loading date + 3 + 12 unloading date + 13 + 17
-            ' plates + 12 price, which is 100 columns. The price is right-aligned: "1500.00" (7
-            ' characters) gets 5 leading spaces. The plates appear as "nr_rej1/nr_rej2", or as
-            ' nr_rej1 alone when nr_rej2 is empty.
-            RichTextBox1.AppendText(miejscowosc_zal1 + Space(31 - Len(miejscowosc_zal1)) + dataF + Space(12 - Len(dataF)) + Space(3) + dataF2 + Space(12 - Len(dataF2)) + Space(13) + nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, "") + Space(17 - Len(nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, ""))) + Space(12 - Len(fracht)) + fracht + Chr(13))
+                nip_kraj_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj3_zal2")))
+                kraj_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj3_zal2")))
+                kod_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod3_zal2")))
+                miejscowosc_roz3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
 
 
-        End While
-        WindowsApplication1.glowna.myReader.Close()
+                roz3 = Mid(nip_kraj_roz3 + " " + kraj_roz3 + " " + kod_roz3 + " " + miejscowosc_roz3, 1, 40)
+
+                ' The freight is shown with exactly two decimals.
+                fracht = Convert.ToString(Format(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                waluta = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("waluta")))
+
+                dataF = ""
+
+                ' Invalid MySQL dates, such as zero dates, are left as an empty string instead of
+                ' being converted.
+                data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
+                If data_x1.IsValidDateTime Then
+                    data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
+                    dataF = Convert.ToString(Format(data_x2.GetDateTime, "dd.MM.yyyy"))
+                End If
+                dataF2 = ""
+                data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
+                If data_x2.IsValidDateTime Then
+                    data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
+                    dataF2 = Convert.ToString(Format(data_x1.GetDateTime, "dd.MM.yyyy"))
+                End If
+
+                X = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("X")))
+
+                wst = Convert.ToInt16(Mid(dataF, 4, 2)) - 1
+                ' Characters 4 to 10 of "dd.MM.yyyy" give "MM.yyyy". A heading is written whenever
+                ' this changes, so the same month in a different year gets its own heading. Rows come
+                ' sorted by data, so each month appears once.
+                If miesiac1 <> Mid(dataF, 4, 7) Then
+                    ' The month name is looked up by the two-digit month text and indented 45 columns.
+                    RichTextBox1.AppendText(Chr(13) & Chr(13) & Space(45) + WindowsApplication1.glowna.miesiace(Mid(dataF, 4, 2)).ToUpper + Chr(13))
+                    miesiac1 = Mid(dataF, 4, 7)
+                End If
+                ' The place is cut to 31 characters and the plates to 17, so that the padding after
+                ' them is never negative.
+                miejscowosc_zal1 = Mid(miejscowosc_zal1, 1, 31)
+                nr_rej2 = Mid(nr_rej2, 1, 16 - Len(nr_rej1))
+                ' The fixed-width row is 31 place + 12 loading date + 3 + 12 unloading date + 13 + 17
+                ' plates + 12 price, which is 100 columns. The price is right-aligned: "1500.00" (7
+                ' characters) gets 5 leading spaces. The plates appear as "nr_rej1/nr_rej2", or as
+                ' nr_rej1 alone when nr_rej2 is empty.
+                RichTextBox1.AppendText(miejscowosc_zal1 + Space(31 - Len(miejscowosc_zal1)) + dataF + Space(12 - Len(dataF)) + Space(3) + dataF2 + Space(12 - Len(dataF2)) + Space(13) + nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, "") + Space(17 - Len(nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, ""))) + Space(12 - Len(fracht)) + fracht + Chr(13))
+
+
+            End While
+        Finally
+            WindowsApplication1.glowna.myReader.Close()
+        End Try
 
         ' Mono's RichTextBox breaks lines only at vbLf; with vbCr the listing is one wrapped line
         ' on screen and in Lines.

@@ -74,40 +74,43 @@ Public Class rzodbiorcami_drukowanie
         glowna.sql = "select * from `zo` order by odb;"
         glowna.myCommand.CommandText = glowna.sql
         glowna.myReader = glowna.myCommand.ExecuteReader
-        While glowna.myReader.Read
-            i += 1
-            j += 1
-            a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
-            b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
-            c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
-            nd1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
-            ' The name is cut to 49 characters so its padding can never go negative.
-            b = Mid(b, 1, 49)
-            nd2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb")))
-            nd3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
-            'ponizej
-            nd4 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
-            sp2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
-            nd5 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
-            sp3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
-
-            ' Columns are fixed width, padded with Space(width - Len). For example, i = 7 gives "
-            ' 7". The code, postal code, town and street must not be longer than 8, 6, 20 and 25
-            ' characters, or Space gets a negative count and throws.
-            RichTextBox1.AppendText(Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " " & Chr(13))
-
-            ' The second name line is shown only when it is non-empty.
-            If Len(c) > 0 Then
-                RichTextBox1.AppendText(Space(14) & c & Chr(13))
+        Try
+            While glowna.myReader.Read
+                i += 1
                 j += 1
-            End If
-            ' The second line holds NIP, phone, bank and account, indented 14 spaces under the
-            ' name. Its widths 17, 23 and 31 follow the same padding rule.
-            RichTextBox1.AppendText(Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & Chr(13))
+                a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
+                b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
+                c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
+                nd1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
+                ' The name, town and street are cut to 49, 20 and 25 characters so their padding can
+                ' never go negative.
+                b = Mid(b, 1, 49)
+                nd2 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))), 1, 20)
+                nd3 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))), 1, 25)
+                'ponizej
+                nd4 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
+                sp2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
+                nd5 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
+                sp3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
 
-            j += 1
-        End While
-        glowna.myReader.Close()
+                ' Columns are fixed width, padded with Space(width - Len). For example, i = 7 gives "
+                ' 7". The code and postal code fit their columns of 8 and 6 as zo holds them.
+                RichTextBox1.AppendText(Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " " & Chr(13))
+
+                ' The second name line is shown only when it is non-empty.
+                If Len(c) > 0 Then
+                    RichTextBox1.AppendText(Space(14) & c & Chr(13))
+                    j += 1
+                End If
+                ' The second line holds NIP, phone, bank and account, indented 14 spaces under the
+                ' name. Its widths 17, 23 and 31 follow the same padding rule.
+                RichTextBox1.AppendText(Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & Chr(13))
+
+                j += 1
+            End While
+        Finally
+            glowna.myReader.Close()
+        End Try
         RichTextBox1.AppendText("______________________________________________________________________________________________________________________________" & Chr(13))
 
         ' The caret is moved to the start so the view opens at the top of the list.
@@ -172,163 +175,166 @@ Public Class rzodbiorcami_drukowanie
     End Sub
 
     Private Sub druk_dokumentu(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim mn12 As Font
         Dim nd1, nd2, nd3, nd4, nd5, sp, sp2, sp3 As Object
-        mn12 = New Font("ConsoleH", 7)
+        Using mn12 As Font = New Font("ConsoleH", 7)
 
-        Dim nodb1, nodb2, nodb3, nodb4 As Object
+            Dim nodb1, nodb2, nodb3, nodb4 As Object
 
-        Dim i As Short
+            Dim i As Short
 
-        Dim Y1, Y2 As Single
-        Dim X1, X2 As String
+            Dim Y1, Y2 As Single
+            Dim X1, X2 As String
 
-        Dim total As Integer = 0
+            Dim total As Integer = 0
 
-        Y1 = 0
-        Dim h As Integer = FirstPoint
-        Dim mn14 As Font
-        Dim a, b, c As Object
-        Dim e1, e2 As Single
-        e1 = 25
-        e2 = 10
-        mn14 = New Font("Courier New", 16)
-        Y2 = 16
-        X2 = 16
-        ' The firm data is read again on every page, although only the first page draws it.
-        glowna.sql = "select nodb,nodb1,nodb2,nodb3,nodb4,kodb,modb,uodb from firma;"
-        glowna.myCommand.CommandText = glowna.sql
-        glowna.myReader = glowna.myCommand.ExecuteReader
-        While glowna.myReader.Read
-            nodb1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
-            nodb2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
-            nodb3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
-            nodb4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
-            sp2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
-        End While
-        glowna.myReader.Close()
-        yPosition = 0
-
-        ' Write headers: 
-        If FirstPoint = 0 Then
-
-            sp = nodb1
-            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-
-            If Len(nodb2) > 0 Then
-                yPosition = yPosition + Y2
-                sp = nodb2
-                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            End If
-            If Len(nodb3) > 0 Then
-                yPosition = yPosition + Y2
-                sp = nodb3
-                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            End If
-
-            If Len(nodb4) > 0 Then
-                yPosition = yPosition + Y2
-                sp = nodb4
-                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            End If
-
-            If Len(sp2) > 0 Then
-                yPosition = yPosition + Y2
-                sp = sp2
-                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            End If
-
-            yPosition = yPosition + Y2 + Y2
-            sp = "KATALOG KONTRAHENTÓW" & Space(20) & "DATA " & Format(Now, "dd.MM.yyyy")
-            e.Graphics.DrawString(sp, mn14, Brushes.Black, e2, yPosition, New StringFormat())
-            yPosition = yPosition + Y2 + Y2
-            sp = "______________________________________________________________________________________________________________________________"
-            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            yPosition = yPosition + Y2 + 3
-            sp = "  LP|KOD     |NAZWA                                             |KOD p.|MIEJSCOWOŚĆ         |ULICA                    "
-            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            ' Subtracting 7 pulls the underline up close to the column titles.
-            yPosition = yPosition + Y2 - 7
-            sp = "______________________________________________________________________________________________________________________________"
-            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-
-        End If
-
-        ' Write detail rows: 
-
-        glowna.sql = "select count(*) from `zo` ;"
-        glowna.myCommand.CommandText = glowna.sql
-        ' If the offset is already beyond the contractor count, the page ends with no rows.
-        If FirstPoint > glowna.myCommand.ExecuteScalar Then
-            e.HasMorePages = False
-
-            Exit Sub
-        End If
-
-        ' LP numbering carries on across pages because i starts at the number of rows already
-        ' printed.
-        i = FirstPoint  ' pierwsza pozycja
-        ' Each page reads at most 50 contractors, starting at offset FirstPoint in the same odb
-        ' order as the screen list, so the pages together print the full list in order.
-        glowna.sql = "select * from `zo` order by odb limit " & Convert.ToString(FirstPoint) & ",50 ;"
-        glowna.myCommand.CommandText = glowna.sql
-        glowna.myReader = glowna.myCommand.ExecuteReader
-        While glowna.myReader.Read
-            i += 1
-            a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
-            b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
-            c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
-            nd1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
-            b = Mid(b, 1, 49)
-            nd2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb")))
-            nd3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
-            'ponizej
-            nd4 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
-            sp2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
-            nd5 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
-            sp3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
-            yPosition = yPosition + Y2
-            ' This row layout must match the screen row built in the Shown handler, so the
-            ' printout lines up the same way.
-            sp = Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " "
-
-            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-
-            If Len(c) > 0 Then
-                yPosition = yPosition + Y2
-                sp = Space(14) + c
-                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-            End If
-            yPosition = yPosition + Y2
-            sp = Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & Chr(13)
-            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-
-            h = h + 1
-
-            ' The page ends as soon as a finished row puts yPosition past 1080. Any rows still
-            ' unread in this batch of 50 are fetched again by the next page's query.
-            If yPosition > 1080 Then
-                e.HasMorePages = True
-                ' h started at FirstPoint and grew by one per printed row, so it is the offset for
-                ' the next page's LIMIT. For example, if the first page ends after 30 rows, the
-                ' next page runs "limit 30,50" and numbers from 31.
-                FirstPoint = h  ' zapamietujemy pozycje gdzie koniec wyrdruku
+            Y1 = 0
+            Dim h As Integer = FirstPoint
+            Dim a, b, c As Object
+            Dim e1, e2 As Single
+            e1 = 25
+            e2 = 10
+            Using mn14 As Font = New Font("Courier New", 16)
+                Y2 = 16
+                X2 = 16
+                ' The firm data is read again on every page, although only the first page draws it.
+                glowna.sql = "select nodb,nodb1,nodb2,nodb3,nodb4,kodb,modb,uodb from firma;"
+                glowna.myCommand.CommandText = glowna.sql
+                glowna.myReader = glowna.myCommand.ExecuteReader
+                While glowna.myReader.Read
+                    nodb1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
+                    nodb2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
+                    nodb3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
+                    nodb4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
+                    sp2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
+                End While
                 glowna.myReader.Close()
-                Exit Sub
-            End If
-            ' This is cleared after every row that fits, so a page that runs out of rows before
-            ' the limit ends the job.
-            e.HasMorePages = False
-        End While
-        glowna.myReader.Close()
-        yPosition = yPosition + Y2 - 7
-        sp = "______________________________________________________________________________________________________________________________"
-        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                yPosition = 0
 
-        total = total + 1
+                ' Write headers: 
+                If FirstPoint = 0 Then
 
-        e.Graphics.ResetTransform()
+                    sp = nodb1
+                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
 
+                    If Len(nodb2) > 0 Then
+                        yPosition = yPosition + Y2
+                        sp = nodb2
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    End If
+                    If Len(nodb3) > 0 Then
+                        yPosition = yPosition + Y2
+                        sp = nodb3
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    End If
+
+                    If Len(nodb4) > 0 Then
+                        yPosition = yPosition + Y2
+                        sp = nodb4
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    End If
+
+                    If Len(sp2) > 0 Then
+                        yPosition = yPosition + Y2
+                        sp = sp2
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    End If
+
+                    yPosition = yPosition + Y2 + Y2
+                    sp = "KATALOG KONTRAHENTÓW" & Space(20) & "DATA " & Format(Now, "dd.MM.yyyy")
+                    e.Graphics.DrawString(sp, mn14, Brushes.Black, e2, yPosition, New StringFormat())
+                    yPosition = yPosition + Y2 + Y2
+                    sp = "______________________________________________________________________________________________________________________________"
+                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    yPosition = yPosition + Y2 + 3
+                    sp = "  LP|KOD     |NAZWA                                             |KOD p.|MIEJSCOWOŚĆ         |ULICA                    "
+                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    ' Subtracting 7 pulls the underline up close to the column titles.
+                    yPosition = yPosition + Y2 - 7
+                    sp = "______________________________________________________________________________________________________________________________"
+                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+
+                End If
+
+                ' Write detail rows: 
+
+                glowna.sql = "select count(*) from `zo` ;"
+                glowna.myCommand.CommandText = glowna.sql
+                ' If the offset is already beyond the contractor count, the page ends with no rows.
+                If FirstPoint > glowna.myCommand.ExecuteScalar Then
+                    e.HasMorePages = False
+
+                    Exit Sub
+                End If
+
+                ' LP numbering carries on across pages because i starts at the number of rows already
+                ' printed.
+                i = FirstPoint  ' pierwsza pozycja
+                ' Each page reads at most 50 contractors, starting at offset FirstPoint in the same odb
+                ' order as the screen list, so the pages together print the full list in order.
+                glowna.sql = "select * from `zo` order by odb limit " & Convert.ToString(FirstPoint) & ",50 ;"
+                glowna.myCommand.CommandText = glowna.sql
+                glowna.myReader = glowna.myCommand.ExecuteReader
+                Try
+                    While glowna.myReader.Read
+                        i += 1
+                        a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
+                        b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
+                        c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
+                        nd1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
+                        b = Mid(b, 1, 49)
+                        nd2 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))), 1, 20)
+                        nd3 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))), 1, 25)
+                        'ponizej
+                        nd4 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
+                        sp2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
+                        nd5 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
+                        sp3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
+                        yPosition = yPosition + Y2
+                        ' This row layout must match the screen row built in the Shown handler, so the
+                        ' printout lines up the same way.
+                        sp = Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " "
+
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+
+                        If Len(c) > 0 Then
+                            yPosition = yPosition + Y2
+                            sp = Space(14) + c
+                            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        End If
+                        yPosition = yPosition + Y2
+                        sp = Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & Chr(13)
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+
+                        h = h + 1
+
+                        ' The page ends as soon as a finished row puts yPosition past 1080. Any rows still
+                        ' unread in this batch of 50 are fetched again by the next page's query.
+                        If yPosition > 1080 Then
+                            e.HasMorePages = True
+                            ' h started at FirstPoint and grew by one per printed row, so it is the offset for
+                            ' the next page's LIMIT. For example, if the first page ends after 30 rows, the
+                            ' next page runs "limit 30,50" and numbers from 31.
+                            FirstPoint = h  ' zapamietujemy pozycje gdzie koniec wyrdruku
+                            glowna.myReader.Close()
+                            Exit Sub
+                        End If
+                        ' This is cleared after every row that fits, so a page that runs out of rows before
+                        ' the limit ends the job.
+                        e.HasMorePages = False
+                    End While
+                Finally
+                    glowna.myReader.Close()
+                End Try
+                yPosition = yPosition + Y2 - 7
+                sp = "______________________________________________________________________________________________________________________________"
+                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+
+                total = total + 1
+
+                e.Graphics.ResetTransform()
+
+            End Using
+        End Using
     End Sub
 
 

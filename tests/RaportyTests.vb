@@ -29,7 +29,8 @@ Public Class RaportyTests
                              Ui.Run(Sub()
                                         Etiuda.Start()
                                         Sql("update firma set nodb='TRANS SP. Z O.O.', nodb1='UL. DLUGA 1'")
-                                        Sql("insert into zo (odb,nodb,kodb,modb,uodb) values ('K2','BETA','00-950','WARSZAWA','PROSTA 2'),('K1','ALFA','31-001','KRAKOW','RYNEK 1')")
+                                        Sql("insert into zo (odb,nodb,kodb,modb,uodb) values ('K2','BETA','00-950','WARSZAWA','PROSTA 2'),('K1','ALFA','31-001','KRAKOW','RYNEK 1')," &
+                                            "('K3','GAMMA','14-200','NOWE MIASTO LUBAWSKIE','ALEJA WOJSKA POLSKIEGO 124B')")
                                         Ui.Dialog(Of rzodbiorcami_drukowanie)(Sub(f)
                                                                                  tekst = f.RichTextBox1.Text
                                                                                  Ui.Zamknij()
@@ -43,8 +44,14 @@ Public Class RaportyTests
         Assert.StartsWith(vbLf & "TRANS SP. Z O.O." & vbLf & "UL. DLUGA 1" & vbLf, tekst)
         Assert.InRange(tekst.IndexOf("   1 K1       ALFA"), 1, tekst.IndexOf("   2 K2       BETA") - 1)
         Assert.Contains("KRAKOW", tekst)
+        ' A town over 20 and a street over 25 characters are cut to their columns.
+        Dim wiersze = tekst.Split(CChar(vbLf))
+        Dim k1 = wiersze.First(Function(x) x.Contains(" K1 ")), k3 = wiersze.First(Function(x) x.Contains(" K3 "))
+        Assert.Equal(k1.IndexOf("RYNEK 1"), k3.IndexOf("ALEJA WOJSKA POLSKIEGO 12 "))
+        Assert.EndsWith(" NOWE MIASTO LUBAWSKI ALEJA WOJSKA POLSKIEGO 12 ", k3)
         Assert.Contains("TRANS SP. Z O.O.", pdf)
         Assert.Contains("ALFA", pdf)
+        Assert.Contains("NOWE MIASTO LUBAWSKI", pdf)
     End Sub
     ''' <summary>The next window is form3, opened from the main window: klawisz on its grid opens the report, then Esc closes it.</summary>
     Private Shared Sub Z_ewidencji(ByVal klawisz As Keys)
@@ -121,7 +128,8 @@ Public Class RaportyTests
                                         Sql("insert into zt (nrd,data,data2,kierowca,nr_rej1,nr_rej2,nodb,miejscowosc_zal1,fracht) values " &
                                             "('1','2025-03-10','2025-03-12','KOWALSKI','WA111','WB222','ALFA','KRAKOW',1500)," &
                                             "('2','2025-04-02','2025-04-03','KOWALSKI','WA111','','ALFA','GDANSK',800)," &
-                                            "('3','2025-04-05','2025-04-06','NOWAK','WA333','','BETA','OPOLE',700)")
+                                            "('3','2025-04-05','2025-04-06','NOWAK','WA333','','BETA','OPOLE',700)," &
+                                            "('4','2025-04-20','2025-04-22','KOWALSKI','DWR 12345','DWR 6789A','ALFA','WROCLAW',1200)")
                                         Z_ewidencji(Keys.F11)
                                         Ui.Dialog(Of raport_kierowcow)(Sub(f)
                                                                           f.ComboBox3.Text = "KOWALSKI"
@@ -142,6 +150,8 @@ Public Class RaportyTests
         Assert.Contains("10.03.2025", tekst)
         Assert.Contains("WA111/WB222", tekst)
         Assert.Contains("1500,00", tekst)
+        ' Two plates over 17 characters together are cut to their column, before the price.
+        Assert.Contains("DWR 12345/DWR 678     1200,00", tekst)
         Assert.DoesNotContain("OPOLE", tekst)
         Assert.Contains("GDANSK", pdf)
     End Sub
