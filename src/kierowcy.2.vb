@@ -135,13 +135,17 @@ Partial Public Class kierowcy
         If TabControl1.SelectedIndex = 0 Then
             If tryb = "dopisanie" Then
                 If DataGridView4.RowCount > 0 Then
-                    ' A first cell that is empty or Nothing marks a row that was added but never
-                    ' saved. Leaving add mode removes that row.
-                    If DataGridView4.Rows(DataGridView4.CurrentRow.Index).Cells(0).Value = "" Then
-                        DataGridView4.Rows.Remove(DataGridView4.CurrentRow)
-                        f = f - 1
+                    ' The added row is the last one; a first cell that is empty or Nothing marks
+                    ' it as never saved. Leaving add mode, also by selecting another row, removes it.
+                    If DataGridView4.Rows(DataGridView4.RowCount - 1).Cells(0).Value = "" Then
+                        ' The first row is selected only when the removed row was the current one;
+                        ' a row the user selected meanwhile stays current. tryb is cleared before
+                        ' the row goes, as removing it runs SelectionChanged and so wylacz again.
+                        Dim biezacy As Boolean = DataGridView4.CurrentRow Is DataGridView4.Rows(DataGridView4.RowCount - 1)
                         tryb = ""
-                        If DataGridView4.RowCount > 0 Then
+                        DataGridView4.Rows.RemoveAt(DataGridView4.RowCount - 1)
+                        f = f - 1
+                        If DataGridView4.RowCount > 0 And biezacy Then
                             DataGridView4.CurrentCell = DataGridView4.Rows(0).Cells(0)
                             DataGridView4.FirstDisplayedScrollingRowIndex = 0
                             ' The handler is called with Nothing for both arguments, so it must
@@ -158,11 +162,12 @@ Partial Public Class kierowcy
         If TabControl1.SelectedIndex = 1 Then
             If tryb = "dopisanie" Then
                 If DataGridView1.RowCount > 0 Then
-                    If DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value = "" Then
-                        DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
-                        k = k - 1
+                    If DataGridView1.Rows(DataGridView1.RowCount - 1).Cells(0).Value = "" Then
+                        Dim biezacy As Boolean = DataGridView1.CurrentRow Is DataGridView1.Rows(DataGridView1.RowCount - 1)
                         tryb = ""
-                        If DataGridView1.RowCount > 0 Then
+                        DataGridView1.Rows.RemoveAt(DataGridView1.RowCount - 1)
+                        k = k - 1
+                        If DataGridView1.RowCount > 0 And biezacy Then
                             DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
                             DataGridView1.FirstDisplayedScrollingRowIndex = 0
                             DataGridView1_SelectionChanged(Nothing, Nothing)
@@ -177,11 +182,12 @@ Partial Public Class kierowcy
         If TabControl1.SelectedIndex = 2 Then
             If tryb = "dopisanie" Then
                 If DataGridView2.RowCount > 0 Then
-                    If DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value = "" Then
-                        DataGridView2.Rows.Remove(DataGridView2.CurrentRow)
-                        m = m - 1
+                    If DataGridView2.Rows(DataGridView2.RowCount - 1).Cells(0).Value = "" Then
+                        Dim biezacy As Boolean = DataGridView2.CurrentRow Is DataGridView2.Rows(DataGridView2.RowCount - 1)
                         tryb = ""
-                        If DataGridView2.RowCount > 0 Then
+                        DataGridView2.Rows.RemoveAt(DataGridView2.RowCount - 1)
+                        m = m - 1
+                        If DataGridView2.RowCount > 0 And biezacy Then
                             DataGridView2.CurrentCell = DataGridView2.Rows(0).Cells(0)
                             DataGridView2.FirstDisplayedScrollingRowIndex = 0
                             ' tryb is cleared before this call because the handler calls wylacz
@@ -198,11 +204,12 @@ Partial Public Class kierowcy
         If TabControl1.SelectedIndex = 3 Then
             If tryb = "dopisanie" Then
                 If DataGridView3.RowCount > 0 Then
-                    If DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value = "" Then
-                        DataGridView3.Rows.Remove(DataGridView3.CurrentRow)
-                        n = n - 1
+                    If DataGridView3.Rows(DataGridView3.RowCount - 1).Cells(0).Value = "" Then
+                        Dim biezacy As Boolean = DataGridView3.CurrentRow Is DataGridView3.Rows(DataGridView3.RowCount - 1)
                         tryb = ""
-                        If DataGridView3.RowCount > 0 Then
+                        DataGridView3.Rows.RemoveAt(DataGridView3.RowCount - 1)
+                        n = n - 1
+                        If DataGridView3.RowCount > 0 And biezacy Then
                             DataGridView3.CurrentCell = DataGridView3.Rows(0).Cells(0)
                             DataGridView3.FirstDisplayedScrollingRowIndex = 0
                             DataGridView3_SelectionChanged(Nothing, Nothing)

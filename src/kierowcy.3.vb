@@ -596,9 +596,11 @@ Partial Public Class kierowcy
         End If
         ' Escape with the list open is left to the ComboBox, which closes the list. With the list
         ' closed in "dopisanie" mode, the current grid row is removed and f is decremented, so
-        ' CurrentRow must not be Nothing here.
+        ' CurrentRow must not be Nothing here. tryb is cleared first, as the removal runs wylacz
+        ' through SelectionChanged.
         If e.KeyData = Keys.Escape And Not ComboBox61.DroppedDown Then
             If tryb = "dopisanie" Then
+                tryb = ""
                 DataGridView4.Rows.Remove(DataGridView4.Rows(DataGridView4.CurrentRow.Index))
                 f -= 1
                 e.SuppressKeyPress = True

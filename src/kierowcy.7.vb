@@ -9,9 +9,9 @@ Partial Public Class kierowcy
     ''' click builds the list for the active tab. A click while the list is shown prints it.
     ''' </summary>
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
-        ' And evaluates both sides. With tab 0 selected this falls through to Else, which only
-        ' prints if a list is already open.
-        If Panel5.Visible = False And Not TabControl1.SelectedIndex = 0 Then
+        ' And evaluates both sides. With tab 0 selected or a list shown this falls through to
+        ' Else, which only prints if a list is already open.
+        If Panel5.Visible = False And RichTextBox1.Visible = False And Not TabControl1.SelectedIndex = 0 Then
             ' ww counts weeks, so the default range starts 21 days before now and ends today, both
             ' as dd.MM.yyyy text.
             TextBox51.Text = Format(DateAdd("ww", -3, Now()), "dd.MM.yyyy")
@@ -66,7 +66,7 @@ Partial Public Class kierowcy
                 End Try
 
             Else
-                If TabControl1.SelectedIndex = 1 Then
+                If TabControl1.SelectedIndex = 1 And DataGridView1.CurrentRow IsNot Nothing Then
                     ' Column padding assumes a fixed-pitch font. If the named font is missing,
                     ' Windows Forms substitutes another and columns may not line up.
                     Dim font1 As New Font("ConsoleH", 7)
@@ -95,8 +95,8 @@ Partial Public Class kierowcy
                     RichTextBox1.Font = font1
                     ' Setting Text discards the previous list before the new one is appended.
                     RichTextBox1.Text = Chr(13) & Chr(13)
-                    ' Needs a selected row, because CurrentRow is Nothing when the grid has no
-                    ' rows.
+                    ' The If above needs a selected row, because CurrentRow is Nothing when the
+                    ' grid has no rows.
                     RichTextBox1.AppendText("KIEROWCA: " + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value + Chr(13))
                     RichTextBox1.AppendText("Dowód: " & TextBox4.Text & "   Paszport: " & TextBox5.Text & "   Telefon: " & TextBox6.Text & Chr(13))
                     Dim waruneknmcjd As String = " "
@@ -185,7 +185,7 @@ Partial Public Class kierowcy
                 End If
                 ' These are separate Ifs rather than ElseIf; only one can match because
                 ' SelectedIndex holds a single value.
-                If TabControl1.SelectedIndex = 2 Then
+                If TabControl1.SelectedIndex = 2 And DataGridView2.CurrentRow IsNot Nothing Then
                     Dim font1 As New Font("ConsoleH", 7)
                     Dim font2 As New Font("Courier New", 18)
                     ToolStripButton1.Visible = True
@@ -274,7 +274,7 @@ Partial Public Class kierowcy
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
                 End If
-                If TabControl1.SelectedIndex = 3 Then
+                If TabControl1.SelectedIndex = 3 And DataGridView3.CurrentRow IsNot Nothing Then
                     Dim font1 As New Font("ConsoleH", 7)
                     Dim font2 As New Font("Courier New", 18)
                     ToolStripButton1.Visible = True

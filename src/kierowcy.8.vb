@@ -163,13 +163,14 @@ niezlicz_pustych_kupon:
                     Me.DataGridView1.Rows(Row).Cells(0).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwisko")))
                     Me.DataGridView1.Rows(Row).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("dowod")))
                     Me.DataGridView1.Rows(Row).Cells("paszport").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("paszport")))
-                    ' If the date cannot be read or converted, the error is swallowed. The cell
-                    ' then keeps whatever value it already held. Valid dates are shown as
+                    ' If the date cannot be read or converted (null or zero), the error is
+                    ' swallowed and the cell is cleared. Valid dates are shown as
                     ' day.month.four-digit year.
                     Try
                         myDateTime = glowna.myReader.GetMySqlDateTime("badania")
                         Me.DataGridView1.Rows(Row).Cells("badania").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
                     Catch ex As Exception
+                        Me.DataGridView1.Rows(Row).Cells("badania").Value = ""
                     End Try
 
                     Me.DataGridView1.Rows(Row).Cells(4).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("telefon")))
@@ -179,6 +180,7 @@ niezlicz_pustych_kupon:
                         myDateTime = glowna.myReader.GetMySqlDateTime("uprawnienia_data")
                         Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
                     Catch ex2 As Exception
+                        Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = ""
                     End Try
 
 

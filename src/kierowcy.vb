@@ -187,10 +187,11 @@ Partial Public Class kierowcy
                 ' show as blank.
                 TextBox64.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("dowod")))
                 TextBox65.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("paszport")))
-                ' A zero date (an empty date is saved as 0000-00-00) cannot be converted; its box stays blank.
+                ' A zero date (an empty date is saved as 0000-00-00) cannot be converted; its box is cleared.
                 Try
                     TextBox66.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("badania")))
                 Catch ex As Exception
+                    TextBox66.Clear()
                 End Try
                 TextBox67.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("telefon")))
 
@@ -198,6 +199,7 @@ Partial Public Class kierowcy
                 Try
                     TextBox69.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uprawnienia_data")))
                 Catch ex As Exception
+                    TextBox69.Clear()
                 End Try
 
             Loop

@@ -97,8 +97,34 @@ Public Class FlotaTests
                   f.TabControl1.SelectedIndex = 0
                   f.DataGridView4.CurrentCell = f.DataGridView4.Rows(1).Cells(0)
                   Assert.Equal("NOWAK|DEF456||", String.Join("|", f.ComboBox61.Text, f.TextBox64.Text, f.TextBox66.Text, f.TextBox69.Text))
+                  Sql("insert into kierowcy (lp,nazwisko,dowod,badania,uprawnienia_data) values (3,'KOWALSKI','XYZ999','','')")
+                  f.DataGridView4.CurrentCell = f.DataGridView4.Rows(0).Cells(0)
+                  Assert.Equal("KOWALSKI|XYZ999||", String.Join("|", f.ComboBox61.Text, f.TextBox64.Text, f.TextBox66.Text, f.TextBox69.Text))
               End Sub)
         Assert.Equal("0000-00-00 0000-00-00", Sql("select concat_ws(' ',badania,uprawnienia_data) from kierowcy where nazwisko='NOWAK'"))
+    End Sub
+
+    <Fact>
+    Public Sub Wyjscie_z_dopisywania_kliknieciem_w_inny_wiersz_lub_Esc_usuwa_pusty_wiersz()
+        Flota(Sub(f)
+                  For Each zakladka In {0, 1, 2, 3}
+                      f.TabControl1.SelectedIndex = zakladka
+                      Dim grid = {f.DataGridView4, f.DataGridView1, f.DataGridView2, f.DataGridView3}(zakladka)
+                      Dim pole As Control = {f.ComboBox61, f.TextBox1, f.TextBox31, f.TextBox41}(zakladka)
+                      Dim wiersze = Kolumna(grid, 0)
+                      Ui.Key(grid, Keys.F5)
+                      grid.CurrentCell = grid.Rows(1).Cells(0)
+                      Assert.Equal(wiersze, Kolumna(grid, 0))
+                      Assert.Equal(wiersze(1), pole.Text)
+                      ' Each new add still takes the new last row.
+                      For Each raz In {1, 2}
+                          Ui.Key(grid, Keys.F5)
+                          Assert.Equal(grid.RowCount - 1, grid.CurrentRow.Index)
+                          Ui.Key(pole, Keys.Escape)
+                      Next
+                      Assert.Equal(wiersze, Kolumna(grid, 0))
+                  Next
+              End Sub)
     End Sub
 
     <Fact>
@@ -215,5 +241,42 @@ Public Class FlotaTests
             Assert.Contains("BERLIN", lista)
             Assert.DoesNotContain("PRAHA", lista)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub Historia_na_ekranie_drukuje_sie_przyciskiem_F5_Druk()
+        Dim pdf = RaportyTests.Wydruk(Sub()
+                                          Flota(Sub(f)
+                                                    Sql("insert into zt (nrd,data,kierowca,nr_rej1,nr_rej2,miejscowosc_zal1,miejscowosc_zal2) values ('1','2026-02-10','KOWALSKI','WA111','WB222','KRAKOW','BERLIN')")
+                                                    f.TabControl1.SelectedIndex = 1
+                                                    Ui.Key(f.DataGridView1, Keys.F12)
+                                                    f.TextBox51.Text = "01.01.2026"
+                                                    f.TextBox52.Text = "31.03.2026"
+                                                    Ui.Key(f.TextBox52, Keys.Enter)
+                                                    Ui.Zamknij()
+                                                    Ui.Handler(f, "ToolStripButton6_Click")
+                                                    Assert.Equal("_okno_: Przygotuj drukarke", Ui.Okna.Last)
+                                                    Assert.False(f.Panel5.Visible)
+                                                    Ui.Key(f.RichTextBox1, Keys.Escape)
+                                                End Sub)
+                                      End Sub)
+        Assert.Contains("BERLIN", pdf)
+    End Sub
+
+    <Fact>
+    Public Sub Historia_przy_pustej_liscie_kierowcow_i_pojazdow()
+        Flota(Sub(f)
+                  For Each zakladka In {1, 2, 3}
+                      f.TabControl1.SelectedIndex = zakladka
+                      Dim grid = {f.DataGridView1, f.DataGridView2, f.DataGridView3}(zakladka - 1)
+                      For i = 1 To grid.RowCount
+                          Ui.Dialog(Of _oknotn_)(Sub(o) Ui.Key(o, Keys.T))
+                          Ui.Key(grid, Keys.F8)
+                      Next
+                      Ui.Key(grid, Keys.F12)
+                      Ui.Key(f.TextBox52, Keys.Enter)
+                      Assert.False(f.RichTextBox1.Visible)
+                  Next
+              End Sub)
     End Sub
 End Class
