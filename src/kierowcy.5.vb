@@ -349,6 +349,7 @@ Partial Public Class kierowcy
                         ' lowered so it still matches the row count for the add handler.
                         DataGridView4.Rows.Remove(DataGridView4.CurrentRow)
                         f = f - 1
+                        If DataGridView4.RowCount = 0 Then czysc()
                     Else
                         czysc()
                     End If
@@ -371,6 +372,7 @@ Partial Public Class kierowcy
                     If DataGridView1.RowCount > 0 Then
                         DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
                         k = k - 1
+                        If DataGridView1.RowCount = 0 Then czysc()
                     Else
                         czysc()
                     End If
@@ -393,6 +395,7 @@ Partial Public Class kierowcy
                     If DataGridView2.RowCount > 0 Then
                         DataGridView2.Rows.Remove(DataGridView2.CurrentRow)
                         m = m - 1
+                        If DataGridView2.RowCount = 0 Then czysc()
                     Else
                         czysc()
                     End If
@@ -415,6 +418,7 @@ Partial Public Class kierowcy
                     If DataGridView3.RowCount > 0 Then
                         DataGridView3.Rows.Remove(DataGridView3.CurrentRow)
                         n = n - 1
+                        If DataGridView3.RowCount = 0 Then czysc()
                     Else
                         czysc()
                     End If

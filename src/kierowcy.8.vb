@@ -45,6 +45,8 @@ Partial Public Class kierowcy
             If yPosition > 1080 Then
                 yPosition = 0.0
                 e.HasMorePages = True
+                PrintFont.Dispose()
+                myfont2.Dispose()
                 Return
             Else
                 ' This is reset on every line that fits. When the loop ends, no further page is
@@ -72,6 +74,8 @@ niezlicz_pustych_kupon:
         '-----------------------
 
         e.Graphics.ResetTransform()
+        PrintFont.Dispose()
+        myfont2.Dispose()
     End Sub
     Private Sub TabControl1_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.TabIndexChanged
 
