@@ -45,6 +45,8 @@ Partial Public Class kierowcy
             If yPosition > 1080 Then
                 yPosition = 0.0
                 e.HasMorePages = True
+                PrintFont.Dispose()
+                myfont2.Dispose()
                 Return
             Else
                 ' This is reset on every line that fits. When the loop ends, no further page is
@@ -72,6 +74,8 @@ niezlicz_pustych_kupon:
         '-----------------------
 
         e.Graphics.ResetTransform()
+        PrintFont.Dispose()
+        myfont2.Dispose()
     End Sub
     Private Sub TabControl1_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.TabIndexChanged
 
@@ -163,13 +167,14 @@ niezlicz_pustych_kupon:
                     Me.DataGridView1.Rows(Row).Cells(0).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwisko")))
                     Me.DataGridView1.Rows(Row).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("dowod")))
                     Me.DataGridView1.Rows(Row).Cells("paszport").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("paszport")))
-                    ' If the date cannot be read or converted, the error is swallowed. The cell
-                    ' then keeps whatever value it already held. Valid dates are shown as
+                    ' If the date cannot be read or converted (null or zero), the error is
+                    ' swallowed and the cell is cleared. Valid dates are shown as
                     ' day.month.four-digit year.
                     Try
                         myDateTime = glowna.myReader.GetMySqlDateTime("badania")
                         Me.DataGridView1.Rows(Row).Cells("badania").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
                     Catch ex As Exception
+                        Me.DataGridView1.Rows(Row).Cells("badania").Value = ""
                     End Try
 
                     Me.DataGridView1.Rows(Row).Cells(4).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("telefon")))
@@ -179,6 +184,7 @@ niezlicz_pustych_kupon:
                         myDateTime = glowna.myReader.GetMySqlDateTime("uprawnienia_data")
                         Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
                     Catch ex2 As Exception
+                        Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = ""
                     End Try
 
 
