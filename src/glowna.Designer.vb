@@ -328,8 +328,8 @@ Partial Public Class glowna
     ''' These items are not in MenuStrip1's item list in InitializeComponent, so they appear only
     ''' once they are added to a menu.
     ''' </summary>
-    Public mmm As New ToolStripMenuItem  ' menu funkcje dodatkowe
-    Public sss As New ToolStripSeparator ' separator menu funkcje dodatkowe
+    Public menu_funkcje_dodatkowe As New ToolStripMenuItem  ' menu funkcje dodatkowe
+    Public separator_funkcje_dodatkowe As New ToolStripSeparator ' separator menu funkcje dodatkowe
     Public KtopracujeToolStripMenuItem As New System.Windows.Forms.ToolStripMenuItem
     Public SlupkiToolStripMenuItem As New System.Windows.Forms.ToolStripMenuItem
     Public PremiaToolStripMenuItem As New System.Windows.Forms.ToolStripMenuItem
@@ -354,7 +354,7 @@ Partial Public Class glowna
     Public predkosc As String = "9600"
     Public zalogowany As Boolean = False
     Public klucz_szyfrujacy As String = "A02C8X61D1"
-    Public koniec_pracy_pragramu As Boolean = True
+    Public koniec_pracy_programu As Boolean = True
     Public firma_nazwa As String ' kto ma komputer wpisany - drugie sprawdzenie
 
     Public Sub New()
