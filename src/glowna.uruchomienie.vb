@@ -21,12 +21,12 @@ Partial Public Class glowna
             Dim MyFileStream As New FileStream(Application.StartupPath & "\config.ini", FileMode.Create, FileAccess.Write)
             Dim MyStreamWriter As New StreamWriter(MyFileStream, System.Text.Encoding.Default)
 
-            MyStreamWriter.Write("[Config]" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("login=root" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("haslo=" + XOREncryption(klucz_szyfrujacy, "DB_PASSWORD") + Chr(13) + Chr(10))
-            MyStreamWriter.Write("serwer=127.0.0.1" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("port=3307" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("baza=firma0" + Chr(13) + Chr(10))
+            MyStreamWriter.Write("[Config]" + vbCrLf)
+            MyStreamWriter.Write("login=root" + vbCrLf)
+            MyStreamWriter.Write("haslo=" + XOREncryption(klucz_szyfrujacy, "DB_PASSWORD") + vbCrLf)
+            MyStreamWriter.Write("serwer=127.0.0.1" + vbCrLf)
+            MyStreamWriter.Write("port=3307" + vbCrLf)
+            MyStreamWriter.Write("baza=firma0" + vbCrLf)
             MyStreamWriter.Close()
 
         End If
