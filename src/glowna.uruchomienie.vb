@@ -256,14 +256,12 @@ Partial Public Class glowna
 
             End If
 
-            Dim extensions As String() = Environment.GetCommandLineArgs()
-            Dim extension As String
-            Dim par As String = ""
-            For Each extension In extensions
+            Dim argumenty As String() = Environment.GetCommandLineArgs()
+            Dim argument As String
+            For Each argument In argumenty
 
-                par = extension
-                If Len(par) = 6 Then
-                    If par = "awaria" Then
+                If Len(argument) = 6 Then
+                    If argument = "awaria" Then
                         _okno_.Label1.Text = "Tryb awaryjny"
                         _okno_.ShowDialog()
                         _oknotn_.tn = "N"
