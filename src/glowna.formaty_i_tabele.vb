@@ -23,7 +23,7 @@ Partial Public Class glowna
     ''' Each character is replaced once, so an added backslash is never escaped again. For example,
     ''' O'Brien\x becomes O\'Brien\\x. Nothing yields "", because Len(Nothing) is 0.
     ''' </summary>
-    Function format_utf(ByVal ccc)
+    Function format_utf(ByVal wartosc)
         Dim tekst As String
         ' The Int16 counter caps input at 32767 characters; a longer string overflows the loop
         ' bound and throws OverflowException.
@@ -37,8 +37,8 @@ Partial Public Class glowna
         letter = ""
 
 
-        For i = 1 To Len(ccc)
-            letter = Mid(ccc, i, 1)
+        For i = 1 To Len(wartosc)
+            letter = Mid(wartosc, i, 1)
 
 
             Select Case letter
@@ -251,7 +251,7 @@ Partial Public Class glowna
     ''' Converts a displayed number to SQL form: commas become dots and Chr(160) is dropped. For
     ''' example, "1 234,50" with a no-break space becomes "1234.50".
     ''' </summary>
-    Function format_liczby(ByVal ccc)
+    Function format_liczby(ByVal wartosc)
         Dim tekst As String
         Dim i As Int16
         Dim letter As String
@@ -263,8 +263,8 @@ Partial Public Class glowna
         letter = ""
 
 
-        For i = 1 To Len(ccc)
-            letter = Mid(ccc, i, 1)
+        For i = 1 To Len(wartosc)
+            letter = Mid(wartosc, i, 1)
 
 
             Select Case letter
@@ -291,7 +291,7 @@ Partial Public Class glowna
     ''' <summary>
     ''' Dot-to-comma for display; the inverse of przecinek_na_kropka.
     ''' </summary>
-    Function kropka_na_przecinek(ByVal ccc)
+    Function kropka_na_przecinek(ByVal wartosc)
         Dim tekst As String
         Dim i As Int16
         Dim letter As String
@@ -303,8 +303,8 @@ Partial Public Class glowna
         letter = ""
 
 
-        For i = 1 To Len(ccc)
-            letter = Mid(ccc, i, 1)
+        For i = 1 To Len(wartosc)
+            letter = Mid(wartosc, i, 1)
 
 
             Select Case letter
@@ -325,7 +325,7 @@ Partial Public Class glowna
     ''' <summary>
     ''' Comma-to-dot only; unlike format_liczby, it keeps Chr(160).
     ''' </summary>
-    Function przecinek_na_kropka(ByVal ccc)
+    Function przecinek_na_kropka(ByVal wartosc)
         Dim tekst As String
         Dim i As Int16
         Dim letter As String
@@ -337,8 +337,8 @@ Partial Public Class glowna
         letter = ""
 
 
-        For i = 1 To Len(ccc)
-            letter = Mid(ccc, i, 1)
+        For i = 1 To Len(wartosc)
+            letter = Mid(wartosc, i, 1)
 
 
             Select Case letter
