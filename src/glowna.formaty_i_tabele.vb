@@ -125,23 +125,13 @@ Partial Public Class glowna
     ''' and short text gives empty pieces.
     ''' </summary>
     Function txt_to_date(ByVal txt)
-        Dim ttt As String
-
-        ttt = ""
-
-        ttt = Mid(txt, 7, 4) + "-" + Mid(txt, 4, 2) + "-" + Mid(txt, 1, 2)
-        Return ttt
+        Return Mid(txt, 7, 4) + "-" + Mid(txt, 4, 2) + "-" + Mid(txt, 1, 2)
     End Function
     ''' <summary>
     ''' Turns "dd.mm.yyyy" into "mm/dd/yyyy" by fixed positions.
     ''' </summary>
     Function txt_to_date2(ByVal txt)
-        Dim ttt As String
-
-        ttt = ""
-
-        ttt = Mid(txt, 4, 2) + "/" + Mid(txt, 1, 2) + "/" + Mid(txt, 7, 4)
-        Return ttt
+        Return Mid(txt, 4, 2) + "/" + Mid(txt, 1, 2) + "/" + Mid(txt, 7, 4)
     End Function
     ''' <summary>
     ''' Checks a "dd.mm.yyyy" box one position at a time and cuts the text at the first invalid
