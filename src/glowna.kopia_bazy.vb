@@ -47,28 +47,28 @@ Partial Public Class glowna
         licz = myCommand.ExecuteScalar
         ' A VB array bound is the upper index, so this holds licz+1 slots. The last slot stays
         ' Nothing and is skipped below.
-        Dim nazwa_tabe() As String = New String(licz) {}
-        Dim nazwa_tabe_w As Integer = 0
+        Dim nazwy_tabel() As String = New String(licz) {}
+        Dim nr_tabeli As Integer = 0
         ' Must use the same filter as the count query, or more rows than slots could be read. The
         ' @baza parameter added above is still attached here.
         sql = "select * from information_schema.tables where table_name not like '1%'  and table_schema=@baza;"
         myCommand.CommandText = sql
         myReader = myCommand.ExecuteReader
         Do While myReader.Read
-            nazwa_tabe(nazwa_tabe_w) = myReader.GetValue(myReader.GetOrdinal("table_name"))
-            nazwa_tabe_w = nazwa_tabe_w + 1
+            nazwy_tabel(nr_tabeli) = myReader.GetValue(myReader.GetOrdinal("table_name"))
+            nr_tabeli = nr_tabeli + 1
         Loop
         myReader.Close()
         myCommand.Parameters.Clear()
 
 
-        For y As Integer = 0 To nazwa_tabe.Length - 1
+        For y As Integer = 0 To nazwy_tabel.Length - 1
             ' Convert.ToString(Nothing) gives "", so unused slots are skipped here.
-            If Len(Convert.ToString(nazwa_tabe(y))) = 0 Then
+            If Len(Convert.ToString(nazwy_tabel(y))) = 0 Then
             Else
-                Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwa_tabe(y) & ".sql"
+                Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwy_tabel(y) & ".sql"
                 Dim psi As New System.Diagnostics.ProcessStartInfo(Application.StartupPath & "\mysqldump.exe")
-                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwa_tabe(y)))
+                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwy_tabel(y)))
                 psi.UseShellExecute = False
                 psi.RedirectStandardOutput = True
                 psi.CreateNoWindow = True
