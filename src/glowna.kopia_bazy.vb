@@ -154,38 +154,38 @@ Partial Public Class glowna
         Catch ex2 As UnauthorizedAccessException
 
         End Try
-        Dim folder_img As String = Application.StartupPath.Replace("\", "/") & "/BACKUP/"
+        Dim folder_kopii As String = Application.StartupPath.Replace("\", "/") & "/BACKUP/"
         Dim pl_nazwa As String
         Dim nazwa_bk() As String = {Mid(Format(Now, "yyyy.MM.dd"), 3, 2), Mid(Format(Now, "yyyy.MM.dd"), 6, 2), Mid(Format(Now, "yyyy.MM.dd"), 9, 2), Mid(Date.Now.ToLongTimeString, 1, 2), Mid(Date.Now.ToLongTimeString, 4, 2), Mid(Date.Now.ToLongTimeString, 7, 2)}
         pl_nazwa = String.Concat(nazwa_bk)
         ' INTO OUTFILE is written by the MySQL server on its own host, here the BACKUP folder of a
         ' server on this computer (config.ini's serwer=127.0.0.1). The statement fails if that
         ' file already exists there.
-        sql = "select * from firma  into outfile '" & folder_img & "firma.txt';"
+        sql = "select * from firma  into outfile '" & folder_kopii & "firma.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from flota  into outfile '" & folder_img & "flota.txt';"
+        sql = "select * from flota  into outfile '" & folder_kopii & "flota.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from kierowcy  into outfile '" & folder_img & "kierowcy.txt';"
+        sql = "select * from kierowcy  into outfile '" & folder_kopii & "kierowcy.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from pojazd1  into outfile '" & folder_img & "pojazd1.txt';"
+        sql = "select * from pojazd1  into outfile '" & folder_kopii & "pojazd1.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from pojazd2  into outfile '" & folder_img & "pojazd2.txt';"
+        sql = "select * from pojazd2  into outfile '" & folder_kopii & "pojazd2.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from prawa  into outfile '" & folder_img & "prawa.txt';"
+        sql = "select * from prawa  into outfile '" & folder_kopii & "prawa.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from zl  into outfile '" & folder_img & "zl.txt';"
+        sql = "select * from zl  into outfile '" & folder_kopii & "zl.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from zo  into outfile '" & folder_img & "zo.txt';"
+        sql = "select * from zo  into outfile '" & folder_kopii & "zo.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from zt  into outfile '" & folder_img & "zt.txt';"
+        sql = "select * from zt  into outfile '" & folder_kopii & "zt.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
         Dim di_i As New DirectoryInfo(Application.StartupPath & "\BACKUP")
