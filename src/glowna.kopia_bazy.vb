@@ -89,14 +89,14 @@ Partial Public Class glowna
             End If
         Next
         Dim di_i As New DirectoryInfo(Application.StartupPath & "\BACKUP")
-        Dim nadpis As String = ""
+        Dim lista_plikow As String = ""
         For Each fi_i As FileInfo In di_i.GetFiles("*.sql")
-                nadpis = nadpis & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
+                lista_plikow = lista_plikow & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
         Next
         If IO.File.Exists(Application.StartupPath & "\7za.exe") = True Then
             ' With Wait=True this blocks until 7-Zip finishes, so the archive exists before the
             ' dumps are deleted and copied.
-            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip"" " & nadpis & " """, vbHide, True)
+            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip"" " & lista_plikow & " """, vbHide, True)
 
             Try
                 ' Removes the dumps so only the archive remains before it is offered to the user.
@@ -189,12 +189,12 @@ Partial Public Class glowna
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
         Dim di_i As New DirectoryInfo(Application.StartupPath & "\BACKUP")
-        Dim nadpis As String = ""
+        Dim lista_plikow As String = ""
         For Each fi_i As FileInfo In di_i.GetFiles("*.txt")
-            nadpis = nadpis & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
+            lista_plikow = lista_plikow & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
         Next
         If IO.File.Exists(Application.StartupPath & "\7za.exe") = True Then
-            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\backup\" & pl_nazwa & ".zip"" " & nadpis & " """, vbHide, True)
+            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\backup\" & pl_nazwa & ".zip"" " & lista_plikow & " """, vbHide, True)
 
             Try
                 For Each X2 As String In Directory.GetFiles(Application.StartupPath & "\BACKUP", "*.txt", SearchOption.AllDirectories)
