@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.IO
-Imports System.text
+Imports System.Text
 Imports System.Xml.XPath
 Imports System.Math
 Partial Public Class glowna
@@ -68,7 +68,7 @@ Partial Public Class glowna
             Else
                 Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwy_tabel(y) & ".sql"
                 Dim psi As New System.Diagnostics.ProcessStartInfo(Application.StartupPath & "\mysqldump.exe")
-                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwy_tabel(y)))
+                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(nazwy_tabel(y))
                 psi.UseShellExecute = False
                 psi.RedirectStandardOutput = True
                 psi.CreateNoWindow = True

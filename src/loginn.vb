@@ -61,7 +61,7 @@ Public Class loginn
         ' Loop through each byte of the hashed data 
         ' and format each one as a hexadecimal string.
         For Each b As Byte In ComputeMD5Hash
-            sBuilder.Append(b.ToString("x2").ToLower)
+            sBuilder.Append(b.ToString("x2"))
         Next
 
         ' Return the hexadecimal string.
@@ -92,7 +92,7 @@ Public Class loginn
         Dim licz As Integer = 0
         Dim haslo As String = MaskedTextBox1.Text.ToUpper()
         kto = Split(ComboBox1.Text, " ")(0) 'kto się logowuje
-        glowna.sql = "select nazwisko from prawa where id=" & Convert.ToString(kto) & ";"
+        glowna.sql = "select nazwisko from prawa where id=" & kto & ";"
         glowna.myCommand.CommandText = glowna.sql
 
         If glowna.myCommand.ExecuteScalar() <> "" Then
