@@ -50,8 +50,8 @@ Public Class loginn
     Function MD5(ByVal input As String) As String
         ' Przekształ string na tablicę bajtów, a następnienie oblicza funkcję MD5
         Dim sumaMD5 As New System.Security.Cryptography.MD5CryptoServiceProvider()
-        Dim ComputeMD5Hash() As Byte = System.Text.Encoding.UTF8.GetBytes(input)
-        ComputeMD5Hash = sumaMD5.ComputeHash(ComputeMD5Hash)
+        Dim bajty() As Byte = System.Text.Encoding.UTF8.GetBytes(input)
+        bajty = sumaMD5.ComputeHash(bajty)
 
         'poniżej jest blok odpowiedzialny do sformatowania tablicy bajtów jako wartości heksadecymalnej, wartości alfabetyczne od a-f będą małymi literami.
         ' Create a new Stringbuilder to collect the bytes
@@ -60,7 +60,7 @@ Public Class loginn
 
         ' Loop through each byte of the hashed data 
         ' and format each one as a hexadecimal string.
-        For Each b As Byte In ComputeMD5Hash
+        For Each b As Byte In bajty
             sBuilder.Append(b.ToString("x2"))
         Next
 
