@@ -86,7 +86,6 @@ Public Class loginn
 
     Function loguj()
 
-        Dim roznica As Integer
         Dim kto As Integer
 
         Dim licz As Integer = 0
