@@ -21,12 +21,12 @@ Partial Public Class glowna
             Dim MyFileStream As New FileStream(Application.StartupPath & "\config.ini", FileMode.Create, FileAccess.Write)
             Dim MyStreamWriter As New StreamWriter(MyFileStream, System.Text.Encoding.Default)
 
-            MyStreamWriter.Write("[Config]" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("login=root" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("haslo=" + XOREncryption(klucz_szyfrujacy, "DB_PASSWORD") + Chr(13) + Chr(10))
-            MyStreamWriter.Write("serwer=127.0.0.1" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("port=3307" + Chr(13) + Chr(10))
-            MyStreamWriter.Write("baza=firma0" + Chr(13) + Chr(10))
+            MyStreamWriter.Write("[Config]" + vbCrLf)
+            MyStreamWriter.Write("login=root" + vbCrLf)
+            MyStreamWriter.Write("haslo=" + XOREncryption(klucz_szyfrujacy, "DB_PASSWORD") + vbCrLf)
+            MyStreamWriter.Write("serwer=127.0.0.1" + vbCrLf)
+            MyStreamWriter.Write("port=3307" + vbCrLf)
+            MyStreamWriter.Write("baza=firma0" + vbCrLf)
             MyStreamWriter.Close()
 
         End If
@@ -256,14 +256,12 @@ Partial Public Class glowna
 
             End If
 
-            Dim extensions As String() = Environment.GetCommandLineArgs()
-            Dim extension As String
-            Dim par As String = ""
-            For Each extension In extensions
+            Dim argumenty As String() = Environment.GetCommandLineArgs()
+            Dim argument As String
+            For Each argument In argumenty
 
-                par = extension
-                If Len(par) = 6 Then
-                    If par = "awaria" Then
+                If Len(argument) = 6 Then
+                    If argument = "awaria" Then
                         _okno_.Label1.Text = "Tryb awaryjny"
                         _okno_.ShowDialog()
                         _oknotn_.tn = "N"

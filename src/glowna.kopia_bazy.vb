@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.IO
-Imports System.text
+Imports System.Text
 Imports System.Xml.XPath
 Imports System.Math
 Partial Public Class glowna
@@ -47,28 +47,28 @@ Partial Public Class glowna
         licz = myCommand.ExecuteScalar
         ' A VB array bound is the upper index, so this holds licz+1 slots. The last slot stays
         ' Nothing and is skipped below.
-        Dim nazwa_tabe() As String = New String(licz) {}
-        Dim nazwa_tabe_w As Integer = 0
+        Dim nazwy_tabel() As String = New String(licz) {}
+        Dim nr_tabeli As Integer = 0
         ' Must use the same filter as the count query, or more rows than slots could be read. The
         ' @baza parameter added above is still attached here.
         sql = "select * from information_schema.tables where table_name not like '1%'  and table_schema=@baza;"
         myCommand.CommandText = sql
         myReader = myCommand.ExecuteReader
         Do While myReader.Read
-            nazwa_tabe(nazwa_tabe_w) = myReader.GetValue(myReader.GetOrdinal("table_name"))
-            nazwa_tabe_w = nazwa_tabe_w + 1
+            nazwy_tabel(nr_tabeli) = myReader.GetValue(myReader.GetOrdinal("table_name"))
+            nr_tabeli = nr_tabeli + 1
         Loop
         myReader.Close()
         myCommand.Parameters.Clear()
 
 
-        For y As Integer = 0 To nazwa_tabe.Length - 1
+        For y As Integer = 0 To nazwy_tabel.Length - 1
             ' Convert.ToString(Nothing) gives "", so unused slots are skipped here.
-            If Len(Convert.ToString(nazwa_tabe(y))) = 0 Then
+            If Len(Convert.ToString(nazwy_tabel(y))) = 0 Then
             Else
-                Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwa_tabe(y) & ".sql"
+                Dim plik_sql As String = Application.StartupPath & "\BACKUP\" & nazwy_tabel(y) & ".sql"
                 Dim psi As New System.Diagnostics.ProcessStartInfo(Application.StartupPath & "\mysqldump.exe")
-                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(Convert.ToString(nazwa_tabe(y)))
+                psi.Arguments = argument_cmd("-u" & user2) & " " & argument_cmd("-p" & pass2) & " " & argument_cmd("-P" & port) & " " & argument_cmd("-h" & serwer) & " " & argument_cmd(baza) & " " & argument_cmd(nazwy_tabel(y))
                 psi.UseShellExecute = False
                 psi.RedirectStandardOutput = True
                 psi.CreateNoWindow = True
@@ -89,14 +89,14 @@ Partial Public Class glowna
             End If
         Next
         Dim di_i As New DirectoryInfo(Application.StartupPath & "\BACKUP")
-        Dim nadpis As String = ""
+        Dim lista_plikow As String = ""
         For Each fi_i As FileInfo In di_i.GetFiles("*.sql")
-                nadpis = nadpis & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
+                lista_plikow = lista_plikow & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
         Next
         If IO.File.Exists(Application.StartupPath & "\7za.exe") = True Then
             ' With Wait=True this blocks until 7-Zip finishes, so the archive exists before the
             ' dumps are deleted and copied.
-            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip"" " & nadpis & " """, vbHide, True)
+            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\BACKUP\" & pl_nazwa & ".zip"" " & lista_plikow & " """, vbHide, True)
 
             Try
                 ' Removes the dumps so only the archive remains before it is offered to the user.
@@ -154,47 +154,47 @@ Partial Public Class glowna
         Catch ex2 As UnauthorizedAccessException
 
         End Try
-        Dim folder_img As String = Application.StartupPath.Replace("\", "/") & "/BACKUP/"
+        Dim folder_kopii As String = Application.StartupPath.Replace("\", "/") & "/BACKUP/"
         Dim pl_nazwa As String
         Dim nazwa_bk() As String = {Mid(Format(Now, "yyyy.MM.dd"), 3, 2), Mid(Format(Now, "yyyy.MM.dd"), 6, 2), Mid(Format(Now, "yyyy.MM.dd"), 9, 2), Mid(Date.Now.ToLongTimeString, 1, 2), Mid(Date.Now.ToLongTimeString, 4, 2), Mid(Date.Now.ToLongTimeString, 7, 2)}
         pl_nazwa = String.Concat(nazwa_bk)
         ' INTO OUTFILE is written by the MySQL server on its own host, here the BACKUP folder of a
         ' server on this computer (config.ini's serwer=127.0.0.1). The statement fails if that
         ' file already exists there.
-        sql = "select * from firma  into outfile '" & folder_img & "firma.txt';"
+        sql = "select * from firma  into outfile '" & folder_kopii & "firma.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from flota  into outfile '" & folder_img & "flota.txt';"
+        sql = "select * from flota  into outfile '" & folder_kopii & "flota.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from kierowcy  into outfile '" & folder_img & "kierowcy.txt';"
+        sql = "select * from kierowcy  into outfile '" & folder_kopii & "kierowcy.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from pojazd1  into outfile '" & folder_img & "pojazd1.txt';"
+        sql = "select * from pojazd1  into outfile '" & folder_kopii & "pojazd1.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from pojazd2  into outfile '" & folder_img & "pojazd2.txt';"
+        sql = "select * from pojazd2  into outfile '" & folder_kopii & "pojazd2.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from prawa  into outfile '" & folder_img & "prawa.txt';"
+        sql = "select * from prawa  into outfile '" & folder_kopii & "prawa.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from zl  into outfile '" & folder_img & "zl.txt';"
+        sql = "select * from zl  into outfile '" & folder_kopii & "zl.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from zo  into outfile '" & folder_img & "zo.txt';"
+        sql = "select * from zo  into outfile '" & folder_kopii & "zo.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
-        sql = "select * from zt  into outfile '" & folder_img & "zt.txt';"
+        sql = "select * from zt  into outfile '" & folder_kopii & "zt.txt';"
         myCommand.CommandText = sql
         myCommand.ExecuteScalar()
         Dim di_i As New DirectoryInfo(Application.StartupPath & "\BACKUP")
-        Dim nadpis As String = ""
+        Dim lista_plikow As String = ""
         For Each fi_i As FileInfo In di_i.GetFiles("*.txt")
-            nadpis = nadpis & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
+            lista_plikow = lista_plikow & """" & Application.StartupPath & "\BACKUP\" & fi_i.Name & """ "
         Next
         If IO.File.Exists(Application.StartupPath & "\7za.exe") = True Then
-            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\backup\" & pl_nazwa & ".zip"" " & nadpis & " """, vbHide, True)
+            Shell("cmd /C "" """ & Application.StartupPath & "\7za"" a -y """ & Application.StartupPath & "\backup\" & pl_nazwa & ".zip"" " & lista_plikow & " """, vbHide, True)
 
             Try
                 For Each X2 As String In Directory.GetFiles(Application.StartupPath & "\BACKUP", "*.txt", SearchOption.AllDirectories)
