@@ -298,7 +298,7 @@ Partial Public Class form3
 
         End If
         If (tryb = "szukanie") Then
-            Dim _data, _data2, _gora1, _gora3, _gora4, _podjazd, _prz, _prz2, _dol, _dol1, _dol2, _dol4, _szukaj, _szukaj2, _roz1, _roz2, _roz3, _zal1, _zal2, _bk As String
+            Dim _data, _data2, _kierowca, _nip_kraj, _regon, _fracht, _nr_rej1, _nr_rej2, _odb, _kodb, _uodb, _modb, _nodb, _nodb1, _nip_zal1, _kraj_zal1, _kod_zal1, _miejsc_zal1, _waga_zal1, _fracht_km As String
             Dim _nip2_zal1, _kraj2_zal1, _kod2_zal1, _miejsc2_zal1, _waga2_zal1 As String
             Dim _nip3_zal1, _kraj3_zal1, _kod3_zal1, _miejsc3_zal1, _waga3_zal1 As String
             Dim _nip_zal2, _kraj_zal2, _kod_zal2, _miejsc_zal2 As String
@@ -309,26 +309,26 @@ Partial Public Class form3
 
             _data = " " : If Len(TextBox3.Text) > 0 Then _data = " and data= '" + glowna.txt_to_date(TextBox3.Text) + "' "
             _data2 = " " : If Len(TextBox4.Text) > 0 Then _data2 = " and data2= '" + glowna.txt_to_date(TextBox4.Text) + "' "
-            _gora1 = " " : If Len(ComboBox3.Text) > 0 Then _gora1 = " and kierowca like '" + glowna.format_utf(ComboBox3.Text) + "%' "
+            _kierowca = " " : If Len(ComboBox3.Text) > 0 Then _kierowca = " and kierowca like '" + glowna.format_utf(ComboBox3.Text) + "%' "
 
 
-            _prz = " " : If Len(TextBox6.Text) > 0 Then _prz = " and nr_rej1 like @nr_rej1 "
-            _prz2 = " " : If Len(TextBox7.Text) > 0 Then _prz2 = " and nr_rej2 like @nr_rej2 "
+            _nr_rej1 = " " : If Len(TextBox6.Text) > 0 Then _nr_rej1 = " and nr_rej1 like @nr_rej1 "
+            _nr_rej2 = " " : If Len(TextBox7.Text) > 0 Then _nr_rej2 = " and nr_rej2 like @nr_rej2 "
 
-            _dol = " " : If Len(TextBox11.Text) > 0 Then _dol = " and odb like '" + glowna.format_utf(TextBox11.Text) + "%' "
-            _szukaj = " " : If Len(ComboBox2.Text) > 0 Then _szukaj = " and nodb like '" + glowna.format_utf(ComboBox2.Text) + "%' "
-            _szukaj2 = " " : If Len(TextBox12.Text) > 0 Then _szukaj2 = " and nodb1 like '" + glowna.format_utf(TextBox12.Text) + "%' "
-            _dol2 = " " : If Len(TextBox13.Text) > 0 Then _dol2 = " and uodb like '" + glowna.format_utf(TextBox13.Text) + "%' "
-            _dol1 = " " : If Len(TextBox14.Text) > 0 Then _dol1 = " and kodb like '" + glowna.format_utf(TextBox14.Text) + "%' "
-            _dol4 = " " : If Len(TextBox15.Text) > 0 Then _dol4 = " and modb like '" + glowna.format_utf(TextBox15.Text) + "%' "
-            _gora3 = " " : If Len(TextBox16.Text) > 0 Then _gora3 = " and nip_kraj like @nip_kraj "
-            _gora4 = " " : If Len(TextBox17.Text) > 0 Then _gora4 = " and regon like @regon "
+            _odb = " " : If Len(TextBox11.Text) > 0 Then _odb = " and odb like '" + glowna.format_utf(TextBox11.Text) + "%' "
+            _nodb = " " : If Len(ComboBox2.Text) > 0 Then _nodb = " and nodb like '" + glowna.format_utf(ComboBox2.Text) + "%' "
+            _nodb1 = " " : If Len(TextBox12.Text) > 0 Then _nodb1 = " and nodb1 like '" + glowna.format_utf(TextBox12.Text) + "%' "
+            _uodb = " " : If Len(TextBox13.Text) > 0 Then _uodb = " and uodb like '" + glowna.format_utf(TextBox13.Text) + "%' "
+            _kodb = " " : If Len(TextBox14.Text) > 0 Then _kodb = " and kodb like '" + glowna.format_utf(TextBox14.Text) + "%' "
+            _modb = " " : If Len(TextBox15.Text) > 0 Then _modb = " and modb like '" + glowna.format_utf(TextBox15.Text) + "%' "
+            _nip_kraj = " " : If Len(TextBox16.Text) > 0 Then _nip_kraj = " and nip_kraj like @nip_kraj "
+            _regon = " " : If Len(TextBox17.Text) > 0 Then _regon = " and regon like @regon "
 
-            _roz1 = " " : If Len(TextBox21.Text) > 0 Then _roz1 = " and nip_kraj_zal1 like @nip_kraj_zal1 "
-            _roz2 = " " : If Len(TextBox22.Text) > 0 Then _roz2 = " and kraj_zal1 like @kraj_zal1 "
-            _roz3 = " " : If Len(TextBox23.Text) > 0 Then _roz3 = " and kod_zal1 like @kod_zal1 "
-            _zal1 = " " : If Len(TextBox24.Text) > 0 Then _zal1 = " and miejscowosc_zal1 like '" + glowna.format_utf(TextBox24.Text) + "%' "
-            _zal2 = " " : If Len(TextBox25.Text) > 0 Then _zal2 = " and waga_zal1 like @waga_zal1 "
+            _nip_zal1 = " " : If Len(TextBox21.Text) > 0 Then _nip_zal1 = " and nip_kraj_zal1 like @nip_kraj_zal1 "
+            _kraj_zal1 = " " : If Len(TextBox22.Text) > 0 Then _kraj_zal1 = " and kraj_zal1 like @kraj_zal1 "
+            _kod_zal1 = " " : If Len(TextBox23.Text) > 0 Then _kod_zal1 = " and kod_zal1 like @kod_zal1 "
+            _miejsc_zal1 = " " : If Len(TextBox24.Text) > 0 Then _miejsc_zal1 = " and miejscowosc_zal1 like '" + glowna.format_utf(TextBox24.Text) + "%' "
+            _waga_zal1 = " " : If Len(TextBox25.Text) > 0 Then _waga_zal1 = " and waga_zal1 like @waga_zal1 "
             _nip2_zal1 = " " : If Len(TextBox31.Text) > 0 Then _nip2_zal1 = " and nip_kraj2_zal1 like @nip_kraj2_zal1 "
             _kraj2_zal1 = " " : If Len(TextBox32.Text) > 0 Then _kraj2_zal1 = " and kraj2_zal1 like @kraj2_zal1 "
             _kod2_zal1 = " " : If Len(TextBox33.Text) > 0 Then _kod2_zal1 = " and kod2_zal1 like @kod2_zal1 "
@@ -356,8 +356,8 @@ Partial Public Class form3
             _uwagi1 = " " : If Len(TextBox51.Text) > 0 Then _uwagi1 = " and uwagi1 like '" + glowna.format_utf(TextBox51.Text) + "%' "
             _uwagi2 = " " : If Len(TextBox52.Text) > 0 Then _uwagi2 = " and uwagi2 like '" + glowna.format_utf(TextBox52.Text) + "%' "
 
-            _podjazd = " " : If Len(TextBox53.Text) > 0 Then _podjazd = " and fracht like @fracht "
-            _bk = " " : If Len(TextBox54.Text) > 0 Then _bk = " and fracht_km like @fracht_km "
+            _fracht = " " : If Len(TextBox53.Text) > 0 Then _fracht = " and fracht like @fracht "
+            _fracht_km = " " : If Len(TextBox54.Text) > 0 Then _fracht_km = " and fracht_km like @fracht_km "
 
             _waluta = " " : If Len(TextBox56.Text) > 0 Then _waluta = " and waluta like @waluta "
             _spz = " " : If Len(ComboBox1.Text) > 0 Then _spz = " and spz like @spz "
@@ -367,15 +367,15 @@ Partial Public Class form3
             _status = " " : If Len(status_box.Text) > 0 Then _status = " and X like @x "
 
             glowna.sql = "select count(*) from zt where rd='ZT' " & _
-            _data & _data2 & _gora1 & _prz & _prz2 & _
-            _dol & _szukaj & _szukaj2 & _dol2 & _dol1 & _dol4 & _gora3 & _gora4 & _
-            _roz1 & _roz2 & _roz3 & _zal1 & _zal2 & _
+            _data & _data2 & _kierowca & _nr_rej1 & _nr_rej2 & _
+            _odb & _nodb & _nodb1 & _uodb & _kodb & _modb & _nip_kraj & _regon & _
+            _nip_zal1 & _kraj_zal1 & _kod_zal1 & _miejsc_zal1 & _waga_zal1 & _
             _nip2_zal1 & _kraj2_zal1 & _kod2_zal1 & _miejsc2_zal1 & _waga2_zal1 & _
             _nip3_zal1 & _kraj3_zal1 & _kod3_zal1 & _miejsc3_zal1 & _waga3_zal1 & _
             _nip_zal2 & _kraj_zal2 & _kod_zal2 & _miejsc_zal2 & _
             _nip2_zal2 & _kraj2_zal2 & _kod2_zal2 & _miejsc2_zal2 & _
             _nip3_zal2 & _kraj3_zal2 & _kod3_zal2 & _miejsc3_zal2 & _
-            _uwagi1 & _uwagi2 & _podjazd & _bk & _waluta & _spz & _tez & _fv_nrd & _status & " ;"
+            _uwagi1 & _uwagi2 & _fracht & _fracht_km & _waluta & _spz & _tez & _fv_nrd & _status & " ;"
 
             glowna.myCommand.CommandText = glowna.sql
             szukanie_parametry()
@@ -388,15 +388,15 @@ Partial Public Class form3
                 DataGridView1.RowCount = _zl
                 _k = 0
                 glowna.sql = "select * from zt where rd='ZT' " & _
-            _data & _data2 & _gora1 & _prz & _prz2 & _
-            _dol & _szukaj & _szukaj2 & _dol2 & _dol1 & _dol4 & _gora3 & _gora4 & _
-            _roz1 & _roz2 & _roz3 & _zal1 & _zal2 & _
+            _data & _data2 & _kierowca & _nr_rej1 & _nr_rej2 & _
+            _odb & _nodb & _nodb1 & _uodb & _kodb & _modb & _nip_kraj & _regon & _
+            _nip_zal1 & _kraj_zal1 & _kod_zal1 & _miejsc_zal1 & _waga_zal1 & _
             _nip2_zal1 & _kraj2_zal1 & _kod2_zal1 & _miejsc2_zal1 & _waga2_zal1 & _
             _nip3_zal1 & _kraj3_zal1 & _kod3_zal1 & _miejsc3_zal1 & _waga3_zal1 & _
             _nip_zal2 & _kraj_zal2 & _kod_zal2 & _miejsc_zal2 & _
             _nip2_zal2 & _kraj2_zal2 & _kod2_zal2 & _miejsc2_zal2 & _
             _nip3_zal2 & _kraj3_zal2 & _kod3_zal2 & _miejsc3_zal2 & _
-            _uwagi1 & _uwagi2 & _podjazd & _bk & _waluta & _spz & _tez & _fv_nrd & _status & " order by data desc,cast(nrd as unsigned) desc ;"
+            _uwagi1 & _uwagi2 & _fracht & _fracht_km & _waluta & _spz & _tez & _fv_nrd & _status & " order by data desc,cast(nrd as unsigned) desc ;"
                 glowna.myCommand.CommandText = glowna.sql
                 szukanie_parametry()
                 glowna.myReader = glowna.myCommand.ExecuteReader()
@@ -413,11 +413,11 @@ Partial Public Class form3
                         DataGridView1.Rows(_k).Cells(2).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
                         DataGridView1.Rows(_k).Cells(3).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2"))) & " " & Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
 
-                        _prz = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")))
-                        If IsNumeric(_prz) Then
-                            DataGridView1.Rows(_k).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(_prz), "0.00"))
+                        _fracht = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")))
+                        If IsNumeric(_fracht) Then
+                            DataGridView1.Rows(_k).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(_fracht), "0.00"))
                         Else
-                            DataGridView1.Rows(_k).Cells(4).Value = _prz
+                            DataGridView1.Rows(_k).Cells(4).Value = _fracht
                         End If
                         DataGridView1.Rows(_k).Cells(5).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
                         DataGridView1.Rows(_k).Cells("Numer").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrd")))
