@@ -21,7 +21,7 @@ Partial Public Class form3
         End If
         If tryb = "edycja" Then
 
-            Dim _czas, _czas2, _zw, _wb, _nrd, _nrdl, _datk As String
+            Dim _czas, _data_poprz, _tez, _fracht_km, _nrd, _data2_poprz, _podjazd As String
 
 
             Dim _data As DateTime
@@ -29,15 +29,15 @@ Partial Public Class form3
             _czas = _data.ToLongTimeString()
 
 
-            _zw = "0"
-            If Len(TextBox57.Text) > 0 Then _zw = TextBox57.Text Else TextBox57.Text = "0"
-            _wb = TextBox54.Text
-            If Len(_wb) = 0 Then _wb = "0"
+            _tez = "0"
+            If Len(TextBox57.Text) > 0 Then _tez = TextBox57.Text Else TextBox57.Text = "0"
+            _fracht_km = TextBox54.Text
+            If Len(_fracht_km) = 0 Then _fracht_km = "0"
 
-            _datk = TextBox55.Text
-            If Len(_datk) = 0 Then _datk = "0"
+            _podjazd = TextBox55.Text
+            If Len(_podjazd) = 0 Then _podjazd = "0"
 
-            _nrd = "" : _czas2 = "" : _nrdl = ""
+            _nrd = "" : _data_poprz = "" : _data2_poprz = ""
 
             glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data<'" + glowna.txt_to_date(TextBox3.Text) + "' order by data desc limit 1 ;"
             glowna.myCommand.CommandText = glowna.sql
@@ -48,14 +48,14 @@ Partial Public Class form3
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data")
-                    _czas2 = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
                 Catch ex As Exception
 
                 End Try
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data2")
-                    _nrdl = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data2_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
                 Catch ex As Exception
 
                 End Try
@@ -63,16 +63,16 @@ Partial Public Class form3
             glowna.myReader.Close()
 
 
-            If (Len(_czas2) > 0) Then  'sa wczesniejsze wpisy
-                If (Len(_nrdl) = 0) Then        'jezeli jest wczesniejszy bez daty konca
+            If (Len(_data_poprz) > 0) Then  'sa wczesniejsze wpisy
+                If (Len(_data2_poprz) = 0) Then        'jezeli jest wczesniejszy bez daty konca
                     glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
-                    glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas2) + "' limit 1; "
+                    glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_data_poprz) + "' limit 1; "
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
                 Else
                     'sprobuje jeszcze raz
                     _nrd = ""
-                    glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas2) + "' and (data2='' or data2='0000-00-00' or data2 is null) limit 1;"
+                    glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_data_poprz) + "' and (data2='' or data2='0000-00-00' or data2 is null) limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myReader = glowna.myCommand.ExecuteReader()
                     Do While glowna.myReader.Read
@@ -82,7 +82,7 @@ Partial Public Class form3
 
                     If (Len(_nrd) > 0) Then
                         glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
-                         glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas2) + "' limit 1; "
+                         glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_data_poprz) + "' limit 1; "
                         glowna.myCommand.CommandText = glowna.sql
                         glowna.myCommand.ExecuteScalar()
                     End If
@@ -148,7 +148,7 @@ Partial Public Class form3
             glowna.txt_to_date(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value) + "' limit 1; "
 
             glowna.myCommand.CommandText = glowna.sql
-            kwoty_parametry(_zw, _wb, _datk)
+            kwoty_parametry(_tez, _fracht_km, _podjazd)
             glowna.myCommand.Parameters.AddWithValue("@waluta", TextBox56.Text)
             glowna.myCommand.Parameters.AddWithValue("@nrd", TextBox2.Text)
             glowna.myCommand.ExecuteScalar()
@@ -172,15 +172,15 @@ Partial Public Class form3
         End If
 
         If tryb = "dopisanie" Then
-            Dim _zw, _wb, _nrd, _nrdl, _datk, _czas, _nrd1, _rok1 As String
+            Dim _tez, _fracht_km, _nrd, _data2_poprz, _podjazd, _data_poprz, _nrd1, _rok1 As String
             Dim _rok, _rok2 As Integer
 
-            _zw = "0"
-            If Len(TextBox57.Text) > 0 Then _zw = TextBox57.Text Else TextBox57.Text = "0"
-            _wb = TextBox54.Text
-            If Len(_wb) = 0 Then _wb = "0"
-            _datk = TextBox55.Text
-            If Len(_datk) = 0 Then _datk = "0"
+            _tez = "0"
+            If Len(TextBox57.Text) > 0 Then _tez = TextBox57.Text Else TextBox57.Text = "0"
+            _fracht_km = TextBox54.Text
+            If Len(_fracht_km) = 0 Then _fracht_km = "0"
+            _podjazd = TextBox55.Text
+            If Len(_podjazd) = 0 Then _podjazd = "0"
 
             glowna.sql = "SELECT max(cast(nrd as unsigned)+1) FROM zt WHERE  date_format(data,'%Y')='" & Mid(TextBox3.Text, 7, 4) & "' "
             glowna.myCommand.CommandText = glowna.sql
@@ -202,7 +202,7 @@ Partial Public Class form3
 
             TextBox2.Text = _nrd1
 
-            _nrd = "" : _czas = "" : _nrdl = ""
+            _nrd = "" : _data_poprz = "" : _data2_poprz = ""
 
             glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data<'" + glowna.txt_to_date(TextBox3.Text) + "' order by data desc limit 1 ;"
             glowna.myCommand.CommandText = glowna.sql
@@ -212,13 +212,13 @@ Partial Public Class form3
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data")
-                    _czas = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
                 Catch ex As Exception
                 End Try
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data2")
-                    _nrdl = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data2_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
                 Catch ex As Exception
                 End Try
 
@@ -226,16 +226,16 @@ Partial Public Class form3
             glowna.myReader.Close()
 
 
-            If (Len(_czas) > 0) Then  'sa wczesniejsze wpisy
-                If (Len(_nrdl) = 0) Then        'jezeli jest wczesniejszy bez daty konca
+            If (Len(_data_poprz) > 0) Then  'sa wczesniejsze wpisy
+                If (Len(_data2_poprz) = 0) Then        'jezeli jest wczesniejszy bez daty konca
                     glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
-                    glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas) + "' limit 1; "
+                    glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_data_poprz) + "' limit 1; "
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
                 Else
                     'sprobuje jeszcze raz
                     _nrd = ""
-                    glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas) + "' and (data2='' or data2='0000-00-00' or data2 is null) limit 1;"
+                    glowna.sql = "select * from zt where kierowca='" + glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_data_poprz) + "' and (data2='' or data2='0000-00-00' or data2 is null) limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myReader = glowna.myCommand.ExecuteReader()
                     Do While glowna.myReader.Read
@@ -245,7 +245,7 @@ Partial Public Class form3
 
                     If (Len(_nrd) > 0) Then
                         glowna.sql = "update zt set data2='" + glowna.txt_to_date(TextBox3.Text) & "' where  nrd='" + _nrd + "' and kierowca='" + _
-                         glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_czas) + "' limit 1; "
+                         glowna.format_utf(ComboBox3.Text) + "' and data='" + glowna.txt_to_date(_data_poprz) + "' limit 1; "
                         glowna.myCommand.CommandText = glowna.sql
                         glowna.myCommand.ExecuteScalar()
                     End If
@@ -283,7 +283,7 @@ Partial Public Class form3
 
 
             glowna.myCommand.CommandText = glowna.sql
-            kwoty_parametry(_zw, _wb, _datk)
+            kwoty_parametry(_tez, _fracht_km, _podjazd)
             glowna.myCommand.ExecuteScalar()
             glowna.myCommand.Parameters.Clear()
 
@@ -447,12 +447,12 @@ Partial Public Class form3
     ''' Parameters of the amounts that a saved order (edit or new) writes: the payment term, freight,
     ''' km and extra charge, as typed, with a comma decimal turned into a dot.
     ''' </summary>
-    Private Sub kwoty_parametry(ByVal _zw As String, ByVal _wb As String, ByVal _datk As String)
+    Private Sub kwoty_parametry(ByVal _tez As String, ByVal _fracht_km As String, ByVal _podjazd As String)
         glowna.myCommand.Parameters.Clear()
-        glowna.myCommand.Parameters.AddWithValue("@tez", _zw)
+        glowna.myCommand.Parameters.AddWithValue("@tez", _tez)
         glowna.myCommand.Parameters.AddWithValue("@fracht", glowna.format_liczby(TextBox53.Text))
-        glowna.myCommand.Parameters.AddWithValue("@fracht_km", glowna.format_liczby(_wb))
-        glowna.myCommand.Parameters.AddWithValue("@podjazd", glowna.format_liczby(_datk))
+        glowna.myCommand.Parameters.AddWithValue("@fracht_km", glowna.format_liczby(_fracht_km))
+        glowna.myCommand.Parameters.AddWithValue("@podjazd", glowna.format_liczby(_podjazd))
     End Sub
 
     ''' <summary>
