@@ -565,8 +565,6 @@ Partial Public Class form3
     ''' the repeated Mid(.Text, 1, a - 1) leaves the shorter text unchanged.
     ''' </summary>
     Private Sub TextBox57_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox57.KeyUp
-        Dim nawias1 As Integer = 0
-        Dim nawias2 As Integer = 0
         With TextBox57
             For a As Integer = 1 To Len(.Text)
                 If IsNumeric(Mid(.Text, a, 1)) Then

@@ -93,7 +93,7 @@ Partial Public Class form3
         ' A non-zero length converts to True. The typed text is saved because refilling and
         ' opening the list can replace it.
         If Len(ComboBox2.Text) Then
-            ta = System.Convert.ToString(ComboBox2.Text)
+            ta = ComboBox2.Text
         End If
         sprawdz_nodb()
         If ComboBox2.Items.Count > 0 Then
@@ -121,7 +121,7 @@ Partial Public Class form3
         End If
         Dim ta As String = ""
         If Len(ComboBox3.Text) Then
-            ta = System.Convert.ToString(ComboBox3.Text)
+            ta = ComboBox3.Text
         End If
         sprawdz_tel()
         If ComboBox3.Items.Count > 0 Then
@@ -339,7 +339,7 @@ Partial Public Class form3
             Try
                 Dim dt As MySql.Data.Types.MySqlDateTime
                 dt = glowna.myReader.GetMySqlDateTime("data")
-                at = Convert.ToString(Format(dt.GetDateTime(), "dd.MM.yyyy"))
+                at = Format(dt.GetDateTime(), "dd.MM.yyyy")
             Catch ex As Exception
             End Try
             glowna.myReader.Close()
@@ -370,7 +370,7 @@ Partial Public Class form3
             Try
                 Dim dt As MySql.Data.Types.MySqlDateTime
                 dt = glowna.myReader.GetMySqlDateTime("data")
-                at = Convert.ToString(Format(dt.GetDateTime(), "dd.MM.yyyy"))
+                at = Format(dt.GetDateTime(), "dd.MM.yyyy")
 
             Catch ex As Exception
             End Try
@@ -410,7 +410,7 @@ Partial Public Class form3
                 ' Zero or invalid dates leave cell 0 empty, because GetDateTime cannot convert
                 ' them.
                 If dt.IsValidDateTime = True Then
-                    DataGridView1.Rows(i).Cells(0).Value = Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime(), "dd.MM.yyyy"))
+                    DataGridView1.Rows(i).Cells(0).Value = Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime(), "dd.MM.yyyy")
                 End If
                 DataGridView1.Rows(i).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
                 DataGridView1.Rows(i).Cells(2).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1"))) _
@@ -422,7 +422,7 @@ Partial Public Class form3
                 ' Numeric freight is shown with two decimals, so 1250.5 becomes 1250.50 with the
                 ' current culture's separator. Non-numeric text is shown as stored.
                 If IsNumeric(f_t) Then
-                    DataGridView1.Rows(i).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(f_t), "0.00"))
+                    DataGridView1.Rows(i).Cells(4).Value = Format(Convert.ToDouble(f_t), "0.00")
                 Else
                     DataGridView1.Rows(i).Cells(4).Value = f_t
                 End If

@@ -46,7 +46,6 @@ Partial Public Class form3
         ' wysokoscwiersza3 + wysokoscwiersza3 = 46, but wysokoscwiersza3 + wysokoscwiersza3 alone
         ' gives "1818".
         Dim wysokoscwiersza1, wysokoscwiersza2, wysokoscwiersza3, wysokoscpolowaliter As String
-        Dim wysokoscdziesPKT As Single
         wysokoscwiersza1 = 11 '11 constant...field height 
         wysokoscwiersza2 = 14
         wysokoscwiersza3 = 18

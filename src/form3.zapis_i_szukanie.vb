@@ -24,9 +24,7 @@ Partial Public Class form3
             Dim _czas, _data_poprz, _tez, _fracht_km, _nrd, _data2_poprz, _podjazd As String
 
 
-            Dim _data As DateTime
-            _data = DateTime.Now
-            _czas = _data.ToLongTimeString()
+            _czas = DateTime.Now.ToLongTimeString()
 
 
             _tez = "0"
@@ -48,14 +46,14 @@ Partial Public Class form3
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data")
-                    _data_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data_poprz = Format(_dat.GetDateTime, "dd.MM.yyyy")
                 Catch ex As Exception
 
                 End Try
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data2")
-                    _data2_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data2_poprz = Format(_dat.GetDateTime, "dd.MM.yyyy")
                 Catch ex As Exception
 
                 End Try
@@ -212,13 +210,13 @@ Partial Public Class form3
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data")
-                    _data_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data_poprz = Format(_dat.GetDateTime, "dd.MM.yyyy")
                 Catch ex As Exception
                 End Try
                 Try
                     Dim _dat As MySql.Data.Types.MySqlDateTime
                     _dat = glowna.myReader.GetMySqlDateTime("data2")
-                    _data2_poprz = Convert.ToString(Format(_dat.GetDateTime, "dd.MM.yyyy"))
+                    _data2_poprz = Format(_dat.GetDateTime, "dd.MM.yyyy")
                 Catch ex As Exception
                 End Try
 
@@ -406,7 +404,7 @@ Partial Public Class form3
                         Dim _dat As MySql.Data.Types.MySqlDateTime
                         _dat = glowna.myReader.GetMySqlDateTime("data")
                         If _dat.IsValidDateTime = True Then
-                            DataGridView1.Rows(_k).Cells(0).Value = Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
+                            DataGridView1.Rows(_k).Cells(0).Value = Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy")
                         End If
 
                         DataGridView1.Rows(_k).Cells(1).Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
@@ -415,7 +413,7 @@ Partial Public Class form3
 
                         _fracht = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")))
                         If IsNumeric(_fracht) Then
-                            DataGridView1.Rows(_k).Cells(4).Value = Convert.ToString(Format(Convert.ToDouble(_fracht), "0.00"))
+                            DataGridView1.Rows(_k).Cells(4).Value = Format(Convert.ToDouble(_fracht), "0.00")
                         Else
                             DataGridView1.Rows(_k).Cells(4).Value = _fracht
                         End If
