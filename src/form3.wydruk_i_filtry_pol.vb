@@ -17,8 +17,8 @@ Partial Public Class form3
         Dim xt As Single = 15
         Dim yt As Single = 25
         Dim bd As Single
-        Dim linia, nazwa, nazwa1, ulica, kod_miasto, panstwo, tel, regon, mail, www As String
-        Dim bank2, bank3, bank4, konto, konto1, konto2, konto3, konto4 As String
+        Dim linia, ulica, kod, miejscowosc, tel, regon, mail, www As String
+        Dim bank, bank1, bank2, bank3, bank4, konto, konto1, konto2, konto3, konto4 As String
         Dim brak_bazy As Boolean
 
         'wstepnie potrzebne parametry i obiekty ('zasoby') graficzne
@@ -52,36 +52,36 @@ Partial Public Class form3
         wysokoscpolowaliter = 25
 
         brak_bazy = False
-        nazwa_firmy = ""
-        kod_miasto = ""
-        linia = ""
-        nazwa = ""
         ulica = ""
-        panstwo = ""
+        nazwa_firmy1 = ""
+        linia = ""
+        nazwa_firmy3 = ""
+        nazwa_firmy = ""
+        nazwa_firmy2 = ""
         ' Every row of firma is read and each pass overwrites the values, so only the last row's
-        ' data is kept. With no rows, nazwa_firmy2 stays Nothing, which Len counts as 0 and
+        ' data is kept. With no rows, miejscowosc stays Nothing, which Len counts as 0 and
         ' concatenation treats as "".
         glowna.sql = "select * from firma ;"
         glowna.myCommand.CommandText = glowna.sql
         glowna.myReader = glowna.myCommand.ExecuteReader()
 
         While glowna.myReader.Read
-            ulica = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
-            kod_miasto = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
-            panstwo = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
-            nazwa = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
-            nazwa1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
+            nazwa_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
+            nazwa_firmy1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
+            nazwa_firmy2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
+            nazwa_firmy3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
+            nazwa_firmy4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
 
-            nazwa_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))
-            nazwa_firmy1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb"))
-            nazwa_firmy2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
+            ulica = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))
+            kod = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb"))
+            miejscowosc = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
             tel = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel"))
             regon = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon"))
             mail = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("e_mail"))
             www = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("www"))
-            nazwa_firmy3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb"))
+            bank = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb"))
             konto = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo"))
-            nazwa_firmy4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb1"))
+            bank1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb1"))
             konto1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo1"))
             bank2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb2"))
             konto2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo2"))
@@ -168,9 +168,9 @@ Partial Public Class form3
         End If
 
         bd = bd + wysokoscwiersza3 + wysokoscwiersza3
-        ' The space is added only when nazwa_firmy2 is non-empty, so an empty value leaves no
+        ' The space is added only when miejscowosc is non-empty, so an empty value leaves no
         ' leading blank.
-        linia = nazwa_firmy2 + IIf(Len(nazwa_firmy2) > 0, " ", "") + Me.TextBox3.Text
+        linia = miejscowosc + IIf(Len(miejscowosc) > 0, " ", "") + Me.TextBox3.Text
         e.Graphics.DrawString(linia, czcionka10_00, Brushes.Black, xt, bd, New StringFormat)
 
         bd = bd + wysokoscwiersza3 + wysokoscwiersza3
