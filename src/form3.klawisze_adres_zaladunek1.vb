@@ -87,7 +87,7 @@ Partial Public Class form3
                 ' glowna.kody_pocztowe is tried first, and each query below runs only while the
                 ' box is still empty.
                 TextBox15.Text = glowna.kody_pocztowe(TextBox14.Text)
-                Dim index4 As String = TextBox14.Text
+                Dim kod As String = TextBox14.Text
                 With TextBox15
                     If Len(.Text) = 0 Then
                         ' Earlier records are searched in a fixed order: kodb/modb, then kod_zal1,
@@ -95,7 +95,7 @@ Partial Public Class form3
                         ' condition is added only when TextBox16 is not empty. Each code column is
                         ' paired with its own nip_kraj column. There is no ORDER BY, so "limit 1"
                         ' returns whichever matching row the server finds first.
-                        glowna.sql = "select modb from zt where kodb='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select modb from zt where kodb='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         ' glowna.sql and glowna.myCommand are shared. After this handler they hold
                         ' the last lookup that ran, so other code must set its own text before
                         ' executing.
@@ -106,32 +106,32 @@ Partial Public Class form3
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc_zal1 from zt where kod_zal1='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj_zal1='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc_zal1 from zt where kod_zal1='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj_zal1='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc2_zal1 from zt where kod2_zal1='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj2_zal1='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc2_zal1 from zt where kod2_zal1='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj2_zal1='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc3_zal1 from zt where kod3_zal1='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj3_zal1='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc3_zal1 from zt where kod3_zal1='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj3_zal1='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc_zal2 from zt where kod_zal2='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj_zal2='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc_zal2 from zt where kod_zal2='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj_zal2='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc2_zal2 from zt where kod2_zal2='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj2_zal2='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc2_zal2 from zt where kod2_zal2='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj2_zal2='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc3_zal2 from zt where kod3_zal2='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj3_zal2='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc3_zal2 from zt where kod3_zal2='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox16.Text) > 0, " and nip_kraj3_zal2='" & MySqlHelper.EscapeString(TextBox16.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
@@ -311,42 +311,42 @@ Partial Public Class form3
         If e.KeyData = Keys.Enter Or e.KeyData = Keys.Tab Or e.KeyData = Keys.Down Then
             If Len(TextBox23.Text) > 0 And Len(TextBox24.Text) = 0 Then
                 TextBox24.Text = glowna.kody_pocztowe(TextBox23.Text)
-                Dim index4 As String = TextBox23.Text
+                Dim kod As String = TextBox23.Text
                 With TextBox24
                     If Len(.Text) = 0 Then
                         ' This uses the same order and rules as the first address block, but the
                         ' country condition reads TextBox21 instead of TextBox16.
-                        glowna.sql = "select modb from zt where kodb='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select modb from zt where kodb='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc_zal1 from zt where kod_zal1='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj_zal1='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc_zal1 from zt where kod_zal1='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj_zal1='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc2_zal1 from zt where kod2_zal1='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj2_zal1='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc2_zal1 from zt where kod2_zal1='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj2_zal1='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc3_zal1 from zt where kod3_zal1='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj3_zal1='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc3_zal1 from zt where kod3_zal1='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj3_zal1='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc_zal2 from zt where kod_zal2='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj_zal2='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc_zal2 from zt where kod_zal2='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj_zal2='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc2_zal2 from zt where kod2_zal2='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj2_zal2='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc2_zal2 from zt where kod2_zal2='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj2_zal2='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = "select miejscowosc3_zal2 from zt where kod3_zal2='" & MySqlHelper.EscapeString(index4) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj3_zal2='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
+                        glowna.sql = "select miejscowosc3_zal2 from zt where kod3_zal2='" & MySqlHelper.EscapeString(kod) & "' " & IIf(Len(TextBox21.Text) > 0, " and nip_kraj3_zal2='" & MySqlHelper.EscapeString(TextBox21.Text) & "' ", "") & " limit 1;"
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar())
                     End If

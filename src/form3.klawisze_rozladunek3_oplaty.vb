@@ -129,7 +129,7 @@ Partial Public Class form3
                     ' The code is concatenated into the SQL text, so it and the TextBox46 value
                     ' are passed through MySqlHelper.EscapeString first; the unescaped TextBox48
                     ' text is used only for the kody_pocztowe call above.
-                    Dim kraj As String = MySqlHelper.EscapeString(TextBox48.Text)
+                    Dim kod As String = MySqlHelper.EscapeString(TextBox48.Text)
 
                     ' A fallback chain: each query below runs only while TextBox49 is still empty,
                     ' so the first step that returns a non-empty value wins. If kody_krajow
@@ -139,7 +139,7 @@ Partial Public Class form3
                         ' The nip_kraj filter is added only when TextBox46 is non-empty; otherwise
                         ' any row with this code matches. "limit 1" has no ORDER BY, so which
                         ' matching row supplies the name is not fixed.
-                        glowna.sql = ("select modb from zt where kodb='" & kraj & "' " &
+                        glowna.sql = ("select modb from zt where kodb='" & kod & "' " &
                                      IIf(Len(TextBox46.Text) > 0, " and nip_kraj='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         ' glowna.sql and glowna.myCommand.CommandText are overwritten at every
                         ' step, so each step must set both before ExecuteScalar.
@@ -150,37 +150,37 @@ Partial Public Class form3
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = ("select miejscowosc_zal1 from zt where kod_zal1='" & kraj & "' " &
+                        glowna.sql = ("select miejscowosc_zal1 from zt where kod_zal1='" & kod & "' " &
                                      IIf(Len(TextBox46.Text) > 0, " and nip_kraj_zal1='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = ("select miejscowosc2_zal1 from zt where kod2_zal1='" & kraj & "' " &
+                        glowna.sql = ("select miejscowosc2_zal1 from zt where kod2_zal1='" & kod & "' " &
                                       IIf(Len(TextBox46.Text) > 0, " and nip_kraj2_zal1='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = ("select miejscowosc3_zal1 from zt where kod3_zal1='" & kraj & "' " &
+                        glowna.sql = ("select miejscowosc3_zal1 from zt where kod3_zal1='" & kod & "' " &
                                       IIf(Len(TextBox46.Text) > 0, " and nip_kraj3_zal1='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = ("select miejscowosc_zal2 from zt where kod_zal2='" & kraj & "' " &
+                        glowna.sql = ("select miejscowosc_zal2 from zt where kod_zal2='" & kod & "' " &
                                       IIf(Len(TextBox46.Text) > 0, " and nip_kraj_zal2='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = ("select miejscowosc2_zal2 from zt where kod2_zal2='" & kraj & "' " &
+                        glowna.sql = ("select miejscowosc2_zal2 from zt where kod2_zal2='" & kod & "' " &
                                       IIf(Len(TextBox46.Text) > 0, " and nip_kraj2_zal2='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
                     End If
                     If Len(.Text) = 0 Then
-                        glowna.sql = ("select miejscowosc3_zal2 from zt where kod3_zal2='" & kraj & "' " &
+                        glowna.sql = ("select miejscowosc3_zal2 from zt where kod3_zal2='" & kod & "' " &
                                       IIf(Len(TextBox46.Text) > 0, " and nip_kraj3_zal2='" & MySqlHelper.EscapeString(TextBox46.Text) & "' ", "") + " limit 1;")
                         glowna.myCommand.CommandText = glowna.sql
                         .Text = Convert.ToString(glowna.myCommand.ExecuteScalar)
