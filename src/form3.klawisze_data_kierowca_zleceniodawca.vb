@@ -35,10 +35,10 @@ Partial Public Class form3
             If IsDate(glowna.txt_to_date(TextBox3.Text)) And tryb = "dopisanie" Then
                 glowna.sql = "SELECT max(cast(nrd as unsigned)+1) FROM zt WHERE  date_format(data,'%Y')='" & Mid(TextBox3.Text, 7, 4) & "' "
                 glowna.myCommand.CommandText = glowna.sql
-                Dim tmp As String = Convert.ToString(glowna.myCommand.ExecuteScalar)
+                Dim numer_dokumentu As String = Convert.ToString(glowna.myCommand.ExecuteScalar)
 
-                If Len(tmp) = 0 Then tmp = "1"
-                TextBox2.Text = tmp
+                If Len(numer_dokumentu) = 0 Then numer_dokumentu = "1"
+                TextBox2.Text = numer_dokumentu
             End If
             If tryb = "dopisanie" Then
                 ComboBox3.Focus()
