@@ -48,12 +48,12 @@ Partial Public Class Form1_stara
     Dim ilosc_kopii As Integer
     Dim fracht As String
     Dim waluta As String
-    Dim vat_w, data_ur, numer As String
+    Dim vat_w, nazwa4, nazwa5 As String
     Dim wydruk As Boolean
     Dim Font_elem, f_wyp1, f_nazw_pl, f_nazw_pl_b, f_nazw_en, f_data, f_tyt, f_nagl, f_firm As Font
     Dim f_tyt_b, f_wyp1_b, f_firm_b, f_elem_b, f_dane, f_prep, f_bank, f_info, f_info_b, f_nagl_b_u As Font
-    Dim tytul As String
-    Dim nazwa, skrocenie, kod_firmy, miasto_firmy, nr_l, nr_nip, regon, tel, tel1, fax, email, www As String
+    Dim nazwa3 As String
+    Dim nazwa, nazwa2, kod_firmy, ulica_firmy, nr_l, nr_nip, regon, tel, tel1, fax, email, www As String
     Dim bank_pl, nr_konta_pl As String
     Dim bank_pl1, nr_konta_pl1 As String
     Dim bank_pl2, nr_konta_pl2 As String
@@ -62,7 +62,7 @@ Partial Public Class Form1_stara
     Dim linia As Single = 0
     Dim startx, stargx As Single
     Dim linia_na_stronie As Single
-    Dim pionowo As String
+    Dim miasto_firmy As String
     Dim poziomo As String
     Dim wyrownanie_poziomo As String
     Dim Format_pionowego As Single
@@ -112,13 +112,13 @@ Partial Public Class Form1_stara
     Try
       While glowna.myReader.Read
         nazwa = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
-        skrocenie = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
-        tytul = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
-        data_ur = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
-        numer = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
-        miasto_firmy = (glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb")))
+        nazwa2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
+        nazwa3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
+        nazwa4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
+        nazwa5 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
+        ulica_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))
         kod_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb"))
-        pionowo = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
+        miasto_firmy = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))
         tel = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel"))
         regon = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon"))
         email = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("e_mail"))
@@ -215,7 +215,7 @@ Partial Public Class Form1_stara
 
 
     ' The firma value is followed by a space only when it is non-empty, then the text of TextBox3.
-    zawartosc = pionowo + IIf(Len(pionowo) > 0, " ", "") + TextBox3.Text
+    zawartosc = miasto_firmy + IIf(Len(miasto_firmy) > 0, " ", "") + TextBox3.Text
     e.Graphics.DrawString(zawartosc, f_nazw_pl, Brushes.Black, startx, linia, New StringFormat)
 
     linia = linia + odstep_wierszy_t + odstep_wierszy_t
@@ -342,11 +342,11 @@ Partial Public Class Form1_stara
     e.Graphics.DrawString(zawartosc, f_dane, Brushes.Black, startx + 500, linia, New StringFormat)
 
     If System.IO.File.Exists("9001.jpg") = True Then
-      Dim strona_katalog As Image = Bitmap.FromFile("9001.jpg")
+      Dim obraz_9001 As Image = Bitmap.FromFile("9001.jpg")
       ' Placed 6.5 inches right and 10.3 inches down from the top-left of the printable area, near
       ' the bottom of the page.
-      e.Graphics.DrawImage(strona_katalog, New Point(650, 1030))
-      strona_katalog.Dispose()
+      e.Graphics.DrawImage(obraz_9001, New Point(650, 1030))
+      obraz_9001.Dispose()
     End If
 
     ilosc_kopii = ilosc_kopii + 1
