@@ -113,13 +113,12 @@ Partial Class Form1_stara
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim czas, czek1, czek2, licznik As String
+        Dim czas, termin_zaplaty, termin_zaplaty_nowego, licznik As String
 
         If tryb = "edycja" Then
-            Dim wektor As DateTime = DateTime.Now
-            czas = wektor.ToLongTimeString()
-            czek1 = "0"
-            If Len(TextBox37.Text) > 0 Then czek1 = TextBox37.Text Else TextBox37.Text = "0"
+            czas = DateTime.Now.ToLongTimeString()
+            termin_zaplaty = "0"
+            If Len(TextBox37.Text) > 0 Then termin_zaplaty = TextBox37.Text Else TextBox37.Text = "0"
 
 
             glowna.sql = "update zl " + _
@@ -129,7 +128,7 @@ Partial Class Form1_stara
                "', regon='" + glowna.format_utf(TextBox16.Text) + "', nodb='" + glowna.format_utf(TextBox11.Text) _
                + "', nodb1='" + glowna.format_utf(TextBox12.Text) + "', uodb='" + glowna.format_utf(TextBox13.Text) _
                + "', kodb='" + glowna.format_utf(TextBox14.Text) + "', modb='" + glowna.format_utf(TextBox15.Text) _
-               + "', spz='" + MySqlHelper.EscapeString(Convert.ToString(ComboBox1.SelectedItem)) + "', tez='" + MySqlHelper.EscapeString(czek1) + "'" _
+               + "', spz='" + MySqlHelper.EscapeString(Convert.ToString(ComboBox1.SelectedItem)) + "', tez='" + MySqlHelper.EscapeString(termin_zaplaty) + "'" _
                + ", zap='2" + "', data_zal='" + glowna.txt_to_date(TextBox21.Text) + "', nazwa_zal1='" + glowna.format_utf(TextBox21A.Text) _
                + "', ulica_zal1='" + glowna.format_utf(TextBox22.Text) + "', kod_zal1='" + glowna.format_utf(TextBox23.Text) _
                + "', miejscowosc_zal1='" + glowna.format_utf(TextBox24.Text) + "', nip_kraj_zal1='" + glowna.format_utf(TextBox25.Text) _
@@ -157,8 +156,8 @@ Partial Class Form1_stara
 
         End If
         If tryb = "dopisanie" Then
-            czek2 = "0"
-            If Len(TextBox37.Text) > 0 Then czek2 = TextBox37.Text Else TextBox37.Text = "0"
+            termin_zaplaty_nowego = "0"
+            If Len(TextBox37.Text) > 0 Then termin_zaplaty_nowego = TextBox37.Text Else TextBox37.Text = "0"
 
             glowna.sql = "insert into zl (rd,nrd,data,kierowca,nr_rej1,nr_rej2,nip_kraj,regon,nodb,nodb1,uodb,kodb,modb,zap,data_zal,nazwa_zal1,ulica_zal1,kod_zal1,miejscowosc_zal1,nip_kraj_zal1,kraj_zal1,data_roz,nazwa_zal2,ulica_zal2,kod_zal2,miejscowosc_zal2,nip_kraj_zal2,kraj_zal2,rodzaj1,rodzaj2,uwagi1,uwagi2,fracht,waluta,spz,tez,x,r_data,r_czas)" + _
             " values " + _
@@ -171,7 +170,7 @@ Partial Class Form1_stara
              + "','" + glowna.format_utf(TextBox29.Text) + "','" + glowna.format_utf(TextBox30.Text) + "','" + glowna.format_utf(TextBox30A.Text) _
              + "','" + glowna.format_utf(TextBox30B.Text) + "','" + glowna.format_utf(TextBox31.Text) + "','" + glowna.format_utf(TextBox32.Text) _
               + "','" + glowna.format_utf(TextBox33.Text) + "','" + glowna.format_utf(TextBox34.Text) + "','" + glowna.format_liczby(TextBox35.Text) _
-             + "','" + glowna.format_utf(TextBox36.Text) + "','" + MySqlHelper.EscapeString(Convert.ToString(ComboBox1.SelectedItem)) + "','" + MySqlHelper.EscapeString(czek2) + "','','','');"
+             + "','" + glowna.format_utf(TextBox36.Text) + "','" + MySqlHelper.EscapeString(Convert.ToString(ComboBox1.SelectedItem)) + "','" + MySqlHelper.EscapeString(termin_zaplaty_nowego) + "','','','');"
             glowna.myCommand.CommandText = glowna.sql
 
             glowna.myCommand.ExecuteScalar()
