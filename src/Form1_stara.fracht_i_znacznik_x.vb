@@ -7,8 +7,8 @@ Partial Public Class Form1_stara
     ''' </summary>
     Private Sub TextBox35_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox35.KeyUp
 
-        Dim znak As Short = 0
-        Dim prze As Short = 0
+        Dim przecinki As Short = 0
+        Dim poz_przecinka As Short = 0
         Dim nr = 0
         With TextBox35
             For nr = 1 To Len(.Text)
@@ -18,12 +18,12 @@ Partial Public Class Form1_stara
 
                     ' A leading comma gets a zero, so ",5" becomes "0,5".
                     If (Mid(.Text, 1, 1) = ",") Then .Text = "0" & .Text : .SelectionStart = .Text.Length()
-                    If Mid(.Text, nr, 1) = "," Then znak = znak + 1 : prze = nr
+                    If Mid(.Text, nr, 1) = "," Then przecinki = przecinki + 1 : poz_przecinka = nr
                     ' A second comma cuts the text just before it, so "1,2," becomes "1,2".
-                    If (znak = 2) Then znak = 1 : .Text = Mid(.Text, 1, nr - 1) : .SelectionStart = .Text.Length()
+                    If (przecinki = 2) Then przecinki = 1 : .Text = Mid(.Text, 1, nr - 1) : .SelectionStart = .Text.Length()
                     ' Drops only the last character when more than two decimals follow the comma,
                     ' e.g. "1,234" becomes "1,23".
-                    If (nr = Len(.Text) And Len(.Text) > (prze + 2) And prze > 0) Then .Text = Mid(.Text, 1, nr - 1) : .SelectionStart = .Text.Length()
+                    If (nr = Len(.Text) And Len(.Text) > (poz_przecinka + 2) And poz_przecinka > 0) Then .Text = Mid(.Text, 1, nr - 1) : .SelectionStart = .Text.Length()
                 Else
                     If (nr = 1) Then
                         .Text = ""
