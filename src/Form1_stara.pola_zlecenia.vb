@@ -11,7 +11,7 @@ Partial Public Class Form1_stara
     ''' Escape handlers also call this directly to reload the current row.
     ''' </summary>
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
-        Dim a As Short
+        Dim wczytane As Short
 
         If DataGridView1.CurrentRow IsNot Nothing Then
             ' The document prefix is always "ZL". Only the number and the other fields come from
@@ -25,7 +25,7 @@ Partial Public Class Form1_stara
             TextBox35.Text = Format(Convert.ToDouble(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(3).Value), "0.00")
             TextBox3.Text = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value
 
-            a = 0
+            wczytane = 0
 
 
             glowna.sql = "select * from zl where nrd=@nrd ;"
@@ -82,7 +82,7 @@ Partial Public Class Form1_stara
                     TextBox36.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
                     ComboBox1.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("spz")))
                     TextBox37.Text = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tez")))
-                    a = a + 1
+                    wczytane = wczytane + 1
                 End While
             Finally
                 glowna.myReader.Close()

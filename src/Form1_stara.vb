@@ -78,11 +78,11 @@ Partial Public Class Form1_stara
         glowna.sql = "select count(*) from zl ;"
         glowna.myCommand.CommandText = glowna.sql
         ' When the count is zero, the grid stays empty and no reader is opened.
-        Dim rowsl As Integer = glowna.myCommand.ExecuteScalar()
-        If rowsl > 0 Then
+        Dim ilosc_zlecen As Integer = glowna.myCommand.ExecuteScalar()
+        If ilosc_zlecen > 0 Then
             ' The grid is sized once from the count and then filled by index. The select below
             ' must therefore return no more rows than were counted.
-            Me.DataGridView1.RowCount = rowsl
+            Me.DataGridView1.RowCount = ilosc_zlecen
             Dim l As Integer
             l = 0
             'pobieranie danych z tabeli 
