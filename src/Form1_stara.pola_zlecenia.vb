@@ -405,7 +405,7 @@ Partial Public Class Form1_stara
         If e.KeyData = Keys.Enter Or e.KeyData = Keys.Tab Or e.KeyData = Keys.Down Then
             ' The town is looked up from the postal code only when a code is present and the town
             ' box is empty, so a town the user already typed is never replaced.
-            If Len((TextBox14.Text)) > 0 And Len((TextBox15.Text)) = 0 Then TextBox15.Text = glowna.kody_pocztowe(TextBox14.Text)
+            If Len(TextBox14.Text) > 0 And Len(TextBox15.Text) = 0 Then TextBox15.Text = glowna.kody_pocztowe(TextBox14.Text)
             TextBox15.Focus() : TextBox15.SelectionStart = 0 : TextBox15.SelectionLength = 0 : e.SuppressKeyPress = True
         End If
         If e.KeyData = Keys.PageDown Then Button1_Click(sender, e) : e.SuppressKeyPress = True

@@ -37,7 +37,7 @@ Partial Public Class Form1_stara
   ''' with AddHandler.
   ''' </summary>
   Private Sub TextBox4_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-    If e.KeyChar = Chr(13) Then
+    If e.KeyChar = ControlChars.Cr Then
       TextBox11.Focus()
     End If
   End Sub
