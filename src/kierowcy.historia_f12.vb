@@ -99,7 +99,7 @@ Partial Public Class kierowcy
                     ' grid has no rows.
                     RichTextBox1.AppendText("KIEROWCA: " + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value + Chr(13))
                     RichTextBox1.AppendText("Dowód: " & TextBox4.Text & "   Paszport: " & TextBox5.Text & "   Telefon: " & TextBox6.Text & Chr(13))
-                    Dim waruneknmcjd As String = " "
+                    Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     ' The date clause is added only when both boxes hold text. If either is empty,
@@ -109,7 +109,7 @@ Partial Public Class kierowcy
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
                         ' BETWEEN includes both ends of the range.
-                        waruneknmcjd = " and data between @data_od and @data_do "
+                        warunek_daty = " and data between @data_od and @data_do "
                     End If
 
                     RichTextBox1.AppendText(Chr(13))
@@ -119,7 +119,7 @@ Partial Public Class kierowcy
                     ' This local hides the form-level lp reset before printing, so counting here
                     ' never changes the print state.
                     Dim lp As Int16 = 0
-                    glowna.sql = "select * from zt where kierowca=@kierowca " & waruneknmcjd & " order by data ;"
+                    glowna.sql = "select * from zt where kierowca=@kierowca " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
                     ' The command is shared through glowna, so parameters left from an earlier
                     ' query are removed before these are added.
@@ -134,7 +134,7 @@ Partial Public Class kierowcy
                     ' command without touching the open reader.
                     glowna.myCommand.Parameters.Clear()
                     While glowna.myReader.Read
-                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, ziest1, kod2, kraj2, nipkraj2, miejsc2, ziest2 As String
+                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, zaladunek, kod2, kraj2, nipkraj2, miejsc2, rozladunek As String
                         ' Convert.ToString turns a DBNull column into an empty string, so null
                         ' fields print as blanks.
                         rejestr1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
@@ -146,13 +146,13 @@ Partial Public Class kierowcy
                         ' The place is the nip_kraj, kraj, kod and miejscowosc values joined by
                         ' spaces and cut to 40 chars. Empty parts still leave their separating
                         ' space.
-                        ziest1 = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
+                        zaladunek = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
 
                         kod2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
                         miejsc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
                         nipkraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                        ziest2 = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
+                        rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
                         ' A zero or otherwise invalid MySQL date leaves the date column blank
                         ' instead of failing the conversion to DateTime.
@@ -171,8 +171,8 @@ Partial Public Class kierowcy
                         ' Widths match the header rule. A place cut to 40 chars is padded to 41
                         ' after "| ", e.g. 25 chars plus 16 spaces, giving 42 chars per column and
                         ' never a negative Space count.
-                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & ziest1 & Space(41 - Len(ziest1)) & _
-                        "| " & ziest2 & Space(41 - Len(ziest2)) & _
+                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
+                        "| " & rozladunek & Space(41 - Len(rozladunek)) & _
                         "| " & rejestr1 & Space(10 - Len(rejestr1)) & "| " & rejestr2 & Space(10 - Len(rejestr2)) & Chr(13))
                     End While
                     ' MySql.Data allows one open reader per connection, so this Close must run
@@ -212,14 +212,14 @@ Partial Public Class kierowcy
                     ' No line break here because the VIN is appended on the same line next.
                     RichTextBox1.AppendText("Pojazd: " + DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value)
                     RichTextBox1.AppendText("   VIN: " & TextBox32.Text & Chr(13))
-                    Dim waruneknmcjd As String = " "
+                    Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
                         RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
-                        waruneknmcjd = " and data between @data_od and @data_do "
+                        warunek_daty = " and data between @data_od and @data_do "
                     End If
 
                     RichTextBox1.AppendText(Chr(13))
@@ -228,7 +228,7 @@ Partial Public Class kierowcy
                     RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
                     Dim lp As Int16 = 0
                     ' Tab 2 matches the selected vehicle against nr_rej1, tab 3 against nr_rej2.
-                    glowna.sql = "select * from zt where nr_rej1=@nr_rej " & waruneknmcjd & " order by data ;"
+                    glowna.sql = "select * from zt where nr_rej1=@nr_rej " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.Parameters.Clear()
                     glowna.myCommand.Parameters.AddWithValue("@nr_rej", DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value)
@@ -237,7 +237,7 @@ Partial Public Class kierowcy
                     glowna.myReader = glowna.myCommand.ExecuteReader
                     glowna.myCommand.Parameters.Clear()
                     While glowna.myReader.Read
-                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, ziest1, kod2, kraj2, nipkraj2, miejsc2, ziest2, kierowca As String
+                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, zaladunek, kod2, kraj2, nipkraj2, miejsc2, rozladunek, kierowca As String
                         kierowca = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
                         rejestr1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
                         rejestr2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
@@ -245,13 +245,13 @@ Partial Public Class kierowcy
                         miejsc1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
                         nipkraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
                         kraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
-                        ziest1 = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
+                        zaladunek = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
 
                         kod2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
                         miejsc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
                         nipkraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                        ziest2 = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
+                        rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
                         Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
                         If testvarzal.IsValidDateTime = True Then
@@ -265,8 +265,8 @@ Partial Public Class kierowcy
                         ' The driver is the last column, so it is only cut to 21 chars and not
                         ' padded.
                         kierowca = Mid(kierowca, 1, 21)
-                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & ziest1 & Space(41 - Len(ziest1)) & _
-                        "| " & ziest2 & Space(41 - Len(ziest2)) & _
+                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
+                        "| " & rozladunek & Space(41 - Len(rozladunek)) & _
                         "| " & kierowca & Chr(13))
                     End While
                     glowna.myReader.Close()
@@ -300,14 +300,14 @@ Partial Public Class kierowcy
                     RichTextBox1.Text = Chr(13) & Chr(13)
                     RichTextBox1.AppendText("Pojazd: " + DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value)
                     RichTextBox1.AppendText("   VIN: " & TextBox42.Text & Chr(13))
-                    Dim waruneknmcjd As String = " "
+                    Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
                         RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
-                        waruneknmcjd = " and data between @data_od and @data_do "
+                        warunek_daty = " and data between @data_od and @data_do "
                     End If
 
                     RichTextBox1.AppendText(Chr(13))
@@ -315,7 +315,7 @@ Partial Public Class kierowcy
                     RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & Chr(13))
                     RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
                     Dim lp As Int16 = 0
-                    glowna.sql = "select * from zt where nr_rej2=@nr_rej " & waruneknmcjd & " order by data ;"
+                    glowna.sql = "select * from zt where nr_rej2=@nr_rej " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.Parameters.Clear()
                     glowna.myCommand.Parameters.AddWithValue("@nr_rej", DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value)
@@ -324,7 +324,7 @@ Partial Public Class kierowcy
                     glowna.myReader = glowna.myCommand.ExecuteReader
                     glowna.myCommand.Parameters.Clear()
                     While glowna.myReader.Read
-                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, ziest1, kod2, kraj2, nipkraj2, miejsc2, ziest2, kierowca As String
+                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, zaladunek, kod2, kraj2, nipkraj2, miejsc2, rozladunek, kierowca As String
                         kierowca = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
                         rejestr1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
                         rejestr2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
@@ -332,13 +332,13 @@ Partial Public Class kierowcy
                         miejsc1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
                         nipkraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
                         kraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
-                        ziest1 = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
+                        zaladunek = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
 
                         kod2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
                         miejsc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
                         nipkraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                        ziest2 = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
+                        rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
                         Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
                         If testvarzal.IsValidDateTime = True Then
@@ -350,8 +350,8 @@ Partial Public Class kierowcy
                         rejestr1 = Mid(rejestr1, 1, 10)
                         rejestr2 = Mid(rejestr2, 1, 10)
                         kierowca = Mid(kierowca, 1, 21)
-                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & ziest1 & Space(41 - Len(ziest1)) & _
-                        "| " & ziest2 & Space(41 - Len(ziest2)) & _
+                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
+                        "| " & rozladunek & Space(41 - Len(rozladunek)) & _
                         "| " & kierowca & Chr(13))
                     End While
                     glowna.myReader.Close()
