@@ -156,10 +156,9 @@ Partial Public Class kierowcy
                         Dim data1 As String = ""
                         ' A zero or otherwise invalid MySQL date leaves the date column blank
                         ' instead of failing the conversion to DateTime.
-                        Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                        If testvarzal.IsValidDateTime = True Then
-                            Dim acc As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                            data1 = Convert.ToString(Format(acc.GetDateTime, "dd.MM.yyyy"))
+                        Dim data_z_bazy As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
+                        If data_z_bazy.IsValidDateTime = True Then
+                            data1 = Format(data_z_bazy.GetDateTime, "dd.MM.yyyy")
                         End If
                         lp = lp + 1
                         ' A dd.MM.yyyy date is 10 chars, so the 11-char cut only guards the
@@ -253,10 +252,9 @@ Partial Public Class kierowcy
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
                         rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
-                        Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                        If testvarzal.IsValidDateTime = True Then
-                            Dim acc As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                            data1 = Convert.ToString(Format(acc.GetDateTime, "dd.MM.yyyy"))
+                        Dim data_z_bazy As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
+                        If data_z_bazy.IsValidDateTime = True Then
+                            data1 = Format(data_z_bazy.GetDateTime, "dd.MM.yyyy")
                         End If
                         lp = lp + 1
                         data1 = Mid(data1, 1, 11)
@@ -340,10 +338,9 @@ Partial Public Class kierowcy
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
                         rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
-                        Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                        If testvarzal.IsValidDateTime = True Then
-                            Dim acc As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                            data1 = Convert.ToString(Format(acc.GetDateTime, "dd.MM.yyyy"))
+                        Dim data_z_bazy As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
+                        If data_z_bazy.IsValidDateTime = True Then
+                            data1 = Format(data_z_bazy.GetDateTime, "dd.MM.yyyy")
                         End If
                         lp = lp + 1
                         data1 = Mid(data1, 1, 11)

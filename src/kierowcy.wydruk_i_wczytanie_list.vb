@@ -172,7 +172,7 @@ niezlicz_pustych_kupon:
                     ' day.month.four-digit year.
                     Try
                         myDateTime = glowna.myReader.GetMySqlDateTime("badania")
-                        Me.DataGridView1.Rows(Row).Cells("badania").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
+                        Me.DataGridView1.Rows(Row).Cells("badania").Value = Format(myDateTime.GetDateTime, "dd.MM.yyyy")
                     Catch ex As Exception
                         Me.DataGridView1.Rows(Row).Cells("badania").Value = ""
                     End Try
@@ -182,7 +182,7 @@ niezlicz_pustych_kupon:
                     Me.DataGridView1.Rows(Row).Cells("uprawnienia").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uprawnienia")))
                     Try
                         myDateTime = glowna.myReader.GetMySqlDateTime("uprawnienia_data")
-                        Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
+                        Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = Format(myDateTime.GetDateTime, "dd.MM.yyyy")
                     Catch ex2 As Exception
                         Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = ""
                     End Try
