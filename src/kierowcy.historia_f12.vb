@@ -94,28 +94,28 @@ Partial Public Class kierowcy
                     RichTextBox1.Focus()
                     RichTextBox1.Font = font1
                     ' Setting Text discards the previous list before the new one is appended.
-                    RichTextBox1.Text = Chr(13) & Chr(13)
+                    RichTextBox1.Text = vbCr & vbCr
                     ' The If above needs a selected row, because CurrentRow is Nothing when the
                     ' grid has no rows.
-                    RichTextBox1.AppendText("KIEROWCA: " + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value + Chr(13))
-                    RichTextBox1.AppendText("Dowód: " & TextBox4.Text & "   Paszport: " & TextBox5.Text & "   Telefon: " & TextBox6.Text & Chr(13))
+                    RichTextBox1.AppendText("KIEROWCA: " + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value + vbCr)
+                    RichTextBox1.AppendText("Dowód: " & TextBox4.Text & "   Paszport: " & TextBox5.Text & "   Telefon: " & TextBox6.Text & vbCr)
                     Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     ' The date clause is added only when both boxes hold text. If either is empty,
                     ' every trip for the driver is listed.
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
-                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
+                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & vbCr)
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
                         ' BETWEEN includes both ends of the range.
                         warunek_daty = " and data between @data_od and @data_do "
                     End If
 
-                    RichTextBox1.AppendText(Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & Chr(13))
-                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Nr rej1   | Nr rej2   " & Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & Chr(13))
+                    RichTextBox1.AppendText(vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & vbCr)
+                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Nr rej1   | Nr rej2   " & vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & vbCr)
                     ' This local hides the form-level lp reset before printing, so counting here
                     ' never changes the print state.
                     Dim lp As Int16 = 0
@@ -172,12 +172,12 @@ Partial Public Class kierowcy
                         ' never a negative Space count.
                         RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
                         "| " & rozladunek & Space(41 - Len(rozladunek)) & _
-                        "| " & rejestr1 & Space(10 - Len(rejestr1)) & "| " & rejestr2 & Space(10 - Len(rejestr2)) & Chr(13))
+                        "| " & rejestr1 & Space(10 - Len(rejestr1)) & "| " & rejestr2 & Space(10 - Len(rejestr2)) & vbCr)
                     End While
                     ' MySql.Data allows one open reader per connection, so this Close must run
                     ' before the shared command executes anything else.
                     glowna.myReader.Close()
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & Chr(13) & Chr(13))
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & vbCr & vbCr)
                     ' Put the caret at the top so the list is shown from its first line.
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
@@ -207,24 +207,24 @@ Partial Public Class kierowcy
                     RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.AutoKeyboard
                     RichTextBox1.Focus()
                     RichTextBox1.Font = font1
-                    RichTextBox1.Text = Chr(13) & Chr(13)
+                    RichTextBox1.Text = vbCr & vbCr
                     ' No line break here because the VIN is appended on the same line next.
                     RichTextBox1.AppendText("Pojazd: " + DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value)
-                    RichTextBox1.AppendText("   VIN: " & TextBox32.Text & Chr(13))
+                    RichTextBox1.AppendText("   VIN: " & TextBox32.Text & vbCr)
                     Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
-                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
+                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & vbCr)
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
                         warunek_daty = " and data between @data_od and @data_do "
                     End If
 
-                    RichTextBox1.AppendText(Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
-                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
+                    RichTextBox1.AppendText(vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
+                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
                     Dim lp As Int16 = 0
                     ' Tab 2 matches the selected vehicle against nr_rej1, tab 3 against nr_rej2.
                     glowna.sql = "select * from zt where nr_rej1=@nr_rej " & warunek_daty & " order by data ;"
@@ -265,10 +265,10 @@ Partial Public Class kierowcy
                         kierowca = Mid(kierowca, 1, 21)
                         RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
                         "| " & rozladunek & Space(41 - Len(rozladunek)) & _
-                        "| " & kierowca & Chr(13))
+                        "| " & kierowca & vbCr)
                     End While
                     glowna.myReader.Close()
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & Chr(13) & Chr(13))
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & vbCr & vbCr)
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
                 End If
@@ -295,23 +295,23 @@ Partial Public Class kierowcy
                     RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.AutoKeyboard
                     RichTextBox1.Focus()
                     RichTextBox1.Font = font1
-                    RichTextBox1.Text = Chr(13) & Chr(13)
+                    RichTextBox1.Text = vbCr & vbCr
                     RichTextBox1.AppendText("Pojazd: " + DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value)
-                    RichTextBox1.AppendText("   VIN: " & TextBox42.Text & Chr(13))
+                    RichTextBox1.AppendText("   VIN: " & TextBox42.Text & vbCr)
                     Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
-                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
+                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & vbCr)
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
                         warunek_daty = " and data between @data_od and @data_do "
                     End If
 
-                    RichTextBox1.AppendText(Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
-                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
+                    RichTextBox1.AppendText(vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
+                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
                     Dim lp As Int16 = 0
                     glowna.sql = "select * from zt where nr_rej2=@nr_rej " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
@@ -349,10 +349,10 @@ Partial Public Class kierowcy
                         kierowca = Mid(kierowca, 1, 21)
                         RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
                         "| " & rozladunek & Space(41 - Len(rozladunek)) & _
-                        "| " & kierowca & Chr(13))
+                        "| " & kierowca & vbCr)
                     End While
                     glowna.myReader.Close()
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & Chr(13) & Chr(13))
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & vbCr & vbCr)
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
                 End If
