@@ -201,21 +201,21 @@ Partial Public Class kierowcy
                     ' cell is padded to the full column width.
                     Dim nr As String = Convert.ToString(DataGridView2.Rows(i).Cells(0).Value)
                     Dim vin As String = Convert.ToString(DataGridView2.Rows(i).Cells(1).Value)
-                    Dim naczepa As String = Convert.ToString(DataGridView2.Rows(i).Cells(2).Value)
+                    Dim oc As String = Convert.ToString(DataGridView2.Rows(i).Cells(2).Value)
                     Dim przeglad As String = Convert.ToString(DataGridView2.Rows(i).Cells(3).Value)
-                    Dim oc As String = Convert.ToString(DataGridView2.Rows(i).Cells(4).Value)
+                    Dim naczepa As String = Convert.ToString(DataGridView2.Rows(i).Cells(4).Value)
                     Dim ekologia As String = Convert.ToString(DataGridView2.Rows(i).Cells(5).Value)
 
                     ' These columns are cut to 20 characters, so Space(21 - Len) never goes
                     ' negative and every column is 22 characters including the leading space. The
                     ' registration is not cut, so one over 11 characters makes Space throw.
                     vin = Mid(vin, 1, 20)
-                    naczepa = Mid(naczepa, 1, 20)
-                    przeglad = Mid(przeglad, 1, 20)
                     oc = Mid(oc, 1, 20)
+                    przeglad = Mid(przeglad, 1, 20)
+                    naczepa = Mid(naczepa, 1, 20)
 
                     ' The last value is written unpadded because nothing follows it on the line.
-                    RichTextBox1.AppendText(nr + Space(11 - Len(nr)) + "| " + vin + Space(21 - Len(vin)) + "| " + naczepa + Space(21 - Len(naczepa)) + "| " + przeglad + Space(21 - Len(przeglad)) + "| " + oc + Space(21 - Len(oc)) + "| " + ekologia + vbCr)
+                    RichTextBox1.AppendText(nr + Space(11 - Len(nr)) + "| " + vin + Space(21 - Len(vin)) + "| " + oc + Space(21 - Len(oc)) + "| " + przeglad + Space(21 - Len(przeglad)) + "| " + naczepa + Space(21 - Len(naczepa)) + "| " + ekologia + vbCr)
 
                 Next
                 RichTextBox1.AppendText("-----------|----------------------|----------------------|----------------------|----------------------|---------------------" + vbCr)
@@ -263,18 +263,18 @@ Partial Public Class kierowcy
                 For i As Integer = 0 To DataGridView3.RowCount - 1
                     Dim nr As String = Convert.ToString(DataGridView3.Rows(i).Cells(0).Value)
                     Dim vin As String = Convert.ToString(DataGridView3.Rows(i).Cells(1).Value)
-                    Dim naczepa As String = Convert.ToString(DataGridView3.Rows(i).Cells(2).Value)
+                    Dim oc As String = Convert.ToString(DataGridView3.Rows(i).Cells(2).Value)
                     Dim przeglad As String = Convert.ToString(DataGridView3.Rows(i).Cells(3).Value)
-                    Dim oc As String = Convert.ToString(DataGridView3.Rows(i).Cells(4).Value)
-                    Dim ekologia As String = Convert.ToString(DataGridView3.Rows(i).Cells(5).Value)
+                    Dim naczepa As String = Convert.ToString(DataGridView3.Rows(i).Cells(4).Value)
+                    Dim status As String = Convert.ToString(DataGridView3.Rows(i).Cells(5).Value)
 
                     vin = Mid(vin, 1, 20)
-                    naczepa = Mid(naczepa, 1, 20)
-                    przeglad = Mid(przeglad, 1, 20)
                     oc = Mid(oc, 1, 20)
+                    przeglad = Mid(przeglad, 1, 20)
+                    naczepa = Mid(naczepa, 1, 20)
 
                     ' The row ends after the fifth value, matching the five-column header above.
-                    RichTextBox1.AppendText(nr + Space(11 - Len(nr)) + "| " + vin + Space(21 - Len(vin)) + "| " + naczepa + Space(21 - Len(naczepa)) + "| " + przeglad + Space(21 - Len(przeglad)) + "| " + oc + Space(21 - Len(oc)) + vbCr)
+                    RichTextBox1.AppendText(nr + Space(11 - Len(nr)) + "| " + vin + Space(21 - Len(vin)) + "| " + oc + Space(21 - Len(oc)) + "| " + przeglad + Space(21 - Len(przeglad)) + "| " + naczepa + Space(21 - Len(naczepa)) + vbCr)
 
                 Next
                 RichTextBox1.AppendText("-----------|----------------------|----------------------|----------------------|----------------------" + vbCr)
