@@ -323,8 +323,8 @@ Partial Public Class kierowcy
                 _oknotn_.tn = "N"
                 ' The old plate is captured before any change because it drives every WHERE clause
                 ' below.
-                Dim stary_nr_rej21 As String = DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value
-                _oknotn_.Label1.Text = "Zmienić " & stary_nr_rej21 & " na " & nr_rej1 & " ?"
+                Dim stary_nr_rej1 As String = DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value
+                _oknotn_.Label1.Text = "Zmienić " & stary_nr_rej1 & " na " & nr_rej1 & " ?"
                 _oknotn_.ShowDialog()
                 ' Only the answer "T" applies the change. Any other answer leaves the database and
                 ' the grid untouched.
@@ -333,7 +333,7 @@ Partial Public Class kierowcy
                     Dim lp As String
                     ' Only one row is read. If no row matches, the loop never runs and vin1 stays
                     ' Nothing, which sqlTekst writes as an empty string.
-                    glowna.sql = "select * from pojazd1 where nr_rej1='" & sqlTekst(stary_nr_rej21) & "' limit 1;"
+                    glowna.sql = "select * from pojazd1 where nr_rej1='" & sqlTekst(stary_nr_rej1) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myReader = glowna.myCommand.ExecuteReader
 
@@ -379,14 +379,14 @@ Partial Public Class kierowcy
                     glowna.myCommand.ExecuteScalar()
                     ' The new row is inserted before the old one is retired. If the insert throws,
                     ' the old plate stays active.
-                    glowna.sql = "update pojazd1 set status='N' where nr_rej1='" & sqlTekst(stary_nr_rej21) & "' limit 1;"
+                    glowna.sql = "update pojazd1 set status='N' where nr_rej1='" & sqlTekst(stary_nr_rej1) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
 
 
                     ' Only one fleet row is moved to the new plate. This matches the single-row
                     ' copy above.
-                    glowna.sql = "update flota set nr_rej1='" & sqlTekst(nr_rej1) & "' where nr_rej1='" & sqlTekst(stary_nr_rej21) & "' limit 1;"
+                    glowna.sql = "update flota set nr_rej1='" & sqlTekst(nr_rej1) & "' where nr_rej1='" & sqlTekst(stary_nr_rej1) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
 
@@ -397,7 +397,7 @@ Partial Public Class kierowcy
                     ' plate, and the loop stops at the first match. Every row must hold a value in
                     ' this column, since ToString on Nothing throws.
                     For Each row In DataGridView4.Rows
-                        If DataGridView4.Rows(index).Cells(1).Value.ToString = stary_nr_rej21 Then
+                        If DataGridView4.Rows(index).Cells(1).Value.ToString = stary_nr_rej1 Then
                             DataGridView4.Rows(index).Cells(1).Value = nr_rej1
                             Exit For
                         End If
@@ -436,35 +436,35 @@ Partial Public Class kierowcy
             _oknotbox_.Label1.Text = "Podaj nowy nr rej "
             _oknotbox_.ShowDialog()
             e.SuppressKeyPress = True
-            Dim nr_rej1 As String = _oknotbox_.TextBox1.Text
-            If Len(nr_rej1) > 0 Then
+            Dim nr_rej2 As String = _oknotbox_.TextBox1.Text
+            If Len(nr_rej2) > 0 Then
                 _oknotn_.tn = "N"
-                Dim stary_nr_rej22 As String = DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value
-                _oknotn_.Label1.Text = "Zmienić " & stary_nr_rej22 & " na " & nr_rej1 & " ?"
+                Dim stary_nr_rej2 As String = DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value
+                _oknotn_.Label1.Text = "Zmienić " & stary_nr_rej2 & " na " & nr_rej2 & " ?"
                 _oknotn_.ShowDialog()
                 If _oknotn_.taknie = "T" Then
 
                     Dim lp As String
                     ' Trailer tables use columns suffixed with 2 and have no euro column, so this
                     ' copy carries one field fewer than the truck copy.
-                    glowna.sql = "select * from pojazd2 where nr_rej2='" & sqlTekst(stary_nr_rej22) & "' limit 1;"
+                    glowna.sql = "select * from pojazd2 where nr_rej2='" & sqlTekst(stary_nr_rej2) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myReader = glowna.myCommand.ExecuteReader
 
-                    Dim vin1 As String
+                    Dim vin2 As String
 
-                    Dim waznosc_oc1 As String
+                    Dim waznosc_oc2 As String
 
-                    Dim przeglad1 As String
+                    Dim przeglad2 As String
 
-                    Dim rodzaj_naczepy1 As String
+                    Dim rodzaj_naczepy2 As String
 
 
                     Do While glowna.myReader.Read()
-                        vin1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("vin2")))
-                        waznosc_oc1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waznosc_oc2")))
-                        przeglad1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("przeglad2")))
-                        rodzaj_naczepy1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("rodzaj_naczepy2")))
+                        vin2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("vin2")))
+                        waznosc_oc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waznosc_oc2")))
+                        przeglad2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("przeglad2")))
+                        rodzaj_naczepy2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("rodzaj_naczepy2")))
                     Loop
                     glowna.myReader.Close()
 
@@ -479,14 +479,14 @@ Partial Public Class kierowcy
                     End If
 
 
-                    glowna.sql = "insert into pojazd2 (lp,nr_rej2,vin2,waznosc_oc2,przeglad2,rodzaj_naczepy2,status) values " & "('" + sqlTekst(lp) + "','" + sqlTekst(glowna.format_utf(nr_rej1)) + "','" + sqlTekst(vin1) + "','" + sqlTekst(glowna.format_utf(waznosc_oc1)) + "','" + sqlTekst(glowna.format_utf(przeglad1)) + "','" + sqlTekst(glowna.format_utf(rodzaj_naczepy1)) + "','A' );"
+                    glowna.sql = "insert into pojazd2 (lp,nr_rej2,vin2,waznosc_oc2,przeglad2,rodzaj_naczepy2,status) values " & "('" + sqlTekst(lp) + "','" + sqlTekst(glowna.format_utf(nr_rej2)) + "','" + sqlTekst(vin2) + "','" + sqlTekst(glowna.format_utf(waznosc_oc2)) + "','" + sqlTekst(glowna.format_utf(przeglad2)) + "','" + sqlTekst(glowna.format_utf(rodzaj_naczepy2)) + "','A' );"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
-                    glowna.sql = "update pojazd2 set status='N' where nr_rej2='" & sqlTekst(stary_nr_rej22) & "' limit 1;"
+                    glowna.sql = "update pojazd2 set status='N' where nr_rej2='" & sqlTekst(stary_nr_rej2) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
 
-                    glowna.sql = "update flota set nr_rej2='" & sqlTekst(nr_rej1) & "' where nr_rej2='" & sqlTekst(stary_nr_rej22) & "' limit 1;"
+                    glowna.sql = "update flota set nr_rej2='" & sqlTekst(nr_rej2) & "' where nr_rej2='" & sqlTekst(stary_nr_rej2) & "' limit 1;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.ExecuteScalar()
 
@@ -496,8 +496,8 @@ Partial Public Class kierowcy
                     ' Cells(2) of DataGridView4 holds the trailer plate. Only the first matching
                     ' row is updated, as with the single flota row above.
                     For Each row In DataGridView4.Rows
-                        If DataGridView4.Rows(index).Cells(2).Value.ToString = stary_nr_rej22 Then
-                            DataGridView4.Rows(index).Cells(2).Value = nr_rej1
+                        If DataGridView4.Rows(index).Cells(2).Value.ToString = stary_nr_rej2 Then
+                            DataGridView4.Rows(index).Cells(2).Value = nr_rej2
                             Exit For
                         End If
                         index = index + 1
