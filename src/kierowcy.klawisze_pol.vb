@@ -7,7 +7,7 @@ Partial Public Class kierowcy
     ''' Counter decremented when a row being added is dropped with Escape in the fleet name field.
     ''' Declared without a type, so it is an Object.
     ''' </summary>
-    Dim f
+    Dim ile_zestawow
     ''' <summary>
     ''' "dopisanie" turns on the duplicate checks for registration numbers and driver assignments.
     ''' Any other value skips them.
@@ -595,14 +595,14 @@ Partial Public Class kierowcy
             e.SuppressKeyPress = True
         End If
         ' Escape with the list open is left to the ComboBox, which closes the list. With the list
-        ' closed in "dopisanie" mode, the current grid row is removed and f is decremented, so
+        ' closed in "dopisanie" mode, the current grid row is removed and ile_zestawow is decremented, so
         ' CurrentRow must not be Nothing here. tryb is cleared first, as the removal runs wylacz
         ' through SelectionChanged.
         If e.KeyData = Keys.Escape And Not ComboBox61.DroppedDown Then
             If tryb = "dopisanie" Then
                 tryb = ""
                 DataGridView4.Rows.Remove(DataGridView4.Rows(DataGridView4.CurrentRow.Index))
-                f -= 1
+                ile_zestawow -= 1
                 e.SuppressKeyPress = True
                 DataGridView4.Focus()
             Else

@@ -144,7 +144,7 @@ Partial Public Class kierowcy
                         Dim biezacy As Boolean = DataGridView4.CurrentRow Is DataGridView4.Rows(DataGridView4.RowCount - 1)
                         tryb = ""
                         DataGridView4.Rows.RemoveAt(DataGridView4.RowCount - 1)
-                        f = f - 1
+                        ile_zestawow = ile_zestawow - 1
                         If DataGridView4.RowCount > 0 And biezacy Then
                             DataGridView4.CurrentCell = DataGridView4.Rows(0).Cells(0)
                             DataGridView4.FirstDisplayedScrollingRowIndex = 0
@@ -166,7 +166,7 @@ Partial Public Class kierowcy
                         Dim biezacy As Boolean = DataGridView1.CurrentRow Is DataGridView1.Rows(DataGridView1.RowCount - 1)
                         tryb = ""
                         DataGridView1.Rows.RemoveAt(DataGridView1.RowCount - 1)
-                        k = k - 1
+                        ile_kierowcow = ile_kierowcow - 1
                         If DataGridView1.RowCount > 0 And biezacy Then
                             DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
                             DataGridView1.FirstDisplayedScrollingRowIndex = 0
@@ -186,7 +186,7 @@ Partial Public Class kierowcy
                         Dim biezacy As Boolean = DataGridView2.CurrentRow Is DataGridView2.Rows(DataGridView2.RowCount - 1)
                         tryb = ""
                         DataGridView2.Rows.RemoveAt(DataGridView2.RowCount - 1)
-                        m = m - 1
+                        ile_pojazdow1 = ile_pojazdow1 - 1
                         If DataGridView2.RowCount > 0 And biezacy Then
                             DataGridView2.CurrentCell = DataGridView2.Rows(0).Cells(0)
                             DataGridView2.FirstDisplayedScrollingRowIndex = 0
@@ -208,7 +208,7 @@ Partial Public Class kierowcy
                         Dim biezacy As Boolean = DataGridView3.CurrentRow Is DataGridView3.Rows(DataGridView3.RowCount - 1)
                         tryb = ""
                         DataGridView3.Rows.RemoveAt(DataGridView3.RowCount - 1)
-                        n = n - 1
+                        ile_pojazdow2 = ile_pojazdow2 - 1
                         If DataGridView3.RowCount > 0 And biezacy Then
                             DataGridView3.CurrentCell = DataGridView3.Rows(0).Cells(0)
                             DataGridView3.FirstDisplayedScrollingRowIndex = 0

@@ -127,7 +127,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from flota ;"
         glowna.myCommand.CommandText = glowna.sql
         Me.DataGridView4.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        f = Me.DataGridView4.RowCount
+        ile_zestawow = Me.DataGridView4.RowCount
         Dim Row As Integer
 
         If Me.DataGridView4.RowCount > 0 Then
@@ -154,7 +154,7 @@ niezlicz_pustych_kupon:
         glowna.myCommand.CommandText = glowna.sql
         ' Setting RowCount to the same value keeps the existing rows and their old cell values.
         Me.DataGridView1.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        k = Me.DataGridView1.RowCount
+        ile_kierowcow = Me.DataGridView1.RowCount
         Dim Row As Integer
         Dim myDateTime As MySqlDateTime
         If Me.DataGridView1.RowCount > 0 Then
@@ -203,7 +203,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from pojazd1;"
         glowna.myCommand.CommandText = glowna.sql
         DataGridView2.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        m = DataGridView2.RowCount
+        ile_pojazdow1 = DataGridView2.RowCount
         If DataGridView2.RowCount > 0 Then
             glowna.sql = "select * from pojazd1 order by nr_rej1;"
             glowna.myCommand.CommandText = glowna.sql
@@ -230,7 +230,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from pojazd2;"
         glowna.myCommand.CommandText = glowna.sql
         DataGridView3.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        n = DataGridView3.RowCount
+        ile_pojazdow2 = DataGridView3.RowCount
         If DataGridView3.RowCount > 0 Then
             glowna.sql = "select * from pojazd2 order by nr_rej2;"
             glowna.myCommand.CommandText = glowna.sql

@@ -6,9 +6,9 @@ Partial Public Class kierowcy
     ''' order. Adding and deleting rows keep each one equal to its grid's row count, because the add
     ''' handler uses it to find the new row. They are declared without a type, so they are Object.
     ''' </summary>
-    Dim k
-    Dim m
-    Dim n
+    Dim ile_kierowcow
+    Dim ile_pojazdow1
+    Dim ile_pojazdow2
 
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
@@ -276,31 +276,31 @@ Partial Public Class kierowcy
         If TabControl1.SelectedIndex = 0 Then
             ' With 3 rows the counter becomes 4 and the new row is at index 3. If the counter and
             ' the row count drift apart, the wrong row is selected, or the index is out of range.
-            f = f + 1
+            ile_zestawow = ile_zestawow + 1
             DataGridView4.Rows.Add()
-            DataGridView4.CurrentCell = DataGridView4.Rows(f - 1).Cells(0)
-            DataGridView4.FirstDisplayedScrollingRowIndex = f - 1
-            DataGridView4.Rows(f - 1).Selected = True
+            DataGridView4.CurrentCell = DataGridView4.Rows(ile_zestawow - 1).Cells(0)
+            DataGridView4.FirstDisplayedScrollingRowIndex = ile_zestawow - 1
+            DataGridView4.Rows(ile_zestawow - 1).Selected = True
             czysc()
             wlacz()
             ComboBox61.Select()
         End If
         If TabControl1.SelectedIndex = 1 Then
-            k = k + 1
+            ile_kierowcow = ile_kierowcow + 1
             DataGridView1.Rows.Add()
-            DataGridView1.CurrentCell = DataGridView1.Rows(k - 1).Cells(0)
-            DataGridView1.FirstDisplayedScrollingRowIndex = k - 1
-            DataGridView1.Rows(k - 1).Selected = True
+            DataGridView1.CurrentCell = DataGridView1.Rows(ile_kierowcow - 1).Cells(0)
+            DataGridView1.FirstDisplayedScrollingRowIndex = ile_kierowcow - 1
+            DataGridView1.Rows(ile_kierowcow - 1).Selected = True
             czysc()
             wlacz()
             TextBox1.Select()
         End If
         If TabControl1.SelectedIndex = 2 Then
-            m = m + 1
+            ile_pojazdow1 = ile_pojazdow1 + 1
             DataGridView2.Rows.Add()
-            DataGridView2.CurrentCell = DataGridView2.Rows(m - 1).Cells(0)
-            DataGridView2.FirstDisplayedScrollingRowIndex = m - 1
-            DataGridView2.Rows(m - 1).Selected = True
+            DataGridView2.CurrentCell = DataGridView2.Rows(ile_pojazdow1 - 1).Cells(0)
+            DataGridView2.FirstDisplayedScrollingRowIndex = ile_pojazdow1 - 1
+            DataGridView2.Rows(ile_pojazdow1 - 1).Selected = True
             czysc()
             wlacz()
             ' New tractor units start with status "A". The registration box is enabled so the key
@@ -310,11 +310,11 @@ Partial Public Class kierowcy
             TextBox31.Select()
         End If
         If TabControl1.SelectedIndex = 3 Then
-            n = n + 1
+            ile_pojazdow2 = ile_pojazdow2 + 1
             DataGridView3.Rows.Add()
-            DataGridView3.CurrentCell = DataGridView3.Rows(n - 1).Cells(0)
-            DataGridView3.FirstDisplayedScrollingRowIndex = n - 1
-            DataGridView3.Rows(n - 1).Selected = True
+            DataGridView3.CurrentCell = DataGridView3.Rows(ile_pojazdow2 - 1).Cells(0)
+            DataGridView3.FirstDisplayedScrollingRowIndex = ile_pojazdow2 - 1
+            DataGridView3.Rows(ile_pojazdow2 - 1).Selected = True
             czysc()
             wlacz()
             ' The registration box is enabled for a new trailer because it is the key used by
@@ -348,7 +348,7 @@ Partial Public Class kierowcy
                         ' The grid row is removed after the database delete. The counter is
                         ' lowered so it still matches the row count for the add handler.
                         DataGridView4.Rows.Remove(DataGridView4.CurrentRow)
-                        f = f - 1
+                        ile_zestawow = ile_zestawow - 1
                         If DataGridView4.RowCount = 0 Then czysc()
                     Else
                         czysc()
@@ -371,7 +371,7 @@ Partial Public Class kierowcy
                     glowna.myCommand.Parameters.Clear()
                     If DataGridView1.RowCount > 0 Then
                         DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
-                        k = k - 1
+                        ile_kierowcow = ile_kierowcow - 1
                         If DataGridView1.RowCount = 0 Then czysc()
                     Else
                         czysc()
@@ -394,7 +394,7 @@ Partial Public Class kierowcy
                     glowna.myCommand.Parameters.Clear()
                     If DataGridView2.RowCount > 0 Then
                         DataGridView2.Rows.Remove(DataGridView2.CurrentRow)
-                        m = m - 1
+                        ile_pojazdow1 = ile_pojazdow1 - 1
                         If DataGridView2.RowCount = 0 Then czysc()
                     Else
                         czysc()
@@ -417,7 +417,7 @@ Partial Public Class kierowcy
                     glowna.myCommand.Parameters.Clear()
                     If DataGridView3.RowCount > 0 Then
                         DataGridView3.Rows.Remove(DataGridView3.CurrentRow)
-                        n = n - 1
+                        ile_pojazdow2 = ile_pojazdow2 - 1
                         If DataGridView3.RowCount = 0 Then czysc()
                     Else
                         czysc()
