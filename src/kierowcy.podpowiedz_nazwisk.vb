@@ -20,10 +20,8 @@ Partial Public Class kierowcy
     ''' list cleared without a query.
     ''' </summary>
     Public Function sprawdz_nazwiska()
-        Dim x As Int16
         ComboBox61.Items.Clear()
         If Len(ComboBox61.Text) > 0 Then
-            x = 0
             glowna.sql = "select nazwisko from kierowcy where nazwisko like @nazwisko order by nazwisko limit 10;"
             glowna.myCommand.CommandText = glowna.sql
             glowna.myCommand.Parameters.Clear()
@@ -32,7 +30,6 @@ Partial Public Class kierowcy
             glowna.myReader = glowna.myCommand.ExecuteReader()
             While glowna.myReader.Read
                 ComboBox61.Items.Add(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwisko"))))
-                x = x + 1
             End While
             ' The shared command's reader must be closed before the next query on that connection.
             glowna.myReader.Close()

@@ -98,8 +98,6 @@ Partial Public Class kierowcy
         ' filled. With an empty grid it only runs wylacz and czysc.
         DataGridView4_SelectionChanged(sender, e)
 
-        Dim ua As Color
-
         ' Focus goes to the crew grid, so arrow keys move through crews straight away.
         DataGridView4.Select()
 

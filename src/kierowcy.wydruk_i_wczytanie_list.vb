@@ -62,8 +62,7 @@ niezlicz_pustych_kupon:
             End If
 
             yPosition += line_height
-            Dim current_line As String = line
-            e.Graphics.DrawString(current_line, myfont, Brushes.Black, xpos, yPosition, New StringFormat())
+            e.Graphics.DrawString(line, myfont, Brushes.Black, xpos, yPosition, New StringFormat())
             lp += 1
         Next
 
@@ -131,7 +130,6 @@ niezlicz_pustych_kupon:
         Dim Row As Integer
 
         If Me.DataGridView4.RowCount > 0 Then
-            Dim count_nazwisko = 0
             For Row = 0 To Me.DataGridView4.RowCount - 1
                 glowna.sql = "select * from flota order by nazwisko limit " & Row.ToString & ",1 ;"
                 glowna.myCommand.CommandText = glowna.sql
@@ -145,7 +143,6 @@ niezlicz_pustych_kupon:
                 ' The reader is closed before the next row's query, because the shared connection
                 ' cannot open a second reader.
                 glowna.myReader.Close()
-                count_nazwisko = Row + 1
             Next
         End If
     End Function
@@ -158,7 +155,6 @@ niezlicz_pustych_kupon:
         Dim Row As Integer
         Dim myDateTime As MySqlDateTime
         If Me.DataGridView1.RowCount > 0 Then
-            Dim count_nazwisko = 0
             For Row = 0 To Me.DataGridView1.RowCount - 1
                 glowna.sql = "select * from kierowcy order by nazwisko limit " & Row.ToString & ",1 ;"
                 glowna.myCommand.CommandText = glowna.sql
@@ -190,7 +186,6 @@ niezlicz_pustych_kupon:
 
                 End While
                 glowna.myReader.Close()
-                count_nazwisko = Row + 1
             Next
         End If
     End Function

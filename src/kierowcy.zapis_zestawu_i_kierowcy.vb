@@ -231,7 +231,6 @@ Partial Public Class kierowcy
 
 
         tryb = ""
-        Dim i As Integer = 0
         Dim lp_spr As String = ""
 
 
@@ -299,7 +298,6 @@ Partial Public Class kierowcy
         End If
 
         tryb = ""
-        Dim i As Integer = 0
         Dim lp_spr As String = ""
 
         If DataGridView1.RowCount > 0 Then
