@@ -531,10 +531,10 @@ Partial Public Class kierowcy
         If e.KeyData = Keys.Down Or e.KeyData = Keys.Up Or e.KeyData = Keys.Enter Or e.KeyData = Keys.Escape Or e.KeyData = Keys.PageDown Then
             Exit Sub
         End If
-        Dim temp As String = ""
+        Dim wpisany_tekst As String = ""
         ' The typed text is kept aside because refilling the items and opening the drop-down can
         ' change Text. Len gives an Integer, and any nonzero length counts as True.
-        If Len(Convert.ToString(ComboBox61.Text)) Then temp = Convert.ToString(ComboBox61.Text)
+        If Len(ComboBox61.Text) Then wpisany_tekst = ComboBox61.Text
         sprawdz_nazwiska()
         If ComboBox61.Items.Count > 0 Then
             ComboBox61.DroppedDown = True
@@ -549,8 +549,8 @@ Partial Public Class kierowcy
             End Try
         End If
 
-        If Len(temp) > 0 Then
-            ComboBox61.Text = temp
+        If Len(wpisany_tekst) > 0 Then
+            ComboBox61.Text = wpisany_tekst
             ' The caret goes to the end so typing continues after the restored text.
             ComboBox61.SelectionStart = Len(ComboBox61.Text)
 
