@@ -7,7 +7,7 @@ Partial Public Class kierowcy
     ''' Counter decremented when a row being added is dropped with Escape in the fleet name field.
     ''' Declared without a type, so it is an Object.
     ''' </summary>
-    Dim f
+    Dim ile_zestawow
     ''' <summary>
     ''' "dopisanie" turns on the duplicate checks for registration numbers and driver assignments.
     ''' Any other value skips them.
@@ -531,10 +531,10 @@ Partial Public Class kierowcy
         If e.KeyData = Keys.Down Or e.KeyData = Keys.Up Or e.KeyData = Keys.Enter Or e.KeyData = Keys.Escape Or e.KeyData = Keys.PageDown Then
             Exit Sub
         End If
-        Dim temp As String = ""
+        Dim wpisany_tekst As String = ""
         ' The typed text is kept aside because refilling the items and opening the drop-down can
         ' change Text. Len gives an Integer, and any nonzero length counts as True.
-        If Len(Convert.ToString(ComboBox61.Text)) Then temp = Convert.ToString(ComboBox61.Text)
+        If Len(ComboBox61.Text) Then wpisany_tekst = ComboBox61.Text
         sprawdz_nazwiska()
         If ComboBox61.Items.Count > 0 Then
             ComboBox61.DroppedDown = True
@@ -549,8 +549,8 @@ Partial Public Class kierowcy
             End Try
         End If
 
-        If Len(temp) > 0 Then
-            ComboBox61.Text = temp
+        If Len(wpisany_tekst) > 0 Then
+            ComboBox61.Text = wpisany_tekst
             ' The caret goes to the end so typing continues after the restored text.
             ComboBox61.SelectionStart = Len(ComboBox61.Text)
 
@@ -595,14 +595,14 @@ Partial Public Class kierowcy
             e.SuppressKeyPress = True
         End If
         ' Escape with the list open is left to the ComboBox, which closes the list. With the list
-        ' closed in "dopisanie" mode, the current grid row is removed and f is decremented, so
+        ' closed in "dopisanie" mode, the current grid row is removed and ile_zestawow is decremented, so
         ' CurrentRow must not be Nothing here. tryb is cleared first, as the removal runs wylacz
         ' through SelectionChanged.
         If e.KeyData = Keys.Escape And Not ComboBox61.DroppedDown Then
             If tryb = "dopisanie" Then
                 tryb = ""
                 DataGridView4.Rows.Remove(DataGridView4.Rows(DataGridView4.CurrentRow.Index))
-                f -= 1
+                ile_zestawow -= 1
                 e.SuppressKeyPress = True
                 DataGridView4.Focus()
             Else

@@ -94,32 +94,32 @@ Partial Public Class kierowcy
                     RichTextBox1.Focus()
                     RichTextBox1.Font = font1
                     ' Setting Text discards the previous list before the new one is appended.
-                    RichTextBox1.Text = Chr(13) & Chr(13)
+                    RichTextBox1.Text = vbCr & vbCr
                     ' The If above needs a selected row, because CurrentRow is Nothing when the
                     ' grid has no rows.
-                    RichTextBox1.AppendText("KIEROWCA: " + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value + Chr(13))
-                    RichTextBox1.AppendText("Dowód: " & TextBox4.Text & "   Paszport: " & TextBox5.Text & "   Telefon: " & TextBox6.Text & Chr(13))
-                    Dim waruneknmcjd As String = " "
+                    RichTextBox1.AppendText("KIEROWCA: " + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value + vbCr)
+                    RichTextBox1.AppendText("Dowód: " & TextBox4.Text & "   Paszport: " & TextBox5.Text & "   Telefon: " & TextBox6.Text & vbCr)
+                    Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     ' The date clause is added only when both boxes hold text. If either is empty,
                     ' every trip for the driver is listed.
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
-                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
+                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & vbCr)
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
                         ' BETWEEN includes both ends of the range.
-                        waruneknmcjd = " and data between @data_od and @data_do "
+                        warunek_daty = " and data between @data_od and @data_do "
                     End If
 
-                    RichTextBox1.AppendText(Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & Chr(13))
-                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Nr rej1   | Nr rej2   " & Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & Chr(13))
+                    RichTextBox1.AppendText(vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & vbCr)
+                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Nr rej1   | Nr rej2   " & vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & vbCr)
                     ' This local hides the form-level lp reset before printing, so counting here
                     ' never changes the print state.
                     Dim lp As Int16 = 0
-                    glowna.sql = "select * from zt where kierowca=@kierowca " & waruneknmcjd & " order by data ;"
+                    glowna.sql = "select * from zt where kierowca=@kierowca " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
                     ' The command is shared through glowna, so parameters left from an earlier
                     ' query are removed before these are added.
@@ -134,7 +134,7 @@ Partial Public Class kierowcy
                     ' command without touching the open reader.
                     glowna.myCommand.Parameters.Clear()
                     While glowna.myReader.Read
-                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, ziest1, kod2, kraj2, nipkraj2, miejsc2, ziest2 As String
+                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, zaladunek, kod2, kraj2, nipkraj2, miejsc2, rozladunek As String
                         ' Convert.ToString turns a DBNull column into an empty string, so null
                         ' fields print as blanks.
                         rejestr1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
@@ -146,20 +146,19 @@ Partial Public Class kierowcy
                         ' The place is the nip_kraj, kraj, kod and miejscowosc values joined by
                         ' spaces and cut to 40 chars. Empty parts still leave their separating
                         ' space.
-                        ziest1 = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
+                        zaladunek = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
 
                         kod2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
                         miejsc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
                         nipkraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                        ziest2 = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
+                        rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
                         ' A zero or otherwise invalid MySQL date leaves the date column blank
                         ' instead of failing the conversion to DateTime.
-                        Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                        If testvarzal.IsValidDateTime = True Then
-                            Dim acc As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                            data1 = Convert.ToString(Format(acc.GetDateTime, "dd.MM.yyyy"))
+                        Dim data_z_bazy As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
+                        If data_z_bazy.IsValidDateTime = True Then
+                            data1 = Format(data_z_bazy.GetDateTime, "dd.MM.yyyy")
                         End If
                         lp = lp + 1
                         ' A dd.MM.yyyy date is 10 chars, so the 11-char cut only guards the
@@ -171,14 +170,14 @@ Partial Public Class kierowcy
                         ' Widths match the header rule. A place cut to 40 chars is padded to 41
                         ' after "| ", e.g. 25 chars plus 16 spaces, giving 42 chars per column and
                         ' never a negative Space count.
-                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & ziest1 & Space(41 - Len(ziest1)) & _
-                        "| " & ziest2 & Space(41 - Len(ziest2)) & _
-                        "| " & rejestr1 & Space(10 - Len(rejestr1)) & "| " & rejestr2 & Space(10 - Len(rejestr2)) & Chr(13))
+                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
+                        "| " & rozladunek & Space(41 - Len(rozladunek)) & _
+                        "| " & rejestr1 & Space(10 - Len(rejestr1)) & "| " & rejestr2 & Space(10 - Len(rejestr2)) & vbCr)
                     End While
                     ' MySql.Data allows one open reader per connection, so this Close must run
                     ' before the shared command executes anything else.
                     glowna.myReader.Close()
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & Chr(13) & Chr(13))
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------|-----------" & vbCr & vbCr)
                     ' Put the caret at the top so the list is shown from its first line.
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
@@ -208,27 +207,27 @@ Partial Public Class kierowcy
                     RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.AutoKeyboard
                     RichTextBox1.Focus()
                     RichTextBox1.Font = font1
-                    RichTextBox1.Text = Chr(13) & Chr(13)
+                    RichTextBox1.Text = vbCr & vbCr
                     ' No line break here because the VIN is appended on the same line next.
                     RichTextBox1.AppendText("Pojazd: " + DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value)
-                    RichTextBox1.AppendText("   VIN: " & TextBox32.Text & Chr(13))
-                    Dim waruneknmcjd As String = " "
+                    RichTextBox1.AppendText("   VIN: " & TextBox32.Text & vbCr)
+                    Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
-                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
+                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & vbCr)
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
-                        waruneknmcjd = " and data between @data_od and @data_do "
+                        warunek_daty = " and data between @data_od and @data_do "
                     End If
 
-                    RichTextBox1.AppendText(Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
-                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
+                    RichTextBox1.AppendText(vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
+                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
                     Dim lp As Int16 = 0
                     ' Tab 2 matches the selected vehicle against nr_rej1, tab 3 against nr_rej2.
-                    glowna.sql = "select * from zt where nr_rej1=@nr_rej " & waruneknmcjd & " order by data ;"
+                    glowna.sql = "select * from zt where nr_rej1=@nr_rej " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.Parameters.Clear()
                     glowna.myCommand.Parameters.AddWithValue("@nr_rej", DataGridView2.Rows(DataGridView2.CurrentRow.Index).Cells(0).Value)
@@ -237,7 +236,7 @@ Partial Public Class kierowcy
                     glowna.myReader = glowna.myCommand.ExecuteReader
                     glowna.myCommand.Parameters.Clear()
                     While glowna.myReader.Read
-                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, ziest1, kod2, kraj2, nipkraj2, miejsc2, ziest2, kierowca As String
+                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, zaladunek, kod2, kraj2, nipkraj2, miejsc2, rozladunek, kierowca As String
                         kierowca = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
                         rejestr1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
                         rejestr2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
@@ -245,18 +244,17 @@ Partial Public Class kierowcy
                         miejsc1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
                         nipkraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
                         kraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
-                        ziest1 = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
+                        zaladunek = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
 
                         kod2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
                         miejsc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
                         nipkraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                        ziest2 = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
+                        rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
-                        Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                        If testvarzal.IsValidDateTime = True Then
-                            Dim acc As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                            data1 = Convert.ToString(Format(acc.GetDateTime, "dd.MM.yyyy"))
+                        Dim data_z_bazy As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
+                        If data_z_bazy.IsValidDateTime = True Then
+                            data1 = Format(data_z_bazy.GetDateTime, "dd.MM.yyyy")
                         End If
                         lp = lp + 1
                         data1 = Mid(data1, 1, 11)
@@ -265,12 +263,12 @@ Partial Public Class kierowcy
                         ' The driver is the last column, so it is only cut to 21 chars and not
                         ' padded.
                         kierowca = Mid(kierowca, 1, 21)
-                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & ziest1 & Space(41 - Len(ziest1)) & _
-                        "| " & ziest2 & Space(41 - Len(ziest2)) & _
-                        "| " & kierowca & Chr(13))
+                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
+                        "| " & rozladunek & Space(41 - Len(rozladunek)) & _
+                        "| " & kierowca & vbCr)
                     End While
                     glowna.myReader.Close()
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & Chr(13) & Chr(13))
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & vbCr & vbCr)
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
                 End If
@@ -297,25 +295,25 @@ Partial Public Class kierowcy
                     RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.AutoKeyboard
                     RichTextBox1.Focus()
                     RichTextBox1.Font = font1
-                    RichTextBox1.Text = Chr(13) & Chr(13)
+                    RichTextBox1.Text = vbCr & vbCr
                     RichTextBox1.AppendText("Pojazd: " + DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value)
-                    RichTextBox1.AppendText("   VIN: " & TextBox42.Text & Chr(13))
-                    Dim waruneknmcjd As String = " "
+                    RichTextBox1.AppendText("   VIN: " & TextBox42.Text & vbCr)
+                    Dim warunek_daty As String = " "
                     Dim dataOd As Object = Nothing
                     Dim dataDo As Object = Nothing
                     If Len(TextBox51.Text) > 0 And Len(TextBox52.Text) > 0 Then
-                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & Chr(13))
+                        RichTextBox1.AppendText("Data: " & TextBox51.Text & " - " & TextBox52.Text & vbCr)
                         dataOd = glowna.txt_to_date(TextBox51.Text)
                         dataDo = glowna.txt_to_date(TextBox52.Text)
-                        waruneknmcjd = " and data between @data_od and @data_do "
+                        warunek_daty = " and data between @data_od and @data_do "
                     End If
 
-                    RichTextBox1.AppendText(Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
-                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & Chr(13))
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & Chr(13))
+                    RichTextBox1.AppendText(vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
+                    RichTextBox1.AppendText("Data       | Załadunek                                | Rozładunek                               | Kierowca              " & vbCr)
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------|-----------------------" & vbCr)
                     Dim lp As Int16 = 0
-                    glowna.sql = "select * from zt where nr_rej2=@nr_rej " & waruneknmcjd & " order by data ;"
+                    glowna.sql = "select * from zt where nr_rej2=@nr_rej " & warunek_daty & " order by data ;"
                     glowna.myCommand.CommandText = glowna.sql
                     glowna.myCommand.Parameters.Clear()
                     glowna.myCommand.Parameters.AddWithValue("@nr_rej", DataGridView3.Rows(DataGridView3.CurrentRow.Index).Cells(0).Value)
@@ -324,7 +322,7 @@ Partial Public Class kierowcy
                     glowna.myReader = glowna.myCommand.ExecuteReader
                     glowna.myCommand.Parameters.Clear()
                     While glowna.myReader.Read
-                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, ziest1, kod2, kraj2, nipkraj2, miejsc2, ziest2, kierowca As String
+                        Dim rejestr1, rejestr2, kod1, kraj1, nipkraj1, miejsc1, zaladunek, kod2, kraj2, nipkraj2, miejsc2, rozladunek, kierowca As String
                         kierowca = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kierowca")))
                         rejestr1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej1")))
                         rejestr2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nr_rej2")))
@@ -332,30 +330,29 @@ Partial Public Class kierowcy
                         miejsc1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
                         nipkraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal1")))
                         kraj1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
-                        ziest1 = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
+                        zaladunek = Mid(nipkraj1 & " " & kraj1 & " " & kod1 & " " & miejsc1, 1, 40)
 
                         kod2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal2")))
                         miejsc2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal2")))
                         nipkraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj_zal2")))
                         kraj2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal2")))
-                        ziest2 = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
+                        rozladunek = Mid(nipkraj2 & " " & kraj2 & " " & kod2 & " " & miejsc2, 1, 40)
                         Dim data1 As String = ""
-                        Dim testvarzal As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                        If testvarzal.IsValidDateTime = True Then
-                            Dim acc As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
-                            data1 = Convert.ToString(Format(acc.GetDateTime, "dd.MM.yyyy"))
+                        Dim data_z_bazy As MySql.Data.Types.MySqlDateTime = glowna.myReader.GetMySqlDateTime("data")
+                        If data_z_bazy.IsValidDateTime = True Then
+                            data1 = Format(data_z_bazy.GetDateTime, "dd.MM.yyyy")
                         End If
                         lp = lp + 1
                         data1 = Mid(data1, 1, 11)
                         rejestr1 = Mid(rejestr1, 1, 10)
                         rejestr2 = Mid(rejestr2, 1, 10)
                         kierowca = Mid(kierowca, 1, 21)
-                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & ziest1 & Space(41 - Len(ziest1)) & _
-                        "| " & ziest2 & Space(41 - Len(ziest2)) & _
-                        "| " & kierowca & Chr(13))
+                        RichTextBox1.AppendText(data1 & Space(11 - Len(data1)) & "| " & zaladunek & Space(41 - Len(zaladunek)) & _
+                        "| " & rozladunek & Space(41 - Len(rozladunek)) & _
+                        "| " & kierowca & vbCr)
                     End While
                     glowna.myReader.Close()
-                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & Chr(13) & Chr(13))
+                    RichTextBox1.AppendText("-----------|------------------------------------------|------------------------------------------------------------------" & vbCr & vbCr)
                     RichTextBox1.SelectionStart = 0
                     RichTextBox1.SelectionLength = 0
                 End If

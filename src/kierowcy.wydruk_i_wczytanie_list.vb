@@ -62,8 +62,7 @@ niezlicz_pustych_kupon:
             End If
 
             yPosition += line_height
-            Dim current_line As String = line
-            e.Graphics.DrawString(current_line, myfont, Brushes.Black, xpos, yPosition, New StringFormat())
+            e.Graphics.DrawString(line, myfont, Brushes.Black, xpos, yPosition, New StringFormat())
             lp += 1
         Next
 
@@ -127,11 +126,10 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from flota ;"
         glowna.myCommand.CommandText = glowna.sql
         Me.DataGridView4.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        f = Me.DataGridView4.RowCount
+        ile_zestawow = Me.DataGridView4.RowCount
         Dim Row As Integer
 
         If Me.DataGridView4.RowCount > 0 Then
-            Dim count_nazwisko = 0
             For Row = 0 To Me.DataGridView4.RowCount - 1
                 glowna.sql = "select * from flota order by nazwisko limit " & Row.ToString & ",1 ;"
                 glowna.myCommand.CommandText = glowna.sql
@@ -145,7 +143,6 @@ niezlicz_pustych_kupon:
                 ' The reader is closed before the next row's query, because the shared connection
                 ' cannot open a second reader.
                 glowna.myReader.Close()
-                count_nazwisko = Row + 1
             Next
         End If
     End Function
@@ -154,11 +151,10 @@ niezlicz_pustych_kupon:
         glowna.myCommand.CommandText = glowna.sql
         ' Setting RowCount to the same value keeps the existing rows and their old cell values.
         Me.DataGridView1.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        k = Me.DataGridView1.RowCount
+        ile_kierowcow = Me.DataGridView1.RowCount
         Dim Row As Integer
         Dim myDateTime As MySqlDateTime
         If Me.DataGridView1.RowCount > 0 Then
-            Dim count_nazwisko = 0
             For Row = 0 To Me.DataGridView1.RowCount - 1
                 glowna.sql = "select * from kierowcy order by nazwisko limit " & Row.ToString & ",1 ;"
                 glowna.myCommand.CommandText = glowna.sql
@@ -172,7 +168,7 @@ niezlicz_pustych_kupon:
                     ' day.month.four-digit year.
                     Try
                         myDateTime = glowna.myReader.GetMySqlDateTime("badania")
-                        Me.DataGridView1.Rows(Row).Cells("badania").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
+                        Me.DataGridView1.Rows(Row).Cells("badania").Value = Format(myDateTime.GetDateTime, "dd.MM.yyyy")
                     Catch ex As Exception
                         Me.DataGridView1.Rows(Row).Cells("badania").Value = ""
                     End Try
@@ -182,7 +178,7 @@ niezlicz_pustych_kupon:
                     Me.DataGridView1.Rows(Row).Cells("uprawnienia").Value = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uprawnienia")))
                     Try
                         myDateTime = glowna.myReader.GetMySqlDateTime("uprawnienia_data")
-                        Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = Convert.ToString(Format(myDateTime.GetDateTime, "dd.MM.yyyy"))
+                        Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = Format(myDateTime.GetDateTime, "dd.MM.yyyy")
                     Catch ex2 As Exception
                         Me.DataGridView1.Rows(Row).Cells("uprawnienia_data").Value = ""
                     End Try
@@ -190,7 +186,6 @@ niezlicz_pustych_kupon:
 
                 End While
                 glowna.myReader.Close()
-                count_nazwisko = Row + 1
             Next
         End If
     End Function
@@ -203,7 +198,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from pojazd1;"
         glowna.myCommand.CommandText = glowna.sql
         DataGridView2.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        m = DataGridView2.RowCount
+        ile_pojazdow1 = DataGridView2.RowCount
         If DataGridView2.RowCount > 0 Then
             glowna.sql = "select * from pojazd1 order by nr_rej1;"
             glowna.myCommand.CommandText = glowna.sql
@@ -230,7 +225,7 @@ niezlicz_pustych_kupon:
         glowna.sql = "select count(*) from pojazd2;"
         glowna.myCommand.CommandText = glowna.sql
         DataGridView3.RowCount = CInt(glowna.myCommand.ExecuteScalar())
-        n = DataGridView3.RowCount
+        ile_pojazdow2 = DataGridView3.RowCount
         If DataGridView3.RowCount > 0 Then
             glowna.sql = "select * from pojazd2 order by nr_rej2;"
             glowna.myCommand.CommandText = glowna.sql
