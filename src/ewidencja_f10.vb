@@ -685,11 +685,11 @@ Public Class ewidencja_f10
         RichTextBox1.Font = thefont
         ' Starts from fresh text, so each Generuj replaces the previous listing.
         RichTextBox1.Text = vbCr & vbCr
-        RichTextBox1.AppendText(CType(nazwa_odb + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy2) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy2 + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy3) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy3 + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy4) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy4 + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy5) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy5 + CType(vbCr, Char), String))
+        RichTextBox1.AppendText(nazwa_odb + CType(vbCr, Char))
+        If Len(Nazwa_firmy2) > 0 Then RichTextBox1.AppendText(Nazwa_firmy2 + CType(vbCr, Char))
+        If Len(Nazwa_firmy3) > 0 Then RichTextBox1.AppendText(Nazwa_firmy3 + CType(vbCr, Char))
+        If Len(Nazwa_firmy4) > 0 Then RichTextBox1.AppendText(Nazwa_firmy4 + CType(vbCr, Char))
+        If Len(Nazwa_firmy5) > 0 Then RichTextBox1.AppendText(Nazwa_firmy5 + CType(vbCr, Char))
         ' SelectionFont at the end of the text applies to what is appended next. This changes the
         ' screen only, not the printout.
         RichTextBox1.SelectionFont = thefont1
@@ -855,17 +855,17 @@ Public Class ewidencja_f10
                 miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
                 wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
 
-                fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                fracht = Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00")
                 waluta = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
                 data_zal = ""
                 ' Zero dates such as '0000-00-00' are not valid DateTime values. Checking
                 ' IsValidDateTime leaves the column blank instead of failing in GetDateTime.
                 If glowna.myReader.GetMySqlDateTime("data").IsValidDateTime = True Then
-                    data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
+                    data_zal = Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy")
                 End If
                 data_roz = ""
                 If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
-                    data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
+                    data_roz = Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy")
                 End If
                 status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
                 'wiersz NR 1
@@ -873,14 +873,14 @@ Public Class ewidencja_f10
                 ' Columns are built by character count: date padded to 12, driver with plates to 41,
                 ' customer to 53, then status. A 10-character date gets 2 spaces; an empty one gets
                 ' 12. Alignment with the header holds only in a fixed-pitch font.
-                RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
+                RichTextBox1.AppendText(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr)
                 RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
                 ' The parts are joined with spaces, so an unused stop yields "   " rather than an
                 ' empty string, and Trim is needed to detect it. The first loading and unloading lines
                 ' are always written, even when blank.
                 If Len(Trim(wiersz12)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz12 & Space(41 - Len(wiersz12)) & vbCr)
                 If Len(Trim(wiersz13)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz13 & Space(41 - Len(wiersz13)) & vbCr)
-                RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
+                RichTextBox1.AppendText(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr)
                 If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
                 If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
                 RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
@@ -964,12 +964,12 @@ Public Class ewidencja_f10
                     miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
                     wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
 
-                    fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                    fracht = Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00")
                     ' If the read below fails, platnik_fracht stays empty and its column is padded
                     ' with 12 spaces.
                     platnik_fracht = ""
                     Try ' zabescieczenie gdy kolumny nie ma wgłownej tabeli zl
-                        platnik_fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("platnik_fracht")), "0.00"))
+                        platnik_fracht = Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("platnik_fracht")), "0.00")
                     Catch ex As Exception
                     End Try
 
@@ -978,22 +978,22 @@ Public Class ewidencja_f10
                     ' In zl the printed date comes from data_zal, while the range filter applies to
                     ' data.
                     If glowna.myReader.GetMySqlDateTime("data_zal").IsValidDateTime = True Then
-                        data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy"))
+                        data_zal = Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy")
                     End If
                     data_roz = ""
                     If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
-                        data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
+                        data_roz = Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy")
                     End If
                     status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
 
                     RichTextBox1.AppendText("Lp " & il.ToString & vbCr)
-                    RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
+                    RichTextBox1.AppendText(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr)
                     ' In this section the second line carries platnik_fracht in the date column and
                     ' fracht after the first loading address.
-                    RichTextBox1.AppendText(CType(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz & Space(41 - Len(wiersz)) & fracht & Space(12 - Len(fracht)) & vbCr, String))
+                    RichTextBox1.AppendText(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz & Space(41 - Len(wiersz)) & fracht & Space(12 - Len(fracht)) & vbCr)
                     If Len(Trim(wiersz1)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz1 & Space(41 - Len(wiersz1)) & vbCr)
                     If Len(Trim(wiersz11)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
-                    RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
+                    RichTextBox1.AppendText(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr)
                     If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
                     If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
                     RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
@@ -1084,8 +1084,8 @@ Public Class ewidencja_f10
             Exit Sub
         Else
             txt = ""
-            If Len(Convert.ToString(ComboBox3.Text)) <> 0 Then
-                txt = Convert.ToString(ComboBox3.Text)
+            If Len(ComboBox3.Text) <> 0 Then
+                txt = ComboBox3.Text
             End If
             ' Refilling the items and opening the list can change the edit text. The typed text is
             ' therefore put back, with the caret at its end.
@@ -1126,8 +1126,8 @@ Public Class ewidencja_f10
             Exit Sub
         Else
             txt = ""
-            If Len(Convert.ToString(ComboBox2.Text)) <> 0 Then
-                txt = Convert.ToString(ComboBox2.Text)
+            If Len(ComboBox2.Text) <> 0 Then
+                txt = ComboBox2.Text
             End If
             Call sprawdz_nodb()
             If ComboBox2.Items.Count > 0 Then
