@@ -542,16 +542,14 @@ Public Class ewidencja_f10
     ''' after a line is drawn, so the line that caused the break is the first one on the next page.
     ''' </summary>
     Private Sub druk_f5_v2(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim yp As Single = 25
         ' yPosition restarts on every page; lp and byly_zlecenia carry over between pages.
         yPosition = 0
-        Dim k_wysokosc As Single = 8
+        Dim lewy_margines As Single = 8
         Using thefont As Font = New Font("ConsoleH", 7)
             Using thefont1 As Font = New Font("Courier New", 12)
                 Dim thefont2 As Font
                 thefont2 = thefont
-                Dim wysokosc As String = 16
-                Dim wysokoscwiersza As String = 19
+                Dim wysokosc As Single = 16
                 Dim tekst As String
                 Dim ile As Integer = RichTextBox1.Lines.Count
 
@@ -581,7 +579,7 @@ Public Class ewidencja_f10
                         ' The page breaks once yPosition passes 1080. Plain lines add 16, so after 68
                         ' lines yPosition is 1088 and the 69th line opens the next page. Underscore rules
                         ' add only 8, so more lines fit.
-                        If yPosition > 480 + 600 Then
+                        If yPosition > 1080 Then
                             yPosition = 0
                             e.HasMorePages = True
                             Return
@@ -603,9 +601,8 @@ Public Class ewidencja_f10
                     ' spacing.
                     If Mid(tekst, 1, 13) = "_____________" Then yPosition -= 8
                     yPosition += wysokosc
-                    Dim aa As String = tekst
-                    ' k_wysokosc is passed as the x coordinate, giving a fixed left margin of 8.
-                    e.Graphics.DrawString(aa, thefont2, System.Drawing.Brushes.Black, k_wysokosc, yPosition, New System.Drawing.StringFormat())
+                    ' lewy_margines is passed as the x coordinate, giving a fixed left margin of 8.
+                    e.Graphics.DrawString(tekst, thefont2, System.Drawing.Brushes.Black, lewy_margines, yPosition, New System.Drawing.StringFormat())
                     lp += 1
                 Next
                 e.Graphics.ResetTransform()
