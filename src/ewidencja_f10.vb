@@ -545,10 +545,10 @@ Public Class ewidencja_f10
         ' yPosition restarts on every page; lp and byly_zlecenia carry over between pages.
         yPosition = 0
         Dim lewy_margines As Single = 8
-        Using thefont As Font = New Font("ConsoleH", 7)
-            Using thefont1 As Font = New Font("Courier New", 12)
-                Dim thefont2 As Font
-                thefont2 = thefont
+        Using czcionka As Font = New Font("ConsoleH", 7)
+            Using czcionka_tytulu As Font = New Font("Courier New", 12)
+                Dim czcionka_wiersza As Font
+                czcionka_wiersza = czcionka
                 Dim wysokosc As Single = 16
                 Dim tekst As String
                 Dim ile As Integer = RichTextBox1.Lines.Count
@@ -592,9 +592,9 @@ Public Class ewidencja_f10
                     ' RichTextBox1. Only the two section headers print in 12 pt Courier New; everything
                     ' else prints in the 7 pt font.
                     If Mid(tekst, 1, 20) = "Ewidencja transportu" Or Mid(tekst, 1, 19) = "Zlecenia transportu" Then
-                        thefont2 = thefont1
+                        czcionka_wiersza = czcionka_tytulu
                     Else
-                        thefont2 = thefont
+                        czcionka_wiersza = czcionka
                     End If
                     ' Lines starting with 13 underscores are pulled up 8 units, so a rule sits close to
                     ' the text above it. The dashed row separators start with "_ " and keep normal
@@ -602,7 +602,7 @@ Public Class ewidencja_f10
                     If Mid(tekst, 1, 13) = "_____________" Then yPosition -= 8
                     yPosition += wysokosc
                     ' lewy_margines is passed as the x coordinate, giving a fixed left margin of 8.
-                    e.Graphics.DrawString(tekst, thefont2, System.Drawing.Brushes.Black, lewy_margines, yPosition, New System.Drawing.StringFormat())
+                    e.Graphics.DrawString(tekst, czcionka_wiersza, System.Drawing.Brushes.Black, lewy_margines, yPosition, New System.Drawing.StringFormat())
                     lp += 1
                 Next
                 e.Graphics.ResetTransform()
@@ -631,8 +631,8 @@ Public Class ewidencja_f10
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim thefont As Font = New Font("ConsoleH", 7.2)
-        Dim thefont1 As Font = New Font("Courier New", 14)
+        Dim czcionka As Font = New Font("ConsoleH", 7.2)
+        Dim czcionka_tytulu As Font = New Font("Courier New", 14)
         ' Invalid range dates fall back to 1 January and 31 December of the current year, the same
         ' as when leaving those fields with Enter. An invalid status becomes 2 here, while the key
         ' handlers use 1.
@@ -679,7 +679,7 @@ Public Class ewidencja_f10
         ' next command runs on the same connection, so every query here closes it right after its
         ' loop.
         glowna.myReader.Close()
-        RichTextBox1.Font = thefont
+        RichTextBox1.Font = czcionka
         ' Starts from fresh text, so each Generuj replaces the previous listing.
         RichTextBox1.Text = vbCr & vbCr
         RichTextBox1.AppendText(nazwa_odb + CType(vbCr, Char))
@@ -689,7 +689,7 @@ Public Class ewidencja_f10
         If Len(Nazwa_firmy5) > 0 Then RichTextBox1.AppendText(Nazwa_firmy5 + CType(vbCr, Char))
         ' SelectionFont at the end of the text applies to what is appended next. This changes the
         ' screen only, not the printout.
-        RichTextBox1.SelectionFont = thefont1
+        RichTextBox1.SelectionFont = czcionka_tytulu
         ' druk_f5_v2 matches "Ewidencja transportu", 20 characters, at the start of the line to
         ' print it in the larger font, so it must stay first on its line.
         RichTextBox1.AppendText(vbCr & "Ewidencja transportu" & Space(24))
@@ -891,7 +891,7 @@ Public Class ewidencja_f10
 
         'wydruk M
         If CheckBox1.Checked = True Then
-            RichTextBox1.SelectionFont = thefont1
+            RichTextBox1.SelectionFont = czcionka_tytulu
             ' The line must begin with exactly "Zlecenia transportu". druk_f5_v2 detects these 19
             ' characters to break the page and switch font.
             RichTextBox1.AppendText(vbCr & "Zlecenia transportu" & Space(25))
