@@ -709,7 +709,7 @@ Public Class ewidencja_f10
         Dim nrd, nip_kraj_zal1, nip_kraj_zal2, nip_kraj2_zal2, nip_kraj2_zal1, nip_kraj3_zal2, nip_kraj3_zal1, nip_kraj, nip_kraj2, nip_kraj3, kraj, kraj2, kraj3, kraj_zal1, kraj2_zal1, kraj3_zal1, kraj_zal2, kraj2_zal2, kraj3_zal2, fracht, platnik_fracht, waluta As String
         Dim kod_zal1, kod2_zal1, kod3_zal1, kod_zal2, kod2_zal2, kod3_zal2, kod, kod2, kod3, miejscowosc_zal1, miejscowosc2_zal1, miejscowosc3_zal1, miejscowosc_zal2, miejscowosc2_zal2, miejscowosc3_zal2, miejscowosc, miejscowosc2, miejscowosc3 As String
         Dim wiersz, wiersz1, wiersz11, wiersz12, wiersz13, wiersz21, wiersz22, wiersz23 As String
-        Dim X, status, kom, rok2 As String
+        Dim w_status, status, zrealizowane, w_data2 As String
         Dim il As Integer
         '--------------------------------------------------------------
         'kierowca
@@ -751,21 +751,21 @@ Public Class ewidencja_f10
         'data
         data = glowna.txt_to_date(TextBox8.Text)
         dataZ = glowna.txt_to_date(TextBox9.Text)
-        kom = TextBox10.Text
-        ' kom is always 0, 1 or 2 here because it was normalised above. SQL equality never matches
-        ' NULL, so rows with NULL in X appear only under 2.
-        Select Case kom
+        zrealizowane = TextBox10.Text
+        ' zrealizowane is always 0, 1 or 2 here because it was normalised above. SQL equality never
+        ' matches NULL, so rows with NULL in X appear only under 2.
+        Select Case zrealizowane
             Case "2"
-                X = " "
+                w_status = " "
             Case "1"
-                X = " and X='X' "
+                w_status = " and X='X' "
             Case "0"
-                X = " and X='' "
+                w_status = " and X='' "
         End Select
         '-----------------------------------------------------------------
 
         'data2 od-do
-        rok2 = ""
+        w_data2 = ""
         data2_od = ""
         data2_do = ""
         ' With both order dates given, the range is inclusive. With only one of them, the filter
@@ -775,24 +775,24 @@ Public Class ewidencja_f10
             If Len(TextBox9A.Text) > 0 And Len(TextBox9B.Text) > 0 Then
                 data2_od = glowna.txt_to_date(TextBox9A.Text)
                 data2_do = glowna.txt_to_date(TextBox9B.Text)
-                rok2 = " and data2 between @data2_od and @data2_do "
+                w_data2 = " and data2 between @data2_od and @data2_do "
             ElseIf Len(TextBox9A.Text) > 0 Then
                 data2_od = glowna.txt_to_date(TextBox9A.Text)
-                rok2 = " and data2=@data2_od "
+                w_data2 = " and data2=@data2_od "
             ElseIf Len(TextBox9B.Text) > 0 Then
                 data2_do = glowna.txt_to_date(TextBox9B.Text)
-                rok2 = " and data2=@data2_do "
+                w_data2 = " and data2=@data2_do "
             End If
         End If
-        Dim data2_0vide As String = ""
-        ' This clause goes only into the zt query; the zl query below does not use data2_0vide.
+        Dim w_data2_pusta As String = ""
+        ' This clause goes only into the zt query; the zl query below does not use w_data2_pusta.
         ' '0000-00-00' is listed because MySQL can store that zero date.
         If CheckBox2.Checked = True Then
-            data2_0vide = " and (data2='0000-00-00' or data2 is null or data2='') "
+            w_data2_pusta = " and (data2='0000-00-00' or data2 is null or data2='') "
         End If
         '-----------------------------------------------------------
 
-        glowna.sql = "select * from zt where data between @data and @dataZ " & X & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_nodb & w_nodb1 & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & rok2 & data2_0vide & " order by data,cast(nrd as unsigned) "
+        glowna.sql = "select * from zt where data between @data and @dataZ " & w_status & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_nodb & w_nodb1 & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & w_data2 & w_data2_pusta & " order by data,cast(nrd as unsigned) "
 
         ' Rows are ordered by date and then by nrd as a number, so "10" follows "9" rather than
         ' "1".
@@ -902,7 +902,7 @@ Public Class ewidencja_f10
             RichTextBox1.AppendText("Data        Rozładunek" & vbCr)
             RichTextBox1.AppendText("______________________________________________________________________________________________________________" & vbCr & vbCr)
 
-            glowna.sql = "select * from zl where data between @data and @dataZ " & X & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_platnik & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & rok2 & " order by data,cast(nrd as unsigned) "
+            glowna.sql = "select * from zl where data between @data and @dataZ " & w_status & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_platnik & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & w_data2 & " order by data,cast(nrd as unsigned) "
 
 
             ' Unlike the zt query, this one matches the customer box against platnik instead of
