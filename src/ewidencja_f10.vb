@@ -708,7 +708,7 @@ Public Class ewidencja_f10
         Dim data2_od, data2_do As Object
         Dim nrd, nip_kraj_zal1, nip_kraj_zal2, nip_kraj2_zal2, nip_kraj2_zal1, nip_kraj3_zal2, nip_kraj3_zal1, nip_kraj, nip_kraj2, nip_kraj3, kraj, kraj2, kraj3, kraj_zal1, kraj2_zal1, kraj3_zal1, kraj_zal2, kraj2_zal2, kraj3_zal2, fracht, platnik_fracht, waluta As String
         Dim kod_zal1, kod2_zal1, kod3_zal1, kod_zal2, kod2_zal2, kod3_zal2, kod, kod2, kod3, miejscowosc_zal1, miejscowosc2_zal1, miejscowosc3_zal1, miejscowosc_zal2, miejscowosc2_zal2, miejscowosc3_zal2, miejscowosc, miejscowosc2, miejscowosc3 As String
-        Dim wiersz, wiersz1, wiersz11, wiersz12, wiersz13, wiersz21, wiersz22, wiersz23 As String
+        Dim wiersz11, wiersz12, wiersz13, wiersz21, wiersz22, wiersz23 As String
         Dim w_status, status, zrealizowane, w_data2 As String
         Dim il As Integer
         '--------------------------------------------------------------
@@ -923,19 +923,19 @@ Public Class ewidencja_f10
                     kraj = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
                     kod = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
                     miejscowosc = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
-                    wiersz = Mid(nip_kraj & " " & kraj & " " & kod & " " & miejscowosc, 1, 40)
+                    wiersz11 = Mid(nip_kraj & " " & kraj & " " & kod & " " & miejscowosc, 1, 40)
 
                     nip_kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
                     kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal1")))
                     kod2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal1")))
                     miejscowosc2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
-                    wiersz1 = Mid(nip_kraj2 & " " & kraj2 & " " & kod2 & " " & miejscowosc2, 1, 40)
+                    wiersz12 = Mid(nip_kraj2 & " " & kraj2 & " " & kod2 & " " & miejscowosc2, 1, 40)
 
                     nip_kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
                     kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal1")))
                     kod3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal1")))
                     miejscowosc3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
-                    wiersz11 = Mid(nip_kraj3 & " " & kraj3 & " " & kod3 & " " & miejscowosc3, 1, 40)
+                    wiersz13 = Mid(nip_kraj3 & " " & kraj3 & " " & kod3 & " " & miejscowosc3, 1, 40)
 
 
                     '-------kierowca---------------------------------------------------
@@ -987,9 +987,9 @@ Public Class ewidencja_f10
                     RichTextBox1.AppendText(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr)
                     ' In this section the second line carries platnik_fracht in the date column and
                     ' fracht after the first loading address.
-                    RichTextBox1.AppendText(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz & Space(41 - Len(wiersz)) & fracht & Space(12 - Len(fracht)) & vbCr)
-                    If Len(Trim(wiersz1)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz1 & Space(41 - Len(wiersz1)) & vbCr)
-                    If Len(Trim(wiersz11)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
+                    RichTextBox1.AppendText(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz11 & Space(41 - Len(wiersz11)) & fracht & Space(12 - Len(fracht)) & vbCr)
+                    If Len(Trim(wiersz12)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz12 & Space(41 - Len(wiersz12)) & vbCr)
+                    If Len(Trim(wiersz13)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz13 & Space(41 - Len(wiersz13)) & vbCr)
                     RichTextBox1.AppendText(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr)
                     If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
                     If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
