@@ -1086,7 +1086,7 @@ Public Class ewidencja_f10
             End If
             ' Refilling the items and opening the list can change the edit text. The typed text is
             ' therefore put back, with the caret at its end.
-            Call sprawdz_tel()
+            Call sprawdz_nazwiska()
             If ComboBox3.Items.Count > 0 Then
                 ComboBox3.DroppedDown = True
             Else
@@ -1154,7 +1154,7 @@ Public Class ewidencja_f10
     ''' text. Parameters are cleared before and after because glowna.myCommand is shared with the
     ''' report queries.
     ''' </summary>
-    Public Function sprawdz_tel()
+    Public Function sprawdz_nazwiska()
         ComboBox3.Items.Clear()
         If Len(ComboBox3.Text) > 0 Then
             Dim j As Int16 = 0

@@ -637,7 +637,7 @@ Public Class raport_kierowcow
         If e.KeyData = Keys.Down Or e.KeyData = Keys.Up Or e.KeyData = Keys.Enter Or e.KeyData = Keys.Escape Or e.KeyData = (Keys.PageDown) Then Exit Sub
         Dim x2 As String = ""
         If Len(ComboBox3.Text) Then x2 = ComboBox3.Text
-        sprawdz_tel()
+        sprawdz_nazwiska()
         If ComboBox3.Items.Count > 0 Then
             ComboBox3.DroppedDown = True
         Else
@@ -696,7 +696,7 @@ Public Class raport_kierowcow
     ''' a prefix match, while the report filter matches anywhere in the name. An empty box only
     ''' clears the list.
     ''' </summary>
-    Function sprawdz_tel()
+    Function sprawdz_nazwiska()
         ComboBox3.Items.Clear()
 
         If Len(ComboBox3.Text) > 0 Then
