@@ -1157,7 +1157,6 @@ Public Class ewidencja_f10
     Public Function sprawdz_nazwiska()
         ComboBox3.Items.Clear()
         If Len(ComboBox3.Text) > 0 Then
-            Dim j As Int16 = 0
             glowna.sql = "select nazwisko from flota where nazwisko like @nazwisko order by nazwisko limit 10;"
             glowna.myCommand.CommandText = glowna.sql
             glowna.myCommand.Parameters.Clear()
@@ -1165,7 +1164,6 @@ Public Class ewidencja_f10
             glowna.myReader = glowna.myCommand.ExecuteReader
             Do While glowna.myReader.Read
                 ComboBox3.Items.Add(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwisko"))))
-                j = j + 1
             Loop
             glowna.myReader.Close()
             glowna.myCommand.Parameters.Clear()
@@ -1178,7 +1176,6 @@ Public Class ewidencja_f10
     Public Function sprawdz_nodb()
         ComboBox2.Items.Clear()
         If Len(ComboBox2.Text) > 0 Then
-            Dim j As Int16 = 0
             glowna.sql = "select nodb from zo where nodb like @nodb order by nodb limit 10;"
             glowna.myCommand.CommandText = glowna.sql
             glowna.myCommand.Parameters.Clear()
@@ -1186,7 +1183,6 @@ Public Class ewidencja_f10
             glowna.myReader = glowna.myCommand.ExecuteReader
             Do While glowna.myReader.Read
                 ComboBox2.Items.Add(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))))
-                j = j + 1
             Loop
             glowna.myReader.Close()
             glowna.myCommand.Parameters.Clear()

@@ -700,7 +700,6 @@ Public Class raport_kierowcow
         ComboBox3.Items.Clear()
 
         If Len(ComboBox3.Text) > 0 Then
-            Dim ile_t As Short = 0
             WindowsApplication1.glowna.sql = "select nazwisko from flota where nazwisko like @nazwisko order by nazwisko limit 10;"
 
             WindowsApplication1.glowna.myCommand.CommandText = WindowsApplication1.glowna.sql
@@ -710,7 +709,6 @@ Public Class raport_kierowcow
             WindowsApplication1.glowna.myCommand.Parameters.Clear()
             While WindowsApplication1.glowna.myReader.Read
                 ComboBox3.Items.Add(Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nazwisko"))))
-                ile_t = ile_t + 1
             End While
             WindowsApplication1.glowna.myReader.Close()
         End If
@@ -724,7 +722,6 @@ Public Class raport_kierowcow
         ComboBox2.Items.Clear()
 
         If Len(ComboBox2.Text) > 0 Then
-            Dim ile_t As Short = 0
             WindowsApplication1.glowna.sql = "select nodb from zo where nodb like @nodb order by nodb limit 10;"
 
             WindowsApplication1.glowna.myCommand.CommandText = WindowsApplication1.glowna.sql
@@ -734,7 +731,6 @@ Public Class raport_kierowcow
             WindowsApplication1.glowna.myCommand.Parameters.Clear()
             While WindowsApplication1.glowna.myReader.Read
                 ComboBox2.Items.Add(Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nodb"))))
-                ile_t = ile_t + 1
             End While
             WindowsApplication1.glowna.myReader.Close()
         End If
