@@ -557,7 +557,7 @@ Public Class raport_kierowcow
                 roz3 = Mid(nip_kraj_roz3 + " " + kraj_roz3 + " " + kod_roz3 + " " + miejscowosc_roz3, 1, 40)
 
                 ' The freight is shown with exactly two decimals.
-                fracht = Convert.ToString(Format(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                fracht = Format(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("fracht")), "0.00")
                 waluta = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("waluta")))
 
                 dataF = ""
@@ -566,14 +566,12 @@ Public Class raport_kierowcow
                 ' being converted.
                 data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
                 If data_x1.IsValidDateTime Then
-                    data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
-                    dataF = Convert.ToString(Format(data_x2.GetDateTime, "dd.MM.yyyy"))
+                    dataF = Format(data_x1.GetDateTime, "dd.MM.yyyy")
                 End If
                 dataF2 = ""
                 data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
                 If data_x2.IsValidDateTime Then
-                    data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
-                    dataF2 = Convert.ToString(Format(data_x1.GetDateTime, "dd.MM.yyyy"))
+                    dataF2 = Format(data_x2.GetDateTime, "dd.MM.yyyy")
                 End If
 
                 X = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("X")))
