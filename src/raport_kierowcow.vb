@@ -256,8 +256,7 @@ Public Class raport_kierowcow
         Using newFont As Font = New Font("ConsoleH", 7)
             Using newFont2 As Font = New Font("Courier New", 12)
                 czcionka = newFont
-                Dim lineHeight As String = 16
-                Dim lineHeight2 As String = 19
+                Dim lineHeight As Single = 16
                 Dim liczba_l As Integer = RichTextBox1.Lines.Count() 'liczba linijek
 
                 Dim currentLine As String
@@ -309,9 +308,7 @@ Public Class raport_kierowcow
                     End If
 
                     yPosition = yPosition + lineHeight
-                    Dim s As String
-                    s = currentLine
-                    e.Graphics.DrawString(s, czcionka, Brushes.Black, xPosition, yPosition, New StringFormat())
+                    e.Graphics.DrawString(currentLine, czcionka, Brushes.Black, xPosition, yPosition, New StringFormat())
                     ' lp is advanced only after a line is drawn. Any Return above therefore leaves the
                     ' current line to be printed first on the next page.
                     lp = lp + 1
