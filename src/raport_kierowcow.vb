@@ -363,7 +363,7 @@ Public Class raport_kierowcow
         Dim nodb4 As Object
         Dim kod As Object
         Dim miasto As Object
-        Dim wojewodztwo As Object
+        Dim ulica As Object
 
         ' Reads the company header lines. If firma has several rows, the values from the last row
         ' are the ones printed.
@@ -378,7 +378,7 @@ Public Class raport_kierowcow
             nodb4 = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nodb4"))
             kod = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kodb"))
             miasto = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("modb"))
-            wojewodztwo = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("uodb"))
+            ulica = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("uodb"))
         End While
         WindowsApplication1.glowna.myReader.Close()
 
@@ -398,12 +398,12 @@ Public Class raport_kierowcow
         RichTextBox1.AppendText("Miejsce załadunku              Data załadunku Data rozład (zamkniecia) Nr samochodu          Cena        " + Chr(13))
         RichTextBox1.AppendText("______________________________________________________________________________________________________________")
 
-        Dim q1 As String
-        q1 = " "
+        Dim q_kierowca As String
+        q_kierowca = " "
         ' Each non-empty filter adds its own AND condition. An empty field leaves a single space
         ' in the query, so the concatenation stays valid.
         If Len(ComboBox3.Text) > 0 Then
-            q1 = " and kierowca like @kierowca "
+            q_kierowca = " and kierowca like @kierowca "
         End If
         Dim q_rej1 As String
         q_rej1 = " "
@@ -415,15 +415,15 @@ Public Class raport_kierowcow
         If Len(TextBox3.Text) > 0 Then
             q_rej2 = " and nr_rej2 like @nr_rej2 "
         End If
-        Dim q3 As String
-        q3 = " "
+        Dim q_nodb As String
+        q_nodb = " "
         If Len(ComboBox2.Text) > 0 Then
-            q3 = " and nodb like @nodb "
+            q_nodb = " and nodb like @nodb "
         End If
-        Dim q4 As String
-        q4 = " "
+        Dim q_nodb1 As String
+        q_nodb1 = " "
         If Len(TextBox5.Text) > 0 Then
-            q4 = " and nodb1 like @nodb1 "
+            q_nodb1 = " and nodb1 like @nodb1 "
         End If
 
 
@@ -435,7 +435,7 @@ Public Class raport_kierowcow
 
         ' Rows are ordered by data, then by nrd compared as a number, so "10" sorts after "9". The
         ' month headings below depend on this date order.
-        WindowsApplication1.glowna.sql = "select * from zt where data between @data1 and @data2 " & q1 & q_rej1 & q_rej2 & q3 & q4 & " order by data,cast(nrd as unsigned) "
+        WindowsApplication1.glowna.sql = "select * from zt where data between @data1 and @data2 " & q_kierowca & q_rej1 & q_rej2 & q_nodb & q_nodb1 & " order by data,cast(nrd as unsigned) "
         WindowsApplication1.glowna.myCommand.CommandText = WindowsApplication1.glowna.sql
         WindowsApplication1.glowna.myCommand.Parameters.Clear()
         WindowsApplication1.glowna.myCommand.Parameters.AddWithValue("@data1", data1)
