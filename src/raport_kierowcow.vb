@@ -513,12 +513,12 @@ Public Class raport_kierowcow
 
                 zal1 = Mid(nip_kraj_zal1 + " " + kraj_zal1 + " " + kod_zal1 + " " + miejscowosc_zal1, 1, 40)
 
-                nip_kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
-                kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal1")))
-                kod_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal1")))
-                miejscowosc_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
+                nip_kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
+                kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal1")))
+                kod_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal1")))
+                miejscowosc_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
 
-                zal2 = Mid(nip_kraj_roz1 + " " + kraj_roz1 + " " + kod_roz1 + " " + miejscowosc_roz1, 1, 40)
+                zal2 = Mid(nip_kraj_zal2 + " " + kraj_zal2 + " " + kod_zal2 + " " + miejscowosc_zal2, 1, 40)
 
                 nip_kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
                 kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj3_zal1")))
@@ -531,12 +531,12 @@ Public Class raport_kierowcow
                 kierowca = Mid(kierowca & "   " & nr_rej1 + " " + nr_rej2, 1, 40)
 
 
-                nip_kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal2")))
-                kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal2")))
-                kod_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal2")))
-                miejscowosc_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+                nip_kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal2")))
+                kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal2")))
+                kod_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal2")))
+                miejscowosc_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal2")))
 
-                roz1 = Mid(nip_kraj_zal2 + " " + kraj_zal2 + " " + kod_zal2 + " " + miejscowosc_zal2, 1, 40)
+                roz1 = Mid(nip_kraj_roz1 + " " + kraj_roz1 + " " + kod_roz1 + " " + miejscowosc_roz1, 1, 40)
 
                 nip_kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
                 kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal2")))
