@@ -394,8 +394,8 @@ Public Class raport_kierowcow
         If Len(nodb4) > 0 Then RichTextBox1.AppendText(nodb4 + Chr(13))
 
         ' The header column widths match the row layout built in the loop below.
-        RichTextBox1.AppendText("______________________________________________________________________________________________________________" + Chr(13))
-        RichTextBox1.AppendText("Miejsce załadunku              Data załadunku Data rozład (zamkniecia) Nr samochodu          Cena        " + Chr(13))
+        RichTextBox1.AppendText("______________________________________________________________________________________________________________" + vbCr)
+        RichTextBox1.AppendText("Miejsce załadunku              Data załadunku Data rozład (zamkniecia) Nr samochodu          Cena        " + vbCr)
         RichTextBox1.AppendText("______________________________________________________________________________________________________________")
 
         Dim q_kierowca As String
@@ -579,7 +579,7 @@ Public Class raport_kierowcow
                 ' sorted by data, so each month appears once.
                 If miesiac1 <> Mid(dataF, 4, 7) Then
                     ' The month name is looked up by the two-digit month text and indented 45 columns.
-                    RichTextBox1.AppendText(Chr(13) & Chr(13) & Space(45) + WindowsApplication1.glowna.miesiace(Mid(dataF, 4, 2)).ToUpper + Chr(13))
+                    RichTextBox1.AppendText(vbCr & vbCr & Space(45) + WindowsApplication1.glowna.miesiace(Mid(dataF, 4, 2)).ToUpper + vbCr)
                     miesiac1 = Mid(dataF, 4, 7)
                 End If
                 ' The place is cut to 31 characters and the plates to 17, so that the padding after
@@ -590,7 +590,7 @@ Public Class raport_kierowcow
                 ' plates + 12 price, which is 100 columns. The price is right-aligned: "1500.00" (7
                 ' characters) gets 5 leading spaces. The plates appear as "nr_rej1/nr_rej2", or as
                 ' nr_rej1 alone when nr_rej2 is empty.
-                RichTextBox1.AppendText(miejscowosc_zal1 + Space(31 - Len(miejscowosc_zal1)) + dataF + Space(12 - Len(dataF)) + Space(3) + dataF2 + Space(12 - Len(dataF2)) + Space(13) + nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, "") + Space(17 - Len(nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, ""))) + Space(12 - Len(fracht)) + fracht + Chr(13))
+                RichTextBox1.AppendText(miejscowosc_zal1 + Space(31 - Len(miejscowosc_zal1)) + dataF + Space(12 - Len(dataF)) + Space(3) + dataF2 + Space(12 - Len(dataF2)) + Space(13) + nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, "") + Space(17 - Len(nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, ""))) + Space(12 - Len(fracht)) + fracht + vbCr)
 
 
             End While

@@ -95,23 +95,23 @@ Public Class rzodbiorcami_drukowanie
 
                 ' Columns are fixed width, padded with Space(width - Len). For example, i = 7 gives "
                 ' 7". The code and postal code fit their columns of 8 and 6 as zo holds them.
-                RichTextBox1.AppendText(Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " " & Chr(13))
+                RichTextBox1.AppendText(Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " " & vbCr)
 
                 ' The second name line is shown only when it is non-empty.
                 If Len(c) > 0 Then
-                    RichTextBox1.AppendText(Space(14) & c & Chr(13))
+                    RichTextBox1.AppendText(Space(14) & c & vbCr)
                     j += 1
                 End If
                 ' The second line holds NIP, phone, bank and account, indented 14 spaces under the
                 ' name. Its widths 17, 23 and 31 follow the same padding rule.
-                RichTextBox1.AppendText(Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & Chr(13))
+                RichTextBox1.AppendText(Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & vbCr)
 
                 j += 1
             End While
         Finally
             glowna.myReader.Close()
         End Try
-        RichTextBox1.AppendText("______________________________________________________________________________________________________________________________" & Chr(13))
+        RichTextBox1.AppendText("______________________________________________________________________________________________________________________________" & vbCr)
 
         ' The caret is moved to the start so the view opens at the top of the list.
         ' Mono's RichTextBox breaks lines only at vbLf; with vbCr the listing is one wrapped line
@@ -302,7 +302,7 @@ Public Class rzodbiorcami_drukowanie
                             e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
                         End If
                         yPosition = yPosition + Y2
-                        sp = Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & Chr(13)
+                        sp = Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & vbCr
                         e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
 
                         h = h + 1
