@@ -21,12 +21,7 @@ Public Class rzodbiorcami_drukowanie
         mn14 = New Font("Courier New", 18)
 
         Dim a, b, c As Object
-        Dim i, j As Short
-        Dim Y1, Y2 As Double
-        Dim X1, X2 As String
-
-        X1 = 18
-        X2 = 18
+        Dim i As Short
 
         '---------------------------------------
         ' dane firmy
@@ -70,14 +65,12 @@ Public Class rzodbiorcami_drukowanie
         RichTextBox1.AppendText("______________________________________________________________________________________________________________________________" & vbCr)
 
         i = 0
-        j = 0
         glowna.sql = "select * from `zo` order by odb;"
         glowna.myCommand.CommandText = glowna.sql
         glowna.myReader = glowna.myCommand.ExecuteReader
         Try
             While glowna.myReader.Read
                 i += 1
-                j += 1
                 a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
                 b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
                 c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
@@ -100,13 +93,10 @@ Public Class rzodbiorcami_drukowanie
                 ' The second name line is shown only when it is non-empty.
                 If Len(c) > 0 Then
                     RichTextBox1.AppendText(Space(14) & c & vbCr)
-                    j += 1
                 End If
                 ' The second line holds NIP, phone, bank and account, indented 14 spaces under the
                 ' name. Its widths 17, 23 and 31 follow the same padding rule.
                 RichTextBox1.AppendText(Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & vbCr)
-
-                j += 1
             End While
         Finally
             glowna.myReader.Close()
@@ -182,20 +172,14 @@ Public Class rzodbiorcami_drukowanie
 
             Dim i As Short
 
-            Dim Y1, Y2 As Single
-            Dim X1, X2 As String
+            Dim Y2 As Single
 
-            Dim total As Integer = 0
-
-            Y1 = 0
             Dim h As Integer = FirstPoint
             Dim a, b, c As Object
-            Dim e1, e2 As Single
-            e1 = 25
+            Dim e2 As Single
             e2 = 10
             Using mn14 As Font = New Font("Courier New", 16)
                 Y2 = 16
-                X2 = 16
                 ' The firm data is read again on every page, although only the first page draws it.
                 glowna.sql = "select nodb,nodb1,nodb2,nodb3,nodb4,kodb,modb,uodb from firma;"
                 glowna.myCommand.CommandText = glowna.sql
@@ -328,8 +312,6 @@ Public Class rzodbiorcami_drukowanie
                 yPosition = yPosition + Y2 - 7
                 sp = "______________________________________________________________________________________________________________________________"
                 e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-
-                total = total + 1
 
                 e.Graphics.ResetTransform()
 
