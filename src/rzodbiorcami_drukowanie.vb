@@ -16,11 +16,11 @@ Public Class rzodbiorcami_drukowanie
         Me.BackColor = Color.FromArgb(Mid(glowna.kolor1, 1, 3), Mid(glowna.kolor1, 5, 3), Mid(glowna.kolor1, 9, 3))
         ToolStrip1.BackColor = Color.FromArgb(Mid(glowna.kolor3, 1, 3), Mid(glowna.kolor3, 5, 3), Mid(glowna.kolor3, 9, 3))
         Dim mn12, mn14 As Font
-        Dim nodb1, nodb2, nodb3, nodb4, sp2, nd1, nd2, nd3, nd4, nd5, sp3 As Object
+        Dim nodb, nodb1, nodb2, nodb3, nodb4, kod_pocztowy, miejscowosc, ulica, nip, konto, bank, tel As Object
         mn12 = New Font("ConsoleH", 8)
         mn14 = New Font("Courier New", 18)
 
-        Dim a, b, c As Object
+        Dim kod_odb, nazwa, nazwa2 As Object
         Dim i As Short
 
         '---------------------------------------
@@ -30,11 +30,11 @@ Public Class rzodbiorcami_drukowanie
         glowna.myReader = glowna.myCommand.ExecuteReader
         ' Only the last row of firma is kept. With no rows, the header fields stay Nothing.
         While glowna.myReader.Read
-            nd1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
-            nd2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
-            nd3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
-            nd4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
-            sp2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
+            nodb = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
+            nodb1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
+            nodb2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
+            nodb3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
+            nodb4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
 
         End While
         glowna.myReader.Close()
@@ -42,18 +42,18 @@ Public Class rzodbiorcami_drukowanie
         RichTextBox1.Font = mn12
 
         RichTextBox1.Text = vbCr
-        RichTextBox1.AppendText(nd1 + Chr(13))
-        If Len(nd2) > 0 Then
-            RichTextBox1.AppendText(nd2 + Chr(13))
+        RichTextBox1.AppendText(nodb + Chr(13))
+        If Len(nodb1) > 0 Then
+            RichTextBox1.AppendText(nodb1 + Chr(13))
         End If
-        If Len(nd3) > 0 Then
-            RichTextBox1.AppendText(nd3 + Chr(13))
+        If Len(nodb2) > 0 Then
+            RichTextBox1.AppendText(nodb2 + Chr(13))
         End If
-        If Len(nd4) > 0 Then
-            RichTextBox1.AppendText(nd4 + Chr(13))
+        If Len(nodb3) > 0 Then
+            RichTextBox1.AppendText(nodb3 + Chr(13))
         End If
-        If Len(sp2) > 0 Then
-            RichTextBox1.AppendText(sp2 + Chr(13))
+        If Len(nodb4) > 0 Then
+            RichTextBox1.AppendText(nodb4 + Chr(13))
         End If
 
         '-----------------------------------------------
@@ -71,32 +71,32 @@ Public Class rzodbiorcami_drukowanie
         Try
             While glowna.myReader.Read
                 i += 1
-                a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
-                b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
-                c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
-                nd1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
+                kod_odb = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
+                nazwa = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
+                nazwa2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
+                kod_pocztowy = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
                 ' The name, town and street are cut to 49, 20 and 25 characters so their padding can
                 ' never go negative.
-                b = Mid(b, 1, 49)
-                nd2 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))), 1, 20)
-                nd3 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))), 1, 25)
+                nazwa = Mid(nazwa, 1, 49)
+                miejscowosc = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))), 1, 20)
+                ulica = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))), 1, 25)
                 'ponizej
-                nd4 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
-                sp2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
-                nd5 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
-                sp3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
+                nip = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
+                bank = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
+                konto = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
+                tel = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
 
                 ' Columns are fixed width, padded with Space(width - Len). For example, i = 7 gives "
                 ' 7". The code and postal code fit their columns of 8 and 6 as zo holds them.
-                RichTextBox1.AppendText(Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " " & vbCr)
+                RichTextBox1.AppendText(Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & kod_odb & Space(8 - Len(kod_odb)) & " " & nazwa & Space(49 - Len(nazwa)) & "  " & kod_pocztowy & Space(6 - Len(kod_pocztowy)) & " " & miejscowosc & Space(20 - Len(miejscowosc)) & " " & ulica & Space(25 - Len(ulica)) & " " & vbCr)
 
                 ' The second name line is shown only when it is non-empty.
-                If Len(c) > 0 Then
-                    RichTextBox1.AppendText(Space(14) & c & vbCr)
+                If Len(nazwa2) > 0 Then
+                    RichTextBox1.AppendText(Space(14) & nazwa2 & vbCr)
                 End If
                 ' The second line holds NIP, phone, bank and account, indented 14 spaces under the
                 ' name. Its widths 17, 23 and 31 follow the same padding rule.
-                RichTextBox1.AppendText(Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & vbCr)
+                RichTextBox1.AppendText(Space(14) & "NIP " & nip & Space(17 - Len(nip)) & "tel. " & tel & Space(23 - Len(tel)) & bank & Space(31 - Len(bank)) & konto & vbCr)
             End While
         Finally
             glowna.myReader.Close()
@@ -165,17 +165,17 @@ Public Class rzodbiorcami_drukowanie
     End Sub
 
     Private Sub druk_dokumentu(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim nd1, nd2, nd3, nd4, nd5, sp, sp2, sp3 As Object
+        Dim kod_pocztowy, miejscowosc, ulica, nip, konto, sp, bank, tel As Object
         Using mn12 As Font = New Font("ConsoleH", 7)
 
-            Dim nodb1, nodb2, nodb3, nodb4 As Object
+            Dim nodb, nodb1, nodb2, nodb3, nodb4 As Object
 
             Dim i As Short
 
             Dim Y2 As Single
 
             Dim h As Integer = FirstPoint
-            Dim a, b, c As Object
+            Dim kod_odb, nazwa, nazwa2 As Object
             Dim e2 As Single
             e2 = 10
             Using mn14 As Font = New Font("Courier New", 16)
@@ -185,11 +185,11 @@ Public Class rzodbiorcami_drukowanie
                 glowna.myCommand.CommandText = glowna.sql
                 glowna.myReader = glowna.myCommand.ExecuteReader
                 While glowna.myReader.Read
-                    nodb1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
-                    nodb2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
-                    nodb3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
-                    nodb4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
-                    sp2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
+                    nodb = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))
+                    nodb1 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1"))
+                    nodb2 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb2"))
+                    nodb3 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb3"))
+                    nodb4 = glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb4"))
                 End While
                 glowna.myReader.Close()
                 yPosition = 0
@@ -197,14 +197,20 @@ Public Class rzodbiorcami_drukowanie
                 ' Write headers: 
                 If FirstPoint = 0 Then
 
-                    sp = nodb1
+                    sp = nodb
                     e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
 
+                    If Len(nodb1) > 0 Then
+                        yPosition = yPosition + Y2
+                        sp = nodb1
+                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    End If
                     If Len(nodb2) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb2
                         e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
                     End If
+
                     If Len(nodb3) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb3
@@ -214,12 +220,6 @@ Public Class rzodbiorcami_drukowanie
                     If Len(nodb4) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb4
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
-                    End If
-
-                    If Len(sp2) > 0 Then
-                        yPosition = yPosition + Y2
-                        sp = sp2
                         e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
                     End If
 
@@ -261,32 +261,32 @@ Public Class rzodbiorcami_drukowanie
                 Try
                     While glowna.myReader.Read
                         i += 1
-                        a = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
-                        b = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
-                        c = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
-                        nd1 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
-                        b = Mid(b, 1, 49)
-                        nd2 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))), 1, 20)
-                        nd3 = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))), 1, 25)
+                        kod_odb = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("odb")))
+                        nazwa = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb")))
+                        nazwa2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb1")))
+                        kod_pocztowy = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kodb")))
+                        nazwa = Mid(nazwa, 1, 49)
+                        miejscowosc = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("modb"))), 1, 20)
+                        ulica = Mid(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("uodb"))), 1, 25)
                         'ponizej
-                        nd4 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
-                        sp2 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
-                        nd5 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
-                        sp3 = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
+                        nip = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("regon")))
+                        bank = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("bodb")))
+                        konto = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nrbo")))
+                        tel = Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("tel")))
                         yPosition = yPosition + Y2
                         ' This row layout must match the screen row built in the Shown handler, so the
                         ' printout lines up the same way.
-                        sp = Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & a & Space(8 - Len(a)) & " " & b & Space(49 - Len(b)) & "  " & nd1 & Space(6 - Len(nd1)) & " " & nd2 & Space(20 - Len(nd2)) & " " & nd3 & Space(25 - Len(nd3)) & " "
+                        sp = Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & kod_odb & Space(8 - Len(kod_odb)) & " " & nazwa & Space(49 - Len(nazwa)) & "  " & kod_pocztowy & Space(6 - Len(kod_pocztowy)) & " " & miejscowosc & Space(20 - Len(miejscowosc)) & " " & ulica & Space(25 - Len(ulica)) & " "
 
                         e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
 
-                        If Len(c) > 0 Then
+                        If Len(nazwa2) > 0 Then
                             yPosition = yPosition + Y2
-                            sp = Space(14) + c
+                            sp = Space(14) + nazwa2
                             e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
                         End If
                         yPosition = yPosition + Y2
-                        sp = Space(14) & "NIP " & nd4 & Space(17 - Len(nd4)) & "tel. " & sp3 & Space(23 - Len(sp3)) & sp2 & Space(31 - Len(sp2)) & nd5 & vbCr
+                        sp = Space(14) & "NIP " & nip & Space(17 - Len(nip)) & "tel. " & tel & Space(23 - Len(tel)) & bank & Space(31 - Len(bank)) & konto & vbCr
                         e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
 
                         h = h + 1
