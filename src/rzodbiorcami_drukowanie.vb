@@ -15,10 +15,10 @@ Public Class rzodbiorcami_drukowanie
         ' Each part is converted implicitly and must be in the range 0–255.
         Me.BackColor = Color.FromArgb(Mid(glowna.kolor1, 1, 3), Mid(glowna.kolor1, 5, 3), Mid(glowna.kolor1, 9, 3))
         ToolStrip1.BackColor = Color.FromArgb(Mid(glowna.kolor3, 1, 3), Mid(glowna.kolor3, 5, 3), Mid(glowna.kolor3, 9, 3))
-        Dim mn12, mn14 As Font
+        Dim czcionka, czcionka_tytulu As Font
         Dim nodb, nodb1, nodb2, nodb3, nodb4, kod_pocztowy, miejscowosc, ulica, nip, konto, bank, tel As Object
-        mn12 = New Font("ConsoleH", 8)
-        mn14 = New Font("Courier New", 18)
+        czcionka = New Font("ConsoleH", 8)
+        czcionka_tytulu = New Font("Courier New", 18)
 
         Dim kod_odb, nazwa, nazwa2 As Object
         Dim i As Short
@@ -39,7 +39,7 @@ Public Class rzodbiorcami_drukowanie
         End While
         glowna.myReader.Close()
         RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.AutoKeyboard
-        RichTextBox1.Font = mn12
+        RichTextBox1.Font = czcionka
 
         RichTextBox1.Text = vbCr
         RichTextBox1.AppendText(nodb + Chr(13))
@@ -58,7 +58,7 @@ Public Class rzodbiorcami_drukowanie
 
         '-----------------------------------------------
         RichTextBox1.AppendText(vbCr)
-        RichTextBox1.SelectionFont = mn14
+        RichTextBox1.SelectionFont = czcionka_tytulu
         RichTextBox1.AppendText("KATALOG KONTRAHENTÓW" & Space(28) & "DATA " & Format(Now, "dd.MM.yyyy") & vbCr)
         RichTextBox1.AppendText(vbCr & "______________________________________________________________________________________________________________________________" & vbCr)
         RichTextBox1.AppendText("  LP|KOD     |NAZWA                                             |KOD p.|MIEJSCOWOŚĆ         |ULICA                    " & vbCr)
@@ -166,7 +166,7 @@ Public Class rzodbiorcami_drukowanie
 
     Private Sub druk_dokumentu(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
         Dim kod_pocztowy, miejscowosc, ulica, nip, konto, sp, bank, tel As Object
-        Using mn12 As Font = New Font("ConsoleH", 7)
+        Using czcionka As Font = New Font("ConsoleH", 7)
 
             Dim nodb, nodb1, nodb2, nodb3, nodb4 As Object
 
@@ -178,7 +178,7 @@ Public Class rzodbiorcami_drukowanie
             Dim kod_odb, nazwa, nazwa2 As Object
             Dim e2 As Single
             e2 = 10
-            Using mn14 As Font = New Font("Courier New", 16)
+            Using czcionka_tytulu As Font = New Font("Courier New", 16)
                 Y2 = 16
                 ' The firm data is read again on every page, although only the first page draws it.
                 glowna.sql = "select nodb,nodb1,nodb2,nodb3,nodb4,kodb,modb,uodb from firma;"
@@ -198,44 +198,44 @@ Public Class rzodbiorcami_drukowanie
                 If FirstPoint = 0 Then
 
                     sp = nodb
-                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
 
                     If Len(nodb1) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb1
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                     End If
                     If Len(nodb2) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb2
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                     End If
 
                     If Len(nodb3) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb3
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                     End If
 
                     If Len(nodb4) > 0 Then
                         yPosition = yPosition + Y2
                         sp = nodb4
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                     End If
 
                     yPosition = yPosition + Y2 + Y2
                     sp = "KATALOG KONTRAHENTÓW" & Space(20) & "DATA " & Format(Now, "dd.MM.yyyy")
-                    e.Graphics.DrawString(sp, mn14, Brushes.Black, e2, yPosition, New StringFormat())
+                    e.Graphics.DrawString(sp, czcionka_tytulu, Brushes.Black, e2, yPosition, New StringFormat())
                     yPosition = yPosition + Y2 + Y2
                     sp = "______________________________________________________________________________________________________________________________"
-                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                     yPosition = yPosition + Y2 + 3
                     sp = "  LP|KOD     |NAZWA                                             |KOD p.|MIEJSCOWOŚĆ         |ULICA                    "
-                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                     ' Subtracting 7 pulls the underline up close to the column titles.
                     yPosition = yPosition + Y2 - 7
                     sp = "______________________________________________________________________________________________________________________________"
-                    e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                    e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
 
                 End If
 
@@ -278,16 +278,16 @@ Public Class rzodbiorcami_drukowanie
                         ' printout lines up the same way.
                         sp = Space(4 - Len(Convert.ToString(i))) & Convert.ToString(i) & " " & kod_odb & Space(8 - Len(kod_odb)) & " " & nazwa & Space(49 - Len(nazwa)) & "  " & kod_pocztowy & Space(6 - Len(kod_pocztowy)) & " " & miejscowosc & Space(20 - Len(miejscowosc)) & " " & ulica & Space(25 - Len(ulica)) & " "
 
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
 
                         If Len(nazwa2) > 0 Then
                             yPosition = yPosition + Y2
                             sp = Space(14) + nazwa2
-                            e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                            e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
                         End If
                         yPosition = yPosition + Y2
                         sp = Space(14) & "NIP " & nip & Space(17 - Len(nip)) & "tel. " & tel & Space(23 - Len(tel)) & bank & Space(31 - Len(bank)) & konto & vbCr
-                        e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                        e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
 
                         h = h + 1
 
@@ -311,7 +311,7 @@ Public Class rzodbiorcami_drukowanie
                 End Try
                 yPosition = yPosition + Y2 - 7
                 sp = "______________________________________________________________________________________________________________________________"
-                e.Graphics.DrawString(sp, mn12, Brushes.Black, e2, yPosition, New StringFormat())
+                e.Graphics.DrawString(sp, czcionka, Brushes.Black, e2, yPosition, New StringFormat())
 
                 e.Graphics.ResetTransform()
 
