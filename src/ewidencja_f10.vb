@@ -542,16 +542,14 @@ Public Class ewidencja_f10
     ''' after a line is drawn, so the line that caused the break is the first one on the next page.
     ''' </summary>
     Private Sub druk_f5_v2(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim yp As Single = 25
         ' yPosition restarts on every page; lp and byly_zlecenia carry over between pages.
         yPosition = 0
-        Dim k_wysokosc As Single = 8
-        Using thefont As Font = New Font("ConsoleH", 7)
-            Using thefont1 As Font = New Font("Courier New", 12)
-                Dim thefont2 As Font
-                thefont2 = thefont
-                Dim wysokosc As String = 16
-                Dim wysokoscwiersza As String = 19
+        Dim lewy_margines As Single = 8
+        Using czcionka As Font = New Font("ConsoleH", 7)
+            Using czcionka_tytulu As Font = New Font("Courier New", 12)
+                Dim czcionka_wiersza As Font
+                czcionka_wiersza = czcionka
+                Dim wysokosc As Single = 16
                 Dim tekst As String
                 Dim ile As Integer = RichTextBox1.Lines.Count
 
@@ -581,7 +579,7 @@ Public Class ewidencja_f10
                         ' The page breaks once yPosition passes 1080. Plain lines add 16, so after 68
                         ' lines yPosition is 1088 and the 69th line opens the next page. Underscore rules
                         ' add only 8, so more lines fit.
-                        If yPosition > 480 + 600 Then
+                        If yPosition > 1080 Then
                             yPosition = 0
                             e.HasMorePages = True
                             Return
@@ -594,18 +592,17 @@ Public Class ewidencja_f10
                     ' RichTextBox1. Only the two section headers print in 12 pt Courier New; everything
                     ' else prints in the 7 pt font.
                     If Mid(tekst, 1, 20) = "Ewidencja transportu" Or Mid(tekst, 1, 19) = "Zlecenia transportu" Then
-                        thefont2 = thefont1
+                        czcionka_wiersza = czcionka_tytulu
                     Else
-                        thefont2 = thefont
+                        czcionka_wiersza = czcionka
                     End If
                     ' Lines starting with 13 underscores are pulled up 8 units, so a rule sits close to
                     ' the text above it. The dashed row separators start with "_ " and keep normal
                     ' spacing.
                     If Mid(tekst, 1, 13) = "_____________" Then yPosition -= 8
                     yPosition += wysokosc
-                    Dim aa As String = tekst
-                    ' k_wysokosc is passed as the x coordinate, giving a fixed left margin of 8.
-                    e.Graphics.DrawString(aa, thefont2, System.Drawing.Brushes.Black, k_wysokosc, yPosition, New System.Drawing.StringFormat())
+                    ' lewy_margines is passed as the x coordinate, giving a fixed left margin of 8.
+                    e.Graphics.DrawString(tekst, czcionka_wiersza, System.Drawing.Brushes.Black, lewy_margines, yPosition, New System.Drawing.StringFormat())
                     lp += 1
                 Next
                 e.Graphics.ResetTransform()
@@ -634,8 +631,8 @@ Public Class ewidencja_f10
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim thefont As Font = New Font("ConsoleH", 7.2)
-        Dim thefont1 As Font = New Font("Courier New", 14)
+        Dim czcionka As Font = New Font("ConsoleH", 7.2)
+        Dim czcionka_tytulu As Font = New Font("Courier New", 14)
         ' Invalid range dates fall back to 1 January and 31 December of the current year, the same
         ' as when leaving those fields with Enter. An invalid status becomes 2 here, while the key
         ' handlers use 1.
@@ -682,17 +679,17 @@ Public Class ewidencja_f10
         ' next command runs on the same connection, so every query here closes it right after its
         ' loop.
         glowna.myReader.Close()
-        RichTextBox1.Font = thefont
+        RichTextBox1.Font = czcionka
         ' Starts from fresh text, so each Generuj replaces the previous listing.
         RichTextBox1.Text = vbCr & vbCr
-        RichTextBox1.AppendText(CType(nazwa_odb + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy2) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy2 + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy3) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy3 + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy4) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy4 + CType(vbCr, Char), String))
-        If Len(Nazwa_firmy5) > 0 Then RichTextBox1.AppendText(CType(Nazwa_firmy5 + CType(vbCr, Char), String))
+        RichTextBox1.AppendText(nazwa_odb + CType(vbCr, Char))
+        If Len(Nazwa_firmy2) > 0 Then RichTextBox1.AppendText(Nazwa_firmy2 + CType(vbCr, Char))
+        If Len(Nazwa_firmy3) > 0 Then RichTextBox1.AppendText(Nazwa_firmy3 + CType(vbCr, Char))
+        If Len(Nazwa_firmy4) > 0 Then RichTextBox1.AppendText(Nazwa_firmy4 + CType(vbCr, Char))
+        If Len(Nazwa_firmy5) > 0 Then RichTextBox1.AppendText(Nazwa_firmy5 + CType(vbCr, Char))
         ' SelectionFont at the end of the text applies to what is appended next. This changes the
         ' screen only, not the printout.
-        RichTextBox1.SelectionFont = thefont1
+        RichTextBox1.SelectionFont = czcionka_tytulu
         ' druk_f5_v2 matches "Ewidencja transportu", 20 characters, at the start of the line to
         ' print it in the larger font, so it must stay first on its line.
         RichTextBox1.AppendText(vbCr & "Ewidencja transportu" & Space(24))
@@ -711,8 +708,8 @@ Public Class ewidencja_f10
         Dim data2_od, data2_do As Object
         Dim nrd, nip_kraj_zal1, nip_kraj_zal2, nip_kraj2_zal2, nip_kraj2_zal1, nip_kraj3_zal2, nip_kraj3_zal1, nip_kraj, nip_kraj2, nip_kraj3, kraj, kraj2, kraj3, kraj_zal1, kraj2_zal1, kraj3_zal1, kraj_zal2, kraj2_zal2, kraj3_zal2, fracht, platnik_fracht, waluta As String
         Dim kod_zal1, kod2_zal1, kod3_zal1, kod_zal2, kod2_zal2, kod3_zal2, kod, kod2, kod3, miejscowosc_zal1, miejscowosc2_zal1, miejscowosc3_zal1, miejscowosc_zal2, miejscowosc2_zal2, miejscowosc3_zal2, miejscowosc, miejscowosc2, miejscowosc3 As String
-        Dim wiersz, wiersz1, wiersz11, wiersz12, wiersz13, wiersz21, wiersz22, wiersz23 As String
-        Dim X, status, kom, rok2 As String
+        Dim wiersz11, wiersz12, wiersz13, wiersz21, wiersz22, wiersz23 As String
+        Dim w_status, status, zrealizowane, w_data2 As String
         Dim il As Integer
         '--------------------------------------------------------------
         'kierowca
@@ -754,21 +751,21 @@ Public Class ewidencja_f10
         'data
         data = glowna.txt_to_date(TextBox8.Text)
         dataZ = glowna.txt_to_date(TextBox9.Text)
-        kom = TextBox10.Text
-        ' kom is always 0, 1 or 2 here because it was normalised above. SQL equality never matches
-        ' NULL, so rows with NULL in X appear only under 2.
-        Select Case kom
+        zrealizowane = TextBox10.Text
+        ' zrealizowane is always 0, 1 or 2 here because it was normalised above. SQL equality never
+        ' matches NULL, so rows with NULL in X appear only under 2.
+        Select Case zrealizowane
             Case "2"
-                X = " "
+                w_status = " "
             Case "1"
-                X = " and X='X' "
+                w_status = " and X='X' "
             Case "0"
-                X = " and X='' "
+                w_status = " and X='' "
         End Select
         '-----------------------------------------------------------------
 
         'data2 od-do
-        rok2 = ""
+        w_data2 = ""
         data2_od = ""
         data2_do = ""
         ' With both order dates given, the range is inclusive. With only one of them, the filter
@@ -778,24 +775,24 @@ Public Class ewidencja_f10
             If Len(TextBox9A.Text) > 0 And Len(TextBox9B.Text) > 0 Then
                 data2_od = glowna.txt_to_date(TextBox9A.Text)
                 data2_do = glowna.txt_to_date(TextBox9B.Text)
-                rok2 = " and data2 between @data2_od and @data2_do "
+                w_data2 = " and data2 between @data2_od and @data2_do "
             ElseIf Len(TextBox9A.Text) > 0 Then
                 data2_od = glowna.txt_to_date(TextBox9A.Text)
-                rok2 = " and data2=@data2_od "
+                w_data2 = " and data2=@data2_od "
             ElseIf Len(TextBox9B.Text) > 0 Then
                 data2_do = glowna.txt_to_date(TextBox9B.Text)
-                rok2 = " and data2=@data2_do "
+                w_data2 = " and data2=@data2_do "
             End If
         End If
-        Dim data2_0vide As String = ""
-        ' This clause goes only into the zt query; the zl query below does not use data2_0vide.
+        Dim w_data2_pusta As String = ""
+        ' This clause goes only into the zt query; the zl query below does not use w_data2_pusta.
         ' '0000-00-00' is listed because MySQL can store that zero date.
         If CheckBox2.Checked = True Then
-            data2_0vide = " and (data2='0000-00-00' or data2 is null or data2='') "
+            w_data2_pusta = " and (data2='0000-00-00' or data2 is null or data2='') "
         End If
         '-----------------------------------------------------------
 
-        glowna.sql = "select * from zt where data between @data and @dataZ " & X & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_nodb & w_nodb1 & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & rok2 & data2_0vide & " order by data,cast(nrd as unsigned) "
+        glowna.sql = "select * from zt where data between @data and @dataZ " & w_status & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_nodb & w_nodb1 & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & w_data2 & w_data2_pusta & " order by data,cast(nrd as unsigned) "
 
         ' Rows are ordered by date and then by nrd as a number, so "10" follows "9" rather than
         ' "1".
@@ -855,17 +852,17 @@ Public Class ewidencja_f10
                 miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
                 wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
 
-                fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                fracht = Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00")
                 waluta = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("waluta")))
                 data_zal = ""
                 ' Zero dates such as '0000-00-00' are not valid DateTime values. Checking
                 ' IsValidDateTime leaves the column blank instead of failing in GetDateTime.
                 If glowna.myReader.GetMySqlDateTime("data").IsValidDateTime = True Then
-                    data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy"))
+                    data_zal = Format(glowna.myReader.GetMySqlDateTime("data").GetDateTime, "dd.MM.yyyy")
                 End If
                 data_roz = ""
                 If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
-                    data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
+                    data_roz = Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy")
                 End If
                 status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
                 'wiersz NR 1
@@ -873,14 +870,14 @@ Public Class ewidencja_f10
                 ' Columns are built by character count: date padded to 12, driver with plates to 41,
                 ' customer to 53, then status. A 10-character date gets 2 spaces; an empty one gets
                 ' 12. Alignment with the header holds only in a fixed-pitch font.
-                RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
+                RichTextBox1.AppendText(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr)
                 RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
                 ' The parts are joined with spaces, so an unused stop yields "   " rather than an
                 ' empty string, and Trim is needed to detect it. The first loading and unloading lines
                 ' are always written, even when blank.
                 If Len(Trim(wiersz12)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz12 & Space(41 - Len(wiersz12)) & vbCr)
                 If Len(Trim(wiersz13)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz13 & Space(41 - Len(wiersz13)) & vbCr)
-                RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
+                RichTextBox1.AppendText(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr)
                 If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
                 If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
                 RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
@@ -894,7 +891,7 @@ Public Class ewidencja_f10
 
         'wydruk M
         If CheckBox1.Checked = True Then
-            RichTextBox1.SelectionFont = thefont1
+            RichTextBox1.SelectionFont = czcionka_tytulu
             ' The line must begin with exactly "Zlecenia transportu". druk_f5_v2 detects these 19
             ' characters to break the page and switch font.
             RichTextBox1.AppendText(vbCr & "Zlecenia transportu" & Space(25))
@@ -905,7 +902,7 @@ Public Class ewidencja_f10
             RichTextBox1.AppendText("Data        Rozładunek" & vbCr)
             RichTextBox1.AppendText("______________________________________________________________________________________________________________" & vbCr & vbCr)
 
-            glowna.sql = "select * from zl where data between @data and @dataZ " & X & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_platnik & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & rok2 & " order by data,cast(nrd as unsigned) "
+            glowna.sql = "select * from zl where data between @data and @dataZ " & w_status & w_kierowca & w_nr_rej1 & w_nr_rej2 & w_platnik & w_kraj_zal1 & w_kraj2_zal1 & w_kraj3_zal1 & w_kraj_zal2 & w_kraj2_zal2 & w_kraj3_zal2 & w_data2 & " order by data,cast(nrd as unsigned) "
 
 
             ' Unlike the zt query, this one matches the customer box against platnik instead of
@@ -926,19 +923,19 @@ Public Class ewidencja_f10
                     kraj = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj_zal1")))
                     kod = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod_zal1")))
                     miejscowosc = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc_zal1")))
-                    wiersz = Mid(nip_kraj & " " & kraj & " " & kod & " " & miejscowosc, 1, 40)
+                    wiersz11 = Mid(nip_kraj & " " & kraj & " " & kod & " " & miejscowosc, 1, 40)
 
                     nip_kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
                     kraj2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj2_zal1")))
                     kod2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod2_zal1")))
                     miejscowosc2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
-                    wiersz1 = Mid(nip_kraj2 & " " & kraj2 & " " & kod2 & " " & miejscowosc2, 1, 40)
+                    wiersz12 = Mid(nip_kraj2 & " " & kraj2 & " " & kod2 & " " & miejscowosc2, 1, 40)
 
                     nip_kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
                     kraj3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kraj3_zal1")))
                     kod3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("kod3_zal1")))
                     miejscowosc3 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal1")))
-                    wiersz11 = Mid(nip_kraj3 & " " & kraj3 & " " & kod3 & " " & miejscowosc3, 1, 40)
+                    wiersz13 = Mid(nip_kraj3 & " " & kraj3 & " " & kod3 & " " & miejscowosc3, 1, 40)
 
 
                     '-------kierowca---------------------------------------------------
@@ -964,12 +961,12 @@ Public Class ewidencja_f10
                     miejscowosc3_zal2 = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("miejscowosc3_zal2")))
                     wiersz23 = Mid(nip_kraj3_zal2 & " " & kraj3_zal2 & " " & kod3_zal2 & " " & miejscowosc3_zal2, 1, 40)
 
-                    fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                    fracht = Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("fracht")), "0.00")
                     ' If the read below fails, platnik_fracht stays empty and its column is padded
                     ' with 12 spaces.
                     platnik_fracht = ""
                     Try ' zabescieczenie gdy kolumny nie ma wgłownej tabeli zl
-                        platnik_fracht = System.Convert.ToString(Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("platnik_fracht")), "0.00"))
+                        platnik_fracht = Format(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("platnik_fracht")), "0.00")
                     Catch ex As Exception
                     End Try
 
@@ -978,22 +975,22 @@ Public Class ewidencja_f10
                     ' In zl the printed date comes from data_zal, while the range filter applies to
                     ' data.
                     If glowna.myReader.GetMySqlDateTime("data_zal").IsValidDateTime = True Then
-                        data_zal = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy"))
+                        data_zal = Format(glowna.myReader.GetMySqlDateTime("data_zal").GetDateTime, "dd.MM.yyyy")
                     End If
                     data_roz = ""
                     If glowna.myReader.GetMySqlDateTime("data2").IsValidDateTime = True Then
-                        data_roz = System.Convert.ToString(Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy"))
+                        data_roz = Format(glowna.myReader.GetMySqlDateTime("data2").GetDateTime, "dd.MM.yyyy")
                     End If
                     status = System.Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("X")))
 
                     RichTextBox1.AppendText("Lp " & il.ToString & vbCr)
-                    RichTextBox1.AppendText(CType(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr, String))
+                    RichTextBox1.AppendText(data_zal & Space(12 - Len(data_zal)) & kierowca & Space(41 - Len(kierowca)) & nodb & Space(53 - Len(nodb)) & status & vbCr)
                     ' In this section the second line carries platnik_fracht in the date column and
                     ' fracht after the first loading address.
-                    RichTextBox1.AppendText(CType(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz & Space(41 - Len(wiersz)) & fracht & Space(12 - Len(fracht)) & vbCr, String))
-                    If Len(Trim(wiersz1)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz1 & Space(41 - Len(wiersz1)) & vbCr)
-                    If Len(Trim(wiersz11)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz11 & Space(41 - Len(wiersz11)) & vbCr)
-                    RichTextBox1.AppendText(CType(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr, String))
+                    RichTextBox1.AppendText(platnik_fracht & Space(12 - Len(platnik_fracht)) & wiersz11 & Space(41 - Len(wiersz11)) & fracht & Space(12 - Len(fracht)) & vbCr)
+                    If Len(Trim(wiersz12)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz12 & Space(41 - Len(wiersz12)) & vbCr)
+                    If Len(Trim(wiersz13)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz13 & Space(41 - Len(wiersz13)) & vbCr)
+                    RichTextBox1.AppendText(data_roz & Space(12 - Len(data_roz)) & wiersz21 & Space(41 - Len(wiersz21)) & vbCr)
                     If Len(Trim(wiersz22)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz22 & Space(41 - Len(wiersz22)) & vbCr)
                     If Len(Trim(wiersz23)) > 0 Then RichTextBox1.AppendText(Space(12) & wiersz23 & Space(41 - Len(wiersz23)) & vbCr)
                     RichTextBox1.AppendText("_ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _ _" & vbCr)
@@ -1084,12 +1081,12 @@ Public Class ewidencja_f10
             Exit Sub
         Else
             txt = ""
-            If Len(Convert.ToString(ComboBox3.Text)) <> 0 Then
-                txt = Convert.ToString(ComboBox3.Text)
+            If Len(ComboBox3.Text) <> 0 Then
+                txt = ComboBox3.Text
             End If
             ' Refilling the items and opening the list can change the edit text. The typed text is
             ' therefore put back, with the caret at its end.
-            Call sprawdz_tel()
+            Call sprawdz_nazwiska()
             If ComboBox3.Items.Count > 0 Then
                 ComboBox3.DroppedDown = True
             Else
@@ -1126,8 +1123,8 @@ Public Class ewidencja_f10
             Exit Sub
         Else
             txt = ""
-            If Len(Convert.ToString(ComboBox2.Text)) <> 0 Then
-                txt = Convert.ToString(ComboBox2.Text)
+            If Len(ComboBox2.Text) <> 0 Then
+                txt = ComboBox2.Text
             End If
             Call sprawdz_nodb()
             If ComboBox2.Items.Count > 0 Then
@@ -1157,10 +1154,9 @@ Public Class ewidencja_f10
     ''' text. Parameters are cleared before and after because glowna.myCommand is shared with the
     ''' report queries.
     ''' </summary>
-    Public Function sprawdz_tel()
+    Public Function sprawdz_nazwiska()
         ComboBox3.Items.Clear()
         If Len(ComboBox3.Text) > 0 Then
-            Dim j As Int16 = 0
             glowna.sql = "select nazwisko from flota where nazwisko like @nazwisko order by nazwisko limit 10;"
             glowna.myCommand.CommandText = glowna.sql
             glowna.myCommand.Parameters.Clear()
@@ -1168,7 +1164,6 @@ Public Class ewidencja_f10
             glowna.myReader = glowna.myCommand.ExecuteReader
             Do While glowna.myReader.Read
                 ComboBox3.Items.Add(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nazwisko"))))
-                j = j + 1
             Loop
             glowna.myReader.Close()
             glowna.myCommand.Parameters.Clear()
@@ -1181,7 +1176,6 @@ Public Class ewidencja_f10
     Public Function sprawdz_nodb()
         ComboBox2.Items.Clear()
         If Len(ComboBox2.Text) > 0 Then
-            Dim j As Int16 = 0
             glowna.sql = "select nodb from zo where nodb like @nodb order by nodb limit 10;"
             glowna.myCommand.CommandText = glowna.sql
             glowna.myCommand.Parameters.Clear()
@@ -1189,7 +1183,6 @@ Public Class ewidencja_f10
             glowna.myReader = glowna.myCommand.ExecuteReader
             Do While glowna.myReader.Read
                 ComboBox2.Items.Add(Convert.ToString(glowna.myReader.GetValue(glowna.myReader.GetOrdinal("nodb"))))
-                j = j + 1
             Loop
             glowna.myReader.Close()
             glowna.myCommand.Parameters.Clear()

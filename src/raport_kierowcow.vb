@@ -256,8 +256,7 @@ Public Class raport_kierowcow
         Using newFont As Font = New Font("ConsoleH", 7)
             Using newFont2 As Font = New Font("Courier New", 12)
                 czcionka = newFont
-                Dim lineHeight As String = 16
-                Dim lineHeight2 As String = 19
+                Dim lineHeight As Single = 16
                 Dim liczba_l As Integer = RichTextBox1.Lines.Count() 'liczba linijek
 
                 Dim currentLine As String
@@ -309,9 +308,7 @@ Public Class raport_kierowcow
                     End If
 
                     yPosition = yPosition + lineHeight
-                    Dim s As String
-                    s = currentLine
-                    e.Graphics.DrawString(s, czcionka, Brushes.Black, xPosition, yPosition, New StringFormat())
+                    e.Graphics.DrawString(currentLine, czcionka, Brushes.Black, xPosition, yPosition, New StringFormat())
                     ' lp is advanced only after a line is drawn. Any Return above therefore leaves the
                     ' current line to be printed first on the next page.
                     lp = lp + 1
@@ -366,7 +363,7 @@ Public Class raport_kierowcow
         Dim nodb4 As Object
         Dim kod As Object
         Dim miasto As Object
-        Dim wojewodztwo As Object
+        Dim ulica As Object
 
         ' Reads the company header lines. If firma has several rows, the values from the last row
         ' are the ones printed.
@@ -381,7 +378,7 @@ Public Class raport_kierowcow
             nodb4 = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nodb4"))
             kod = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kodb"))
             miasto = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("modb"))
-            wojewodztwo = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("uodb"))
+            ulica = WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("uodb"))
         End While
         WindowsApplication1.glowna.myReader.Close()
 
@@ -397,16 +394,16 @@ Public Class raport_kierowcow
         If Len(nodb4) > 0 Then RichTextBox1.AppendText(nodb4 + Chr(13))
 
         ' The header column widths match the row layout built in the loop below.
-        RichTextBox1.AppendText("______________________________________________________________________________________________________________" + Chr(13))
-        RichTextBox1.AppendText("Miejsce załadunku              Data załadunku Data rozład (zamkniecia) Nr samochodu          Cena        " + Chr(13))
+        RichTextBox1.AppendText("______________________________________________________________________________________________________________" + vbCr)
+        RichTextBox1.AppendText("Miejsce załadunku              Data załadunku Data rozład (zamkniecia) Nr samochodu          Cena        " + vbCr)
         RichTextBox1.AppendText("______________________________________________________________________________________________________________")
 
-        Dim q1 As String
-        q1 = " "
+        Dim q_kierowca As String
+        q_kierowca = " "
         ' Each non-empty filter adds its own AND condition. An empty field leaves a single space
         ' in the query, so the concatenation stays valid.
         If Len(ComboBox3.Text) > 0 Then
-            q1 = " and kierowca like @kierowca "
+            q_kierowca = " and kierowca like @kierowca "
         End If
         Dim q_rej1 As String
         q_rej1 = " "
@@ -418,15 +415,15 @@ Public Class raport_kierowcow
         If Len(TextBox3.Text) > 0 Then
             q_rej2 = " and nr_rej2 like @nr_rej2 "
         End If
-        Dim q3 As String
-        q3 = " "
+        Dim q_nodb As String
+        q_nodb = " "
         If Len(ComboBox2.Text) > 0 Then
-            q3 = " and nodb like @nodb "
+            q_nodb = " and nodb like @nodb "
         End If
-        Dim q4 As String
-        q4 = " "
+        Dim q_nodb1 As String
+        q_nodb1 = " "
         If Len(TextBox5.Text) > 0 Then
-            q4 = " and nodb1 like @nodb1 "
+            q_nodb1 = " and nodb1 like @nodb1 "
         End If
 
 
@@ -438,7 +435,7 @@ Public Class raport_kierowcow
 
         ' Rows are ordered by data, then by nrd compared as a number, so "10" sorts after "9". The
         ' month headings below depend on this date order.
-        WindowsApplication1.glowna.sql = "select * from zt where data between @data1 and @data2 " & q1 & q_rej1 & q_rej2 & q3 & q4 & " order by data,cast(nrd as unsigned) "
+        WindowsApplication1.glowna.sql = "select * from zt where data between @data1 and @data2 " & q_kierowca & q_rej1 & q_rej2 & q_nodb & q_nodb1 & " order by data,cast(nrd as unsigned) "
         WindowsApplication1.glowna.myCommand.CommandText = WindowsApplication1.glowna.sql
         WindowsApplication1.glowna.myCommand.Parameters.Clear()
         WindowsApplication1.glowna.myCommand.Parameters.AddWithValue("@data1", data1)
@@ -516,12 +513,12 @@ Public Class raport_kierowcow
 
                 zal1 = Mid(nip_kraj_zal1 + " " + kraj_zal1 + " " + kod_zal1 + " " + miejscowosc_zal1, 1, 40)
 
-                nip_kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
-                kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal1")))
-                kod_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal1")))
-                miejscowosc_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
+                nip_kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal1")))
+                kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal1")))
+                kod_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod2_zal1")))
+                miejscowosc_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc2_zal1")))
 
-                zal2 = Mid(nip_kraj_roz1 + " " + kraj_roz1 + " " + kod_roz1 + " " + miejscowosc_roz1, 1, 40)
+                zal2 = Mid(nip_kraj_zal2 + " " + kraj_zal2 + " " + kod_zal2 + " " + miejscowosc_zal2, 1, 40)
 
                 nip_kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj3_zal1")))
                 kraj_zal3 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj3_zal1")))
@@ -534,12 +531,12 @@ Public Class raport_kierowcow
                 kierowca = Mid(kierowca & "   " & nr_rej1 + " " + nr_rej2, 1, 40)
 
 
-                nip_kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal2")))
-                kraj_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal2")))
-                kod_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal2")))
-                miejscowosc_zal2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal2")))
+                nip_kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj_zal2")))
+                kraj_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj_zal2")))
+                kod_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kod_zal2")))
+                miejscowosc_roz1 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("miejscowosc_zal2")))
 
-                roz1 = Mid(nip_kraj_zal2 + " " + kraj_zal2 + " " + kod_zal2 + " " + miejscowosc_zal2, 1, 40)
+                roz1 = Mid(nip_kraj_roz1 + " " + kraj_roz1 + " " + kod_roz1 + " " + miejscowosc_roz1, 1, 40)
 
                 nip_kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nip_kraj2_zal2")))
                 kraj_roz2 = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("kraj2_zal2")))
@@ -557,7 +554,7 @@ Public Class raport_kierowcow
                 roz3 = Mid(nip_kraj_roz3 + " " + kraj_roz3 + " " + kod_roz3 + " " + miejscowosc_roz3, 1, 40)
 
                 ' The freight is shown with exactly two decimals.
-                fracht = Convert.ToString(Format(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("fracht")), "0.00"))
+                fracht = Format(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("fracht")), "0.00")
                 waluta = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("waluta")))
 
                 dataF = ""
@@ -566,14 +563,12 @@ Public Class raport_kierowcow
                 ' being converted.
                 data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
                 If data_x1.IsValidDateTime Then
-                    data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data")
-                    dataF = Convert.ToString(Format(data_x2.GetDateTime, "dd.MM.yyyy"))
+                    dataF = Format(data_x1.GetDateTime, "dd.MM.yyyy")
                 End If
                 dataF2 = ""
                 data_x2 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
                 If data_x2.IsValidDateTime Then
-                    data_x1 = WindowsApplication1.glowna.myReader.GetMySqlDateTime("data2")
-                    dataF2 = Convert.ToString(Format(data_x1.GetDateTime, "dd.MM.yyyy"))
+                    dataF2 = Format(data_x2.GetDateTime, "dd.MM.yyyy")
                 End If
 
                 X = Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("X")))
@@ -584,7 +579,7 @@ Public Class raport_kierowcow
                 ' sorted by data, so each month appears once.
                 If miesiac1 <> Mid(dataF, 4, 7) Then
                     ' The month name is looked up by the two-digit month text and indented 45 columns.
-                    RichTextBox1.AppendText(Chr(13) & Chr(13) & Space(45) + WindowsApplication1.glowna.miesiace(Mid(dataF, 4, 2)).ToUpper + Chr(13))
+                    RichTextBox1.AppendText(vbCr & vbCr & Space(45) + WindowsApplication1.glowna.miesiace(Mid(dataF, 4, 2)).ToUpper + vbCr)
                     miesiac1 = Mid(dataF, 4, 7)
                 End If
                 ' The place is cut to 31 characters and the plates to 17, so that the padding after
@@ -595,7 +590,7 @@ Public Class raport_kierowcow
                 ' plates + 12 price, which is 100 columns. The price is right-aligned: "1500.00" (7
                 ' characters) gets 5 leading spaces. The plates appear as "nr_rej1/nr_rej2", or as
                 ' nr_rej1 alone when nr_rej2 is empty.
-                RichTextBox1.AppendText(miejscowosc_zal1 + Space(31 - Len(miejscowosc_zal1)) + dataF + Space(12 - Len(dataF)) + Space(3) + dataF2 + Space(12 - Len(dataF2)) + Space(13) + nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, "") + Space(17 - Len(nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, ""))) + Space(12 - Len(fracht)) + fracht + Chr(13))
+                RichTextBox1.AppendText(miejscowosc_zal1 + Space(31 - Len(miejscowosc_zal1)) + dataF + Space(12 - Len(dataF)) + Space(3) + dataF2 + Space(12 - Len(dataF2)) + Space(13) + nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, "") + Space(17 - Len(nr_rej1 + IIf(Len(nr_rej2) > 0, "/" + nr_rej2, ""))) + Space(12 - Len(fracht)) + fracht + vbCr)
 
 
             End While
@@ -637,7 +632,7 @@ Public Class raport_kierowcow
         If e.KeyData = Keys.Down Or e.KeyData = Keys.Up Or e.KeyData = Keys.Enter Or e.KeyData = Keys.Escape Or e.KeyData = (Keys.PageDown) Then Exit Sub
         Dim x2 As String = ""
         If Len(ComboBox3.Text) Then x2 = ComboBox3.Text
-        sprawdz_tel()
+        sprawdz_nazwiska()
         If ComboBox3.Items.Count > 0 Then
             ComboBox3.DroppedDown = True
         Else
@@ -696,11 +691,10 @@ Public Class raport_kierowcow
     ''' a prefix match, while the report filter matches anywhere in the name. An empty box only
     ''' clears the list.
     ''' </summary>
-    Function sprawdz_tel()
+    Function sprawdz_nazwiska()
         ComboBox3.Items.Clear()
 
         If Len(ComboBox3.Text) > 0 Then
-            Dim ile_t As Short = 0
             WindowsApplication1.glowna.sql = "select nazwisko from flota where nazwisko like @nazwisko order by nazwisko limit 10;"
 
             WindowsApplication1.glowna.myCommand.CommandText = WindowsApplication1.glowna.sql
@@ -710,7 +704,6 @@ Public Class raport_kierowcow
             WindowsApplication1.glowna.myCommand.Parameters.Clear()
             While WindowsApplication1.glowna.myReader.Read
                 ComboBox3.Items.Add(Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nazwisko"))))
-                ile_t = ile_t + 1
             End While
             WindowsApplication1.glowna.myReader.Close()
         End If
@@ -724,7 +717,6 @@ Public Class raport_kierowcow
         ComboBox2.Items.Clear()
 
         If Len(ComboBox2.Text) > 0 Then
-            Dim ile_t As Short = 0
             WindowsApplication1.glowna.sql = "select nodb from zo where nodb like @nodb order by nodb limit 10;"
 
             WindowsApplication1.glowna.myCommand.CommandText = WindowsApplication1.glowna.sql
@@ -734,7 +726,6 @@ Public Class raport_kierowcow
             WindowsApplication1.glowna.myCommand.Parameters.Clear()
             While WindowsApplication1.glowna.myReader.Read
                 ComboBox2.Items.Add(Convert.ToString(WindowsApplication1.glowna.myReader.GetValue(WindowsApplication1.glowna.myReader.GetOrdinal("nodb"))))
-                ile_t = ile_t + 1
             End While
             WindowsApplication1.glowna.myReader.Close()
         End If
