@@ -132,7 +132,7 @@ Partial Public Class form3
                     Dim kod As String = MySqlHelper.EscapeString(TextBox48.Text)
 
                     ' A fallback chain: each query below runs only while TextBox49 is still empty,
-                    ' so the first step that returns a non-empty value wins. If kody_krajow
+                    ' so the first step that returns a non-empty value wins. If kody_pocztowe
                     ' already returned text, no query runs. Reordering these blocks changes which
                     ' column is preferred.
                     If Len(.Text) = 0 Then

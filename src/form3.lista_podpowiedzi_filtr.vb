@@ -123,7 +123,7 @@ Partial Public Class form3
         If Len(ComboBox3.Text) Then
             ta = ComboBox3.Text
         End If
-        sprawdz_tel()
+        sprawdz_nazwiska()
         If ComboBox3.Items.Count > 0 Then
             ComboBox3.DroppedDown = True
         Else
@@ -165,7 +165,7 @@ Partial Public Class form3
     ''' <summary>
     ''' Unlike sprawdz_nodb, this matches drivers only by prefix, at most 10, sorted.
     ''' </summary>
-    Public Function sprawdz_tel()
+    Public Function sprawdz_nazwiska()
         ComboBox3.Items.Clear()
         If Len(ComboBox3.Text) > 0 Then
             Dim i As Integer
