@@ -375,11 +375,7 @@ Partial Public Class Form1_stara
     glowna.txtbox_date(TextBox21, e)
   End Sub
 
-  ''' <summary>
-  ''' Wired to TextBox27 through Handles despite its name; the KeyPress handler below is wired the
-  ''' same way.
-  ''' </summary>
-  Private Sub TextBox25_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox27.KeyUp
+  Private Sub TextBox27_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox27.KeyUp
     glowna.txtbox_date(TextBox27, e)
   End Sub
 
@@ -390,7 +386,7 @@ Partial Public Class Form1_stara
     End If
   End Sub
 
-  Private Sub TextBox25_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox27.KeyPress
+  Private Sub TextBox27_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox27.KeyPress
     If TextBox27.Text.Length = TextBox27.MaxLength And TextBox27.SelectedText = "" Then
       TextBox27.SelectionLength = 1
     End If
